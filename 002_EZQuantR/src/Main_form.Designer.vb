@@ -1,0 +1,662 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class Main_form
+#Region "Windows Form Designer generated code "
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal Disposing As Boolean)
+        Try
+            If Disposing Then
+                If Not components Is Nothing Then
+                    components.Dispose()
+                End If
+            End If
+        Finally
+            MyBase.Dispose(Disposing)
+        End Try
+    End Sub
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+    'NOTE: The following procedure is required by the Windows Form Designer
+    <Global.System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Main_form))
+        Me.MainMenu1 = New System.Windows.Forms.MenuStrip()
+        Me.mnuFile = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileNew = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileOpen = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileBar1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuFileSave = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileSaveAs = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileBar2 = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuFilePrinterSetup = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFilePrintPreview = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFilePrint = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFilePrintXL = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileBar3 = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuFileHistory_0 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileHistory_1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileHistory_2 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileHistory_3 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileBar4 = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuFileExit = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuEdit = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuEditCut = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuEditCopy = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuEditPaste = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuEditDelete = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuEditUndo = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuEditRedo = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuEditBar_1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuEditInsertRows = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuEditDeleteRows = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuView = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuViewToolbar = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuViewStatusbar = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuHelp = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuHelpContents = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuHelpSearch = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuHelpBar = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuHelpAbout = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
+        Me.NewToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.OpenToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.SaveToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.PrintViewToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.PrintToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.ExcelToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.toolStripSeparator6 = New System.Windows.Forms.ToolStripSeparator()
+        Me.CutToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.CopyToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.PasteToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.StatusStrip1 = New System.Windows.Forms.StatusStrip()
+        Me.ToolStripStatusLabel1 = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.ToolStripStatusLabel3 = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.ToolStripStatusLabel2 = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
+        Me.dlgCommonDialogOpen = New System.Windows.Forms.OpenFileDialog()
+        Me.dlgCommonDialogSave = New System.Windows.Forms.SaveFileDialog()
+        Me.PrinterDialog1 = New System.Windows.Forms.PrintDialog()
+        Me.PrintDocument1 = New System.Drawing.Printing.PrintDocument()
+        Me.Panel_Main = New System.Windows.Forms.Panel()
+        Me.mnuFileHistory_4 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileHistory_5 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileHistory_6 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileHistory_7 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileHistory_8 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileHistory_9 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MainMenu1.SuspendLayout()
+        Me.ToolStrip1.SuspendLayout()
+        Me.StatusStrip1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'MainMenu1
+        '
+        Me.MainMenu1.Font = New System.Drawing.Font("Tahoma", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel)
+        Me.MainMenu1.ImageScalingSize = New System.Drawing.Size(20, 20)
+        Me.MainMenu1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFile, Me.mnuEdit, Me.mnuView, Me.mnuHelp})
+        Me.MainMenu1.Location = New System.Drawing.Point(0, 0)
+        Me.MainMenu1.Name = "MainMenu1"
+        Me.MainMenu1.RenderMode = System.Windows.Forms.ToolStripRenderMode.System
+        Me.MainMenu1.Size = New System.Drawing.Size(746, 25)
+        Me.MainMenu1.TabIndex = 8
+        Me.MainMenu1.Text = "MenuStrip1"
+        '
+        'mnuFile
+        '
+        Me.mnuFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFileNew, Me.mnuFileOpen, Me.mnuFileBar1, Me.mnuFileSave, Me.mnuFileSaveAs, Me.mnuFileBar2, Me.mnuFilePrinterSetup, Me.mnuFilePrintPreview, Me.mnuFilePrint, Me.mnuFilePrintXL, Me.mnuFileBar3, Me.mnuFileHistory_0, Me.mnuFileHistory_1, Me.mnuFileHistory_2, Me.mnuFileHistory_3, Me.mnuFileHistory_4, Me.mnuFileHistory_5, Me.mnuFileHistory_6, Me.mnuFileHistory_7, Me.mnuFileHistory_8, Me.mnuFileHistory_9, Me.mnuFileBar4, Me.mnuFileExit})
+        Me.mnuFile.Name = "mnuFile"
+        Me.mnuFile.Size = New System.Drawing.Size(38, 21)
+        Me.mnuFile.Text = "&File"
+        '
+        'mnuFileNew
+        '
+        Me.mnuFileNew.Image = CType(resources.GetObject("mnuFileNew.Image"), System.Drawing.Image)
+        Me.mnuFileNew.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.mnuFileNew.Name = "mnuFileNew"
+        Me.mnuFileNew.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.N), System.Windows.Forms.Keys)
+        Me.mnuFileNew.Size = New System.Drawing.Size(208, 26)
+        Me.mnuFileNew.Text = "&New"
+        '
+        'mnuFileOpen
+        '
+        Me.mnuFileOpen.Image = CType(resources.GetObject("mnuFileOpen.Image"), System.Drawing.Image)
+        Me.mnuFileOpen.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.mnuFileOpen.Name = "mnuFileOpen"
+        Me.mnuFileOpen.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.O), System.Windows.Forms.Keys)
+        Me.mnuFileOpen.Size = New System.Drawing.Size(208, 26)
+        Me.mnuFileOpen.Text = "&Open"
+        '
+        'mnuFileBar1
+        '
+        Me.mnuFileBar1.Name = "mnuFileBar1"
+        Me.mnuFileBar1.Size = New System.Drawing.Size(205, 6)
+        '
+        'mnuFileSave
+        '
+        Me.mnuFileSave.Image = CType(resources.GetObject("mnuFileSave.Image"), System.Drawing.Image)
+        Me.mnuFileSave.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.mnuFileSave.Name = "mnuFileSave"
+        Me.mnuFileSave.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.S), System.Windows.Forms.Keys)
+        Me.mnuFileSave.Size = New System.Drawing.Size(208, 26)
+        Me.mnuFileSave.Text = "&Save"
+        '
+        'mnuFileSaveAs
+        '
+        Me.mnuFileSaveAs.Name = "mnuFileSaveAs"
+        Me.mnuFileSaveAs.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.A), System.Windows.Forms.Keys)
+        Me.mnuFileSaveAs.Size = New System.Drawing.Size(208, 26)
+        Me.mnuFileSaveAs.Text = "Save &As"
+        '
+        'mnuFileBar2
+        '
+        Me.mnuFileBar2.Name = "mnuFileBar2"
+        Me.mnuFileBar2.Size = New System.Drawing.Size(205, 6)
+        '
+        'mnuFilePrinterSetup
+        '
+        Me.mnuFilePrinterSetup.Name = "mnuFilePrinterSetup"
+        Me.mnuFilePrinterSetup.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.U), System.Windows.Forms.Keys)
+        Me.mnuFilePrinterSetup.Size = New System.Drawing.Size(208, 26)
+        Me.mnuFilePrinterSetup.Text = "Printer Set&up"
+        '
+        'mnuFilePrintPreview
+        '
+        Me.mnuFilePrintPreview.Image = CType(resources.GetObject("mnuFilePrintPreview.Image"), System.Drawing.Image)
+        Me.mnuFilePrintPreview.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.mnuFilePrintPreview.Name = "mnuFilePrintPreview"
+        Me.mnuFilePrintPreview.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.V), System.Windows.Forms.Keys)
+        Me.mnuFilePrintPreview.Size = New System.Drawing.Size(208, 26)
+        Me.mnuFilePrintPreview.Text = "Print Pre&view"
+        '
+        'mnuFilePrint
+        '
+        Me.mnuFilePrint.Image = CType(resources.GetObject("mnuFilePrint.Image"), System.Drawing.Image)
+        Me.mnuFilePrint.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.mnuFilePrint.Name = "mnuFilePrint"
+        Me.mnuFilePrint.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.P), System.Windows.Forms.Keys)
+        Me.mnuFilePrint.Size = New System.Drawing.Size(208, 26)
+        Me.mnuFilePrint.Text = "&Print"
+        '
+        'mnuFilePrintXL
+        '
+        Me.mnuFilePrintXL.Name = "mnuFilePrintXL"
+        Me.mnuFilePrintXL.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.E), System.Windows.Forms.Keys)
+        Me.mnuFilePrintXL.Size = New System.Drawing.Size(208, 26)
+        Me.mnuFilePrintXL.Text = "Print to &Excel"
+        '
+        'mnuFileBar3
+        '
+        Me.mnuFileBar3.Name = "mnuFileBar3"
+        Me.mnuFileBar3.Size = New System.Drawing.Size(205, 6)
+        '
+        'mnuFileHistory_0
+        '
+        Me.mnuFileHistory_0.Name = "mnuFileHistory_0"
+        Me.mnuFileHistory_0.Size = New System.Drawing.Size(208, 26)
+        '
+        'mnuFileHistory_1
+        '
+        Me.mnuFileHistory_1.Name = "mnuFileHistory_1"
+        Me.mnuFileHistory_1.Size = New System.Drawing.Size(208, 26)
+        '
+        'mnuFileHistory_2
+        '
+        Me.mnuFileHistory_2.Name = "mnuFileHistory_2"
+        Me.mnuFileHistory_2.Size = New System.Drawing.Size(208, 26)
+        '
+        'mnuFileHistory_3
+        '
+        Me.mnuFileHistory_3.Name = "mnuFileHistory_3"
+        Me.mnuFileHistory_3.Size = New System.Drawing.Size(208, 26)
+        '
+        'mnuFileBar4
+        '
+        Me.mnuFileBar4.Name = "mnuFileBar4"
+        Me.mnuFileBar4.Size = New System.Drawing.Size(205, 6)
+        '
+        'mnuFileExit
+        '
+        Me.mnuFileExit.Name = "mnuFileExit"
+        Me.mnuFileExit.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.X), System.Windows.Forms.Keys)
+        Me.mnuFileExit.Size = New System.Drawing.Size(208, 26)
+        Me.mnuFileExit.Text = "E&xit"
+        '
+        'mnuEdit
+        '
+        Me.mnuEdit.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuEditCut, Me.mnuEditCopy, Me.mnuEditPaste, Me.mnuEditDelete, Me.mnuEditUndo, Me.mnuEditRedo, Me.mnuEditBar_1, Me.mnuEditInsertRows, Me.mnuEditDeleteRows})
+        Me.mnuEdit.Name = "mnuEdit"
+        Me.mnuEdit.Size = New System.Drawing.Size(43, 21)
+        Me.mnuEdit.Text = "&Edit"
+        '
+        'mnuEditCut
+        '
+        Me.mnuEditCut.Image = CType(resources.GetObject("mnuEditCut.Image"), System.Drawing.Image)
+        Me.mnuEditCut.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.mnuEditCut.Name = "mnuEditCut"
+        Me.mnuEditCut.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.X), System.Windows.Forms.Keys)
+        Me.mnuEditCut.Size = New System.Drawing.Size(165, 26)
+        Me.mnuEditCut.Text = "Cu&t"
+        '
+        'mnuEditCopy
+        '
+        Me.mnuEditCopy.Image = CType(resources.GetObject("mnuEditCopy.Image"), System.Drawing.Image)
+        Me.mnuEditCopy.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.mnuEditCopy.Name = "mnuEditCopy"
+        Me.mnuEditCopy.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.C), System.Windows.Forms.Keys)
+        Me.mnuEditCopy.Size = New System.Drawing.Size(165, 26)
+        Me.mnuEditCopy.Text = "&Copy"
+        '
+        'mnuEditPaste
+        '
+        Me.mnuEditPaste.Image = CType(resources.GetObject("mnuEditPaste.Image"), System.Drawing.Image)
+        Me.mnuEditPaste.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.mnuEditPaste.Name = "mnuEditPaste"
+        Me.mnuEditPaste.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.V), System.Windows.Forms.Keys)
+        Me.mnuEditPaste.Size = New System.Drawing.Size(165, 26)
+        Me.mnuEditPaste.Text = "&Paste"
+        '
+        'mnuEditDelete
+        '
+        Me.mnuEditDelete.Name = "mnuEditDelete"
+        Me.mnuEditDelete.ShortcutKeys = System.Windows.Forms.Keys.Delete
+        Me.mnuEditDelete.Size = New System.Drawing.Size(165, 26)
+        Me.mnuEditDelete.Text = "Delete"
+        '
+        'mnuEditUndo
+        '
+        Me.mnuEditUndo.Name = "mnuEditUndo"
+        Me.mnuEditUndo.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Z), System.Windows.Forms.Keys)
+        Me.mnuEditUndo.Size = New System.Drawing.Size(165, 26)
+        Me.mnuEditUndo.Text = "UnDo"
+        '
+        'mnuEditRedo
+        '
+        Me.mnuEditRedo.Name = "mnuEditRedo"
+        Me.mnuEditRedo.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Y), System.Windows.Forms.Keys)
+        Me.mnuEditRedo.Size = New System.Drawing.Size(165, 26)
+        Me.mnuEditRedo.Text = "ReDo"
+        '
+        'mnuEditBar_1
+        '
+        Me.mnuEditBar_1.Name = "mnuEditBar_1"
+        Me.mnuEditBar_1.Size = New System.Drawing.Size(162, 6)
+        '
+        'mnuEditInsertRows
+        '
+        Me.mnuEditInsertRows.Name = "mnuEditInsertRows"
+        Me.mnuEditInsertRows.Size = New System.Drawing.Size(165, 26)
+        Me.mnuEditInsertRows.Text = "Insert Row(s)"
+        '
+        'mnuEditDeleteRows
+        '
+        Me.mnuEditDeleteRows.Name = "mnuEditDeleteRows"
+        Me.mnuEditDeleteRows.Size = New System.Drawing.Size(165, 26)
+        Me.mnuEditDeleteRows.Text = "Delete Row(s)"
+        '
+        'mnuView
+        '
+        Me.mnuView.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuViewToolbar, Me.mnuViewStatusbar})
+        Me.mnuView.Name = "mnuView"
+        Me.mnuView.Size = New System.Drawing.Size(47, 21)
+        Me.mnuView.Text = "&View"
+        '
+        'mnuViewToolbar
+        '
+        Me.mnuViewToolbar.Checked = True
+        Me.mnuViewToolbar.CheckOnClick = True
+        Me.mnuViewToolbar.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.mnuViewToolbar.Name = "mnuViewToolbar"
+        Me.mnuViewToolbar.Size = New System.Drawing.Size(199, 22)
+        Me.mnuViewToolbar.Text = "ToolStripMenuItem1"
+        '
+        'mnuViewStatusbar
+        '
+        Me.mnuViewStatusbar.Checked = True
+        Me.mnuViewStatusbar.CheckOnClick = True
+        Me.mnuViewStatusbar.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.mnuViewStatusbar.Name = "mnuViewStatusbar"
+        Me.mnuViewStatusbar.Size = New System.Drawing.Size(199, 22)
+        Me.mnuViewStatusbar.Text = "ToolStripMenuItem1"
+        '
+        'mnuHelp
+        '
+        Me.mnuHelp.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuHelpContents, Me.mnuHelpSearch, Me.mnuHelpBar, Me.mnuHelpAbout})
+        Me.mnuHelp.Name = "mnuHelp"
+        Me.mnuHelp.Size = New System.Drawing.Size(46, 21)
+        Me.mnuHelp.Text = "&Help"
+        '
+        'mnuHelpContents
+        '
+        Me.mnuHelpContents.Name = "mnuHelpContents"
+        Me.mnuHelpContents.Size = New System.Drawing.Size(184, 22)
+        Me.mnuHelpContents.Text = "&Contents && Index"
+        '
+        'mnuHelpSearch
+        '
+        Me.mnuHelpSearch.Name = "mnuHelpSearch"
+        Me.mnuHelpSearch.Size = New System.Drawing.Size(184, 22)
+        Me.mnuHelpSearch.Text = "&Search"
+        '
+        'mnuHelpBar
+        '
+        Me.mnuHelpBar.Name = "mnuHelpBar"
+        Me.mnuHelpBar.Size = New System.Drawing.Size(181, 6)
+        '
+        'mnuHelpAbout
+        '
+        Me.mnuHelpAbout.Name = "mnuHelpAbout"
+        Me.mnuHelpAbout.Size = New System.Drawing.Size(184, 22)
+        Me.mnuHelpAbout.Text = "&About EZ-Quant"
+        '
+        'ToolStrip1
+        '
+        Me.ToolStrip1.Font = New System.Drawing.Font("Tahoma", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel)
+        Me.ToolStrip1.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
+        Me.ToolStrip1.ImageScalingSize = New System.Drawing.Size(20, 20)
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewToolStripButton, Me.OpenToolStripButton, Me.SaveToolStripButton, Me.ToolStripSeparator1, Me.PrintViewToolStripButton, Me.PrintToolStripButton, Me.ExcelToolStripButton, Me.toolStripSeparator6, Me.CutToolStripButton, Me.CopyToolStripButton, Me.PasteToolStripButton})
+        Me.ToolStrip1.Location = New System.Drawing.Point(0, 25)
+        Me.ToolStrip1.Name = "ToolStrip1"
+        Me.ToolStrip1.Padding = New System.Windows.Forms.Padding(0, 0, 2, 0)
+        Me.ToolStrip1.RenderMode = System.Windows.Forms.ToolStripRenderMode.System
+        Me.ToolStrip1.Size = New System.Drawing.Size(746, 27)
+        Me.ToolStrip1.TabIndex = 9
+        Me.ToolStrip1.Text = "ToolStrip1"
+        '
+        'NewToolStripButton
+        '
+        Me.NewToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.NewToolStripButton.Image = CType(resources.GetObject("NewToolStripButton.Image"), System.Drawing.Image)
+        Me.NewToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.NewToolStripButton.Name = "NewToolStripButton"
+        Me.NewToolStripButton.Size = New System.Drawing.Size(24, 24)
+        Me.NewToolStripButton.Text = "&New"
+        Me.NewToolStripButton.ToolTipText = "Begin new regression application"
+        '
+        'OpenToolStripButton
+        '
+        Me.OpenToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.OpenToolStripButton.Image = CType(resources.GetObject("OpenToolStripButton.Image"), System.Drawing.Image)
+        Me.OpenToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.OpenToolStripButton.Name = "OpenToolStripButton"
+        Me.OpenToolStripButton.Size = New System.Drawing.Size(24, 24)
+        Me.OpenToolStripButton.Text = "&Open"
+        Me.OpenToolStripButton.ToolTipText = "Open existing regression data file"
+        '
+        'SaveToolStripButton
+        '
+        Me.SaveToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.SaveToolStripButton.Image = CType(resources.GetObject("SaveToolStripButton.Image"), System.Drawing.Image)
+        Me.SaveToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.SaveToolStripButton.Name = "SaveToolStripButton"
+        Me.SaveToolStripButton.Size = New System.Drawing.Size(24, 24)
+        Me.SaveToolStripButton.Text = "&Save"
+        '
+        'ToolStripSeparator1
+        '
+        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
+        Me.ToolStripSeparator1.Size = New System.Drawing.Size(6, 27)
+        '
+        'PrintViewToolStripButton
+        '
+        Me.PrintViewToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.PrintViewToolStripButton.Image = CType(resources.GetObject("PrintViewToolStripButton.Image"), System.Drawing.Image)
+        Me.PrintViewToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.PrintViewToolStripButton.Name = "PrintViewToolStripButton"
+        Me.PrintViewToolStripButton.Size = New System.Drawing.Size(24, 24)
+        Me.PrintViewToolStripButton.Text = "ToolStripButton1"
+        Me.PrintViewToolStripButton.ToolTipText = "Print preview"
+        '
+        'PrintToolStripButton
+        '
+        Me.PrintToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.PrintToolStripButton.Image = CType(resources.GetObject("PrintToolStripButton.Image"), System.Drawing.Image)
+        Me.PrintToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.PrintToolStripButton.Name = "PrintToolStripButton"
+        Me.PrintToolStripButton.Size = New System.Drawing.Size(24, 24)
+        Me.PrintToolStripButton.Text = "&Print"
+        '
+        'ExcelToolStripButton
+        '
+        Me.ExcelToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.ExcelToolStripButton.Image = CType(resources.GetObject("ExcelToolStripButton.Image"), System.Drawing.Image)
+        Me.ExcelToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.ExcelToolStripButton.Name = "ExcelToolStripButton"
+        Me.ExcelToolStripButton.Size = New System.Drawing.Size(24, 24)
+        Me.ExcelToolStripButton.Text = "ToolStripButton2"
+        Me.ExcelToolStripButton.ToolTipText = "Send to Excel"
+        '
+        'toolStripSeparator6
+        '
+        Me.toolStripSeparator6.Name = "toolStripSeparator6"
+        Me.toolStripSeparator6.Size = New System.Drawing.Size(6, 27)
+        '
+        'CutToolStripButton
+        '
+        Me.CutToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.CutToolStripButton.Image = CType(resources.GetObject("CutToolStripButton.Image"), System.Drawing.Image)
+        Me.CutToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.CutToolStripButton.Name = "CutToolStripButton"
+        Me.CutToolStripButton.Size = New System.Drawing.Size(24, 24)
+        Me.CutToolStripButton.Text = "C&ut"
+        '
+        'CopyToolStripButton
+        '
+        Me.CopyToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.CopyToolStripButton.Image = CType(resources.GetObject("CopyToolStripButton.Image"), System.Drawing.Image)
+        Me.CopyToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.CopyToolStripButton.Name = "CopyToolStripButton"
+        Me.CopyToolStripButton.Size = New System.Drawing.Size(24, 24)
+        Me.CopyToolStripButton.Text = "&Copy"
+        '
+        'PasteToolStripButton
+        '
+        Me.PasteToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.PasteToolStripButton.Image = CType(resources.GetObject("PasteToolStripButton.Image"), System.Drawing.Image)
+        Me.PasteToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.PasteToolStripButton.Name = "PasteToolStripButton"
+        Me.PasteToolStripButton.Size = New System.Drawing.Size(24, 24)
+        Me.PasteToolStripButton.Text = "&Paste"
+        '
+        'StatusStrip1
+        '
+        Me.StatusStrip1.Font = New System.Drawing.Font("Tahoma", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel)
+        Me.StatusStrip1.ImageScalingSize = New System.Drawing.Size(20, 20)
+        Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripStatusLabel1, Me.ToolStripStatusLabel3, Me.ToolStripStatusLabel2})
+        Me.StatusStrip1.Location = New System.Drawing.Point(0, 648)
+        Me.StatusStrip1.Name = "StatusStrip1"
+        Me.StatusStrip1.Padding = New System.Windows.Forms.Padding(2, 0, 14, 0)
+        Me.StatusStrip1.Size = New System.Drawing.Size(746, 28)
+        Me.StatusStrip1.TabIndex = 10
+        Me.StatusStrip1.Text = "StatusStrip1"
+        '
+        'ToolStripStatusLabel1
+        '
+        Me.ToolStripStatusLabel1.AutoSize = False
+        Me.ToolStripStatusLabel1.BackColor = System.Drawing.SystemColors.Control
+        Me.ToolStripStatusLabel1.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Center
+        Me.ToolStripStatusLabel1.BorderSides = CType((((System.Windows.Forms.ToolStripStatusLabelBorderSides.Left Or System.Windows.Forms.ToolStripStatusLabelBorderSides.Top) _
+            Or System.Windows.Forms.ToolStripStatusLabelBorderSides.Right) _
+            Or System.Windows.Forms.ToolStripStatusLabelBorderSides.Bottom), System.Windows.Forms.ToolStripStatusLabelBorderSides)
+        Me.ToolStripStatusLabel1.BorderStyle = System.Windows.Forms.Border3DStyle.Sunken
+        Me.ToolStripStatusLabel1.Font = New System.Drawing.Font("Tahoma", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel)
+        Me.ToolStripStatusLabel1.Margin = New System.Windows.Forms.Padding(1, 1, 1, 0)
+        Me.ToolStripStatusLabel1.Name = "ToolStripStatusLabel1"
+        Me.ToolStripStatusLabel1.Padding = New System.Windows.Forms.Padding(3, 0, 3, 0)
+        Me.ToolStripStatusLabel1.RightToLeft = System.Windows.Forms.RightToLeft.Yes
+        Me.ToolStripStatusLabel1.Size = New System.Drawing.Size(704, 27)
+        Me.ToolStripStatusLabel1.Spring = True
+        Me.ToolStripStatusLabel1.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'ToolStripStatusLabel3
+        '
+        Me.ToolStripStatusLabel3.BackColor = System.Drawing.SystemColors.Control
+        Me.ToolStripStatusLabel3.BorderSides = CType((((System.Windows.Forms.ToolStripStatusLabelBorderSides.Left Or System.Windows.Forms.ToolStripStatusLabelBorderSides.Top) _
+            Or System.Windows.Forms.ToolStripStatusLabelBorderSides.Right) _
+            Or System.Windows.Forms.ToolStripStatusLabelBorderSides.Bottom), System.Windows.Forms.ToolStripStatusLabelBorderSides)
+        Me.ToolStripStatusLabel3.BorderStyle = System.Windows.Forms.Border3DStyle.Sunken
+        Me.ToolStripStatusLabel3.Font = New System.Drawing.Font("Tahoma", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel)
+        Me.ToolStripStatusLabel3.Margin = New System.Windows.Forms.Padding(1, 1, 1, 0)
+        Me.ToolStripStatusLabel3.Name = "ToolStripStatusLabel3"
+        Me.ToolStripStatusLabel3.Padding = New System.Windows.Forms.Padding(3, 0, 3, 0)
+        Me.ToolStripStatusLabel3.Size = New System.Drawing.Size(10, 27)
+        '
+        'ToolStripStatusLabel2
+        '
+        Me.ToolStripStatusLabel2.BackColor = System.Drawing.SystemColors.Control
+        Me.ToolStripStatusLabel2.BorderSides = CType((((System.Windows.Forms.ToolStripStatusLabelBorderSides.Left Or System.Windows.Forms.ToolStripStatusLabelBorderSides.Top) _
+            Or System.Windows.Forms.ToolStripStatusLabelBorderSides.Right) _
+            Or System.Windows.Forms.ToolStripStatusLabelBorderSides.Bottom), System.Windows.Forms.ToolStripStatusLabelBorderSides)
+        Me.ToolStripStatusLabel2.BorderStyle = System.Windows.Forms.Border3DStyle.Sunken
+        Me.ToolStripStatusLabel2.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.ToolStripStatusLabel2.Font = New System.Drawing.Font("Tahoma", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel)
+        Me.ToolStripStatusLabel2.Margin = New System.Windows.Forms.Padding(1, 1, 1, 0)
+        Me.ToolStripStatusLabel2.Name = "ToolStripStatusLabel2"
+        Me.ToolStripStatusLabel2.Padding = New System.Windows.Forms.Padding(3, 0, 3, 0)
+        Me.ToolStripStatusLabel2.Size = New System.Drawing.Size(10, 27)
+        '
+        'Timer1
+        '
+        Me.Timer1.Enabled = True
+        Me.Timer1.Interval = 500
+        '
+        'PrinterDialog1
+        '
+        Me.PrinterDialog1.Document = Me.PrintDocument1
+        Me.PrinterDialog1.UseEXDialog = True
+        '
+        'Panel_Main
+        '
+        Me.Panel_Main.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel_Main.Location = New System.Drawing.Point(0, 52)
+        Me.Panel_Main.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.Panel_Main.Name = "Panel_Main"
+        Me.Panel_Main.Size = New System.Drawing.Size(746, 596)
+        Me.Panel_Main.TabIndex = 13
+        Me.Panel_Main.Visible = False
+        '
+        'mnuFileHistory_4
+        '
+        Me.mnuFileHistory_4.Name = "mnuFileHistory_4"
+        Me.mnuFileHistory_4.Size = New System.Drawing.Size(208, 26)
+        '
+        'mnuFileHistory_5
+        '
+        Me.mnuFileHistory_5.Name = "mnuFileHistory_5"
+        Me.mnuFileHistory_5.Size = New System.Drawing.Size(208, 26)
+        '
+        'mnuFileHistory_6
+        '
+        Me.mnuFileHistory_6.Name = "mnuFileHistory_6"
+        Me.mnuFileHistory_6.Size = New System.Drawing.Size(208, 26)
+        '
+        'mnuFileHistory_7
+        '
+        Me.mnuFileHistory_7.Name = "mnuFileHistory_7"
+        Me.mnuFileHistory_7.Size = New System.Drawing.Size(208, 26)
+        '
+        'mnuFileHistory_8
+        '
+        Me.mnuFileHistory_8.Name = "mnuFileHistory_8"
+        Me.mnuFileHistory_8.Size = New System.Drawing.Size(208, 26)
+        '
+        'mnuFileHistory_9
+        '
+        Me.mnuFileHistory_9.Name = "mnuFileHistory_9"
+        Me.mnuFileHistory_9.Size = New System.Drawing.Size(208, 26)
+        '
+        'Main_form
+        '
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
+        Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.ClientSize = New System.Drawing.Size(746, 676)
+        Me.Controls.Add(Me.Panel_Main)
+        Me.Controls.Add(Me.ToolStrip1)
+        Me.Controls.Add(Me.MainMenu1)
+        Me.Controls.Add(Me.StatusStrip1)
+        Me.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
+        Me.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.IsMdiContainer = True
+        Me.Margin = New System.Windows.Forms.Padding(2, 4, 2, 4)
+        Me.Name = "Main_form"
+        Me.SizeGripStyle = System.Windows.Forms.SizeGripStyle.Show
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "EZ-Quant - Regression Module"
+        Me.MainMenu1.ResumeLayout(False)
+        Me.MainMenu1.PerformLayout()
+        Me.ToolStrip1.ResumeLayout(False)
+        Me.ToolStrip1.PerformLayout()
+        Me.StatusStrip1.ResumeLayout(False)
+        Me.StatusStrip1.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents MainMenu1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents mnuFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileNew As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileOpen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileBar1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuFileSave As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileSaveAs As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileBar2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuFilePrint As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFilePrintPreview As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileBar3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuFileExit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEdit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditCut As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditCopy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditPaste As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditInsertRows As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHelp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHelpAbout As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents NewToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents OpenToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents SaveToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PrintToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents toolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CutToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CopyToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PasteToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel3 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents mnuView As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFilePrinterSetup As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFilePrintXL As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileHistory_1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileHistory_2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileHistory_3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileBar4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuFileHistory_0 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditDeleteRows As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewToolbar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewStatusbar As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Timer1 As System.Windows.Forms.Timer
+    Public WithEvents dlgCommonDialogOpen As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents dlgCommonDialogSave As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents PrinterDialog1 As System.Windows.Forms.PrintDialog
+    Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PrintViewToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ExcelToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripStatusLabel2 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents mnuEditDelete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditUndo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditRedo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditBar_1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Panel_Main As System.Windows.Forms.Panel
+    Friend WithEvents mnuHelpContents As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHelpSearch As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHelpBar As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuFileHistory_4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileHistory_5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileHistory_6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileHistory_7 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileHistory_8 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileHistory_9 As System.Windows.Forms.ToolStripMenuItem
+#End Region
+End Class

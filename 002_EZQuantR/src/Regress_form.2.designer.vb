@@ -1,0 +1,55 @@
+Partial Class Regress_form
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TableLayoutPanel_Form As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents pnlCoverTabs As System.Windows.Forms.Panel
+    Friend WithEvents pnlFooter As System.Windows.Forms.Panel
+    Friend WithEvents lblMask As System.Windows.Forms.Label
+    Friend WithEvents pnlProgressbar As System.Windows.Forms.Panel
+    Friend WithEvents ProgressBar As System.Windows.Forms.ProgressBar
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents pnlNavigate As System.Windows.Forms.Panel
+    Friend WithEvents pnlNavButtons As System.Windows.Forms.Panel
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents btnBack As System.Windows.Forms.Button
+    Friend WithEvents btnNext As System.Windows.Forms.Button
+    Friend WithEvents btnHelp As System.Windows.Forms.Button
+    Friend WithEvents ContextMenuSpread As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents Cut_ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Copy_ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Paste_ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Delete_ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Undo_ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Redo_ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DeleteRows_ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InsertRows_ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TabControl As System.Windows.Forms.TabControl
+    Friend WithEvents DataTab As System.Windows.Forms.TabPage
+    Friend WithEvents TableLayoutPanel_Tab0 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents spdData As FarPoint.Win.Spread.FpSpread
+	Friend WithEvents spdData_Sheet1 As FarPoint.Win.Spread.SheetView
+	Friend WithEvents lblTab2 As System.Windows.Forms.Label
+	Friend WithEvents pnlNumVars As System.Windows.Forms.Panel
+	Friend WithEvents lblNumOfIndepVars As System.Windows.Forms.Label
+	Friend WithEvents UpDown_NumberIndepedentVars As System.Windows.Forms.NumericUpDown
+	Friend WithEvents lblEdit_2 As System.Windows.Forms.Label
+	Friend WithEvents lblEdit_1 As System.Windows.Forms.Label
+	Private WithEvents ResultsTab As System.Windows.Forms.TabPage
+	Friend WithEvents TableLayoutPanel_Tab1 As System.Windows.Forms.TableLayoutPanel
+	Friend WithEvents Panel3 As System.Windows.Forms.Panel
+	Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+	Friend WithEvents pnlChechBoxes As System.Windows.Forms.Panel
+	Friend WithEvents chkIndVar_5 As System.Windows.Forms.CheckBox
+	Friend WithEvents chkIndVar_4 As System.Windows.Forms.CheckBox
+	Friend WithEvents chkIndVar_3 As System.Windows.Forms.CheckBox
+	Friend WithEvents chkIndVar_2 As System.Windows.Forms.CheckBox
+	Friend WithEvents chkIndVar_1 As System.Windows.Forms.CheckBox
+	Friend WithEvents chkIndVar_0 As System.Windows.Forms.CheckBox
+	Friend WithEvents lblTab3 As System.Windows.Forms.Label
+	Friend WithEvents pnlButtons As System.Windows.Forms.Panel
+	Friend WithEvents btnProj As System.Windows.Forms.Button
+	Friend WithEvents btnShowPctDiff As System.Windows.Forms.Button
+	Friend WithEvents btnShowGraph As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,55 @@
+Partial Class Sampling_Attributes_form
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents rbtSizerDisc As System.Windows.Forms.RadioButton
+    Friend WithEvents TableLayoutSizer As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents grpFalseReject As System.Windows.Forms.GroupBox
+    Friend WithEvents grpFalseAccept As System.Windows.Forms.GroupBox
+    Friend WithEvents grpSizerUnv As System.Windows.Forms.GroupBox
+    Friend WithEvents txtSizerUnvItems As System.Windows.Forms.TextBox
+    Friend WithEvents label_lSizerUnvItems As System.Windows.Forms.Label
+    Friend WithEvents pnlSizerStep1 As System.Windows.Forms.Panel
+    Friend WithEvents lblSizerSamSize1 As System.Windows.Forms.Label
+    Friend WithEvents lblSizerAcc1 As System.Windows.Forms.Label
+    Friend WithEvents label_SizerAcc1 As System.Windows.Forms.Label
+    Friend WithEvents label_SizerSamSize1 As System.Windows.Forms.Label
+    Friend WithEvents lblStepOne As System.Windows.Forms.Label
+    Friend WithEvents label_FAR As System.Windows.Forms.Label
+    Friend WithEvents label_CER As System.Windows.Forms.Label
+    Friend WithEvents txtFARisk As System.Windows.Forms.TextBox
+    Friend WithEvents label_FARisk As System.Windows.Forms.Label
+    Friend WithEvents txtFAR As System.Windows.Forms.TextBox
+    Friend WithEvents txtGovRisk As System.Windows.Forms.TextBox
+    Friend WithEvents txtCER As System.Windows.Forms.TextBox
+    Friend WithEvents label_GovRisk As System.Windows.Forms.Label
+    Friend WithEvents grpSizerUnvRate As System.Windows.Forms.GroupBox
+    Friend WithEvents grpPrecGoal As System.Windows.Forms.GroupBox
+    Friend WithEvents txtUnvRate As System.Windows.Forms.TextBox
+    Friend WithEvents label_UnvRate As System.Windows.Forms.Label
+    Friend WithEvents txtConfGoal As System.Windows.Forms.TextBox
+    Friend WithEvents txtPrecRangeGoal As System.Windows.Forms.TextBox
+    Friend WithEvents label_ConfGoal As System.Windows.Forms.Label
+    Friend WithEvents label_PrecRangeGoal As System.Windows.Forms.Label
+    Friend WithEvents pnlSizerStep2 As System.Windows.Forms.Panel
+    Friend WithEvents lblSizerSamSize2 As System.Windows.Forms.Label
+    Friend WithEvents lblSizerAcc2 As System.Windows.Forms.Label
+    Friend WithEvents label_SizerAcc2 As System.Windows.Forms.Label
+    Friend WithEvents label_SizerSamSize2 As System.Windows.Forms.Label
+    Friend WithEvents lblSteptwo As System.Windows.Forms.Label
+    Friend WithEvents TableLayoutEval As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents grpEvalType As System.Windows.Forms.GroupBox
+    Friend WithEvents rbtEvalTwoStep As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtEvalOneStep As System.Windows.Forms.RadioButton
+    Friend WithEvents grpEvalResults_1Step As System.Windows.Forms.GroupBox
+    Friend WithEvents txtEvalErrors As System.Windows.Forms.TextBox
+    Friend WithEvents txtEvalSamSize As System.Windows.Forms.TextBox
+    Friend WithEvents label_EvalErrors As System.Windows.Forms.Label
+    Friend WithEvents label_EvalSamSize As System.Windows.Forms.Label
+    Friend WithEvents grpEvalResults_2Step As System.Windows.Forms.GroupBox
+    Friend WithEvents txtEvalSamSize2 As System.Windows.Forms.TextBox
+    Friend WithEvents label_EvalSamSize2 As System.Windows.Forms.Label
+    Friend WithEvents txtEvalErrors1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtEvalSamSize1 As System.Windows.Forms.TextBox
+    Friend WithEvents label_EvalErrors1 As System.Windows.Forms.Label
+    Friend WithEvents label_EvalSamSize1 As System.Windows.Forms.Label
+End Class

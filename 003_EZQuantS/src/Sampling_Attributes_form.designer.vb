@@ -1,0 +1,57 @@
+Partial Class Sampling_Attributes_form
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TableLayoutPanel_Form As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents pnlCoverTabs As System.Windows.Forms.Panel
+    Friend WithEvents TabControl As System.Windows.Forms.TabControl
+    Friend WithEvents AttSize As System.Windows.Forms.TabPage
+    Friend WithEvents AttEval As System.Windows.Forms.TabPage
+    Friend WithEvents Ranum As System.Windows.Forms.TabPage
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents btnGo_RanSets As System.Windows.Forms.Button
+    Friend WithEvents btnRanumSizer As System.Windows.Forms.Button
+    Friend WithEvents txtRanStart As System.Windows.Forms.TextBox
+    Friend WithEvents txtNumber As System.Windows.Forms.TextBox
+    Friend WithEvents lblRanStart As System.Windows.Forms.Label
+    Friend WithEvents lblNumber As System.Windows.Forms.Label
+    Friend WithEvents lblNumPerSet As System.Windows.Forms.Label
+    Friend WithEvents TableLayoutPanel_Ranges As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents txtRng_4_Hi As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_Rng_4 As System.Windows.Forms.Label
+    Friend WithEvents lbl_Lo As System.Windows.Forms.Label
+    Friend WithEvents lbl_Rng_3 As System.Windows.Forms.Label
+    Friend WithEvents lbl_Hi As System.Windows.Forms.Label
+    Friend WithEvents lbl_Rng_2 As System.Windows.Forms.Label
+    Friend WithEvents lbl_Rng_1 As System.Windows.Forms.Label
+    Friend WithEvents txtRng_1_Lo As System.Windows.Forms.TextBox
+    Friend WithEvents txtRng_1_Hi As System.Windows.Forms.TextBox
+    Friend WithEvents txtRng_2_Lo As System.Windows.Forms.TextBox
+    Friend WithEvents txtRng_2_Hi As System.Windows.Forms.TextBox
+    Friend WithEvents txtRng_3_Lo As System.Windows.Forms.TextBox
+    Friend WithEvents txtRng_3_Hi As System.Windows.Forms.TextBox
+    Friend WithEvents txtRng_4_Lo As System.Windows.Forms.TextBox
+    Friend WithEvents chkAllowDups As System.Windows.Forms.CheckBox
+    Friend WithEvents OGenrl As System.Windows.Forms.TabPage
+    Friend WithEvents TableLayoutPanel_TabOGen As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents lbl_spdShow As System.Windows.Forms.Label
+    Friend WithEvents Panel13 As System.Windows.Forms.Panel
+    Friend WithEvents lblNote_OGenrl As System.Windows.Forms.Label
+    Friend WithEvents ToolStrip_Show As System.Windows.Forms.ToolStrip
+    Friend WithEvents Tool_Show_PrtPvw As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Tool_Show_Prt As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Tool_Show_ToXL As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Tool_Show_Close As System.Windows.Forms.ToolStripButton
+    Friend WithEvents spdShow As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents spdShow_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents pnlNavigate As System.Windows.Forms.Panel
+    Friend WithEvents pnlNavButtons As System.Windows.Forms.Panel
+    Friend WithEvents lblRptType As System.Windows.Forms.Label
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents btnBack As System.Windows.Forms.Button
+    Friend WithEvents btnNext As System.Windows.Forms.Button
+    Friend WithEvents btnHelp As System.Windows.Forms.Button
+    Friend WithEvents grpSizerType As System.Windows.Forms.GroupBox
+    Friend WithEvents rbtSizerEst As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtSizerTwoStep As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtSizerOneStep As System.Windows.Forms.RadioButton
+End Class
