@@ -2004,7 +2004,7 @@ Module Computations
                     .Label1.Text = CType(.Label1.Tag, String) 'restore pre-computation label value
                 Else
                     If Not .pnlProgressbar.Visible Then
-                        .Visible = True 'turn form on prior to showing the progressbar
+                        .pnlProgressbar.Visible = True
                         .ProgressBar.Value = .ProgressBar.Minimum
                         .Label1.Text = "Computing ..."
                     End If

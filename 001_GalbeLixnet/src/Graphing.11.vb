@@ -41,7 +41,7 @@ Partial Module Graphing
                     ' The new workbook is taken to be the last one in the Workbooks collection.
                     WbTo = .Workbooks(.Workbooks.Count)
                     .Windows(WbTo.Name).WindowState = XlWindowState.xlMinimized
-                    BringWindowToTop(EZQforms.Main.Handle)
+                    EZQforms.Main.BringToFront()
                     .Windows(GrfHost.WkBk.Name).Visible = False
                 End With
             Else

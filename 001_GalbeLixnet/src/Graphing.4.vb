@@ -7,7 +7,6 @@ Imports FarPoint.CalcEngine
 Imports FarPoint.Win
 
 Partial Friend Module Graphing
-   Private Property oXL As Excel.Application
 
 
 #Region "The Worksheet Cells"

@@ -161,14 +161,10 @@ Partial Module Graphing
         If Not bXferChartToImage Then Return False
         Try
 
-            ' The clipboard is cleared first so that ContainsImage sees only this copy. If no
-            ' image arrives, the picture stays as it was and True is still returned.
-            My.Computer.Clipboard.Clear()
-            CType(Osht.ChartObjects(1), Excel.ChartObject).Chart.ChartArea.Copy()
-            If My.Computer.Clipboard.ContainsImage Then
-                PicBox_Graph.Image = My.Computer.Clipboard.GetImage()
-                My.Computer.Clipboard.Clear()
-            End If
+            ' The chart's picture goes through a file, which is read into memory so it stays free.
+            Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "EZQ_ImpCrvGraph.png")
+            CType(Osht.ChartObjects(1), Excel.ChartObject).Chart.Export(sFile)
+            PicBox_Graph.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(sFile)))
             Return True
         Catch ex As Exception
             Display_Error(ex.Message, Err.Number, "XferChartToImage")

@@ -7,7 +7,7 @@ Partial Module Graphing
     Friend bGraphCtrlsOn As Boolean
 
     Private nIncPref As Integer
-    Friend PicBox_Graph As PictureBox = EZQforms.ImpCrvForm.Image1
+    Friend PicBox_Graph As PictureBox
     Friend oCht As Microsoft.Office.Interop.Excel.Chart
 
     Friend bShowCrv As Boolean = False

@@ -53,7 +53,7 @@ Partial Public Class ImpCrv_form
                 optCumAvgTheory.Visible = False
                 optUnitTheory.Visible = False
 
-                If Not (sEZQFile(0) Is String.Empty) Then
+                If Not String.IsNullOrEmpty(sEZQFile(0)) Then
                     'for Theory or eqn fit, we can share functions bRead_EZQ_ProcEqIncrxFile
                     If bRead_EZQImprovementCurveFile(sEZQFile(0), spdData_Sheet1) Then
                         'show decimal information on main screen
@@ -506,7 +506,6 @@ Partial Public Class ImpCrv_form
                         Else
                             lbl_spdShow.Text = "Actual vs. Calculated Dependent Variables, " & ModelDesc()
                         End If
-                        lbl_spdShow.Text = "Actual vs. Calculated Dependent Variables, " & ModelDesc()
                         TableLayoutPanel_TabOGen.RowStyles(0).SizeType = SizeType.AutoSize
                         lblRptType.Text = "PCT DIFF"
                         lblNote_OGenrl.Text = "Double-click on a column to sort by that column's values"
@@ -533,10 +532,10 @@ Partial Public Class ImpCrv_form
                     btnSaveForGraph.Visible = True
                     btnViewSaves.Visible = True
 
-                    ' Graphing and viewing saved projections are enabled only when the second
-                    ' dimension of dGrafProjSav has an upper bound above 0.
-                    btnGraph_Proj.Enabled = UBound(dGrafProjSav, 2) > 0
-                    btnViewSaves.Enabled = UBound(dGrafProjSav, 2) > 0
+                    ' Graphing and viewing saved projections are enabled only when dGrafProjSav
+                    ' holds at least one saved column.
+                    btnGraph_Proj.Enabled = UBound(dGrafProjSav, 2) >= 0
+                    btnViewSaves.Enabled = UBound(dGrafProjSav, 2) >= 0
 
                     If bKtrProj Then
                         chkKtrProj.CheckState = CheckState.Checked

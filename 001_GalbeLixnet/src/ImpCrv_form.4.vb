@@ -108,6 +108,7 @@ Partial Public Class ImpCrv_form
 
                 SetSpecsPage_BrkPnt_DesignChange()
                 SetTabOrder()
+                ImprovementModel_ID()
 
                 btnBack_Click(sender, New System.EventArgs())
             End If

@@ -172,7 +172,7 @@ Module Print
       ' Exit Sub inside the Try still runs the Finally block, so the progress panel is hidden
       ' again.
       If Not GetTargetWorksheet(ws, wb, sWBPrintToXL, "(new worksheet)") Then Exit Sub
-      sWBPrintToXL = ws.Name 'define what this name is so it's more readeable in output
+      sWSPrintToXL = ws.Name 'define what this name is so it's more readeable in output
       Dim xlApp As Microsoft.Office.Interop.Excel.Application = MyExcel
       ' Screen updating stays off during the cell-by-cell writes and is turned back on once they
       ' are done.

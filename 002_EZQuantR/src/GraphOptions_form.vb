@@ -17,8 +17,7 @@ Public Class GraphOptions_form
     Public Sub New()
         InitializeComponent()
         bGraphCtrlsOn = False
-        ' Reading Me.Handle creates the window before Load runs.
-        SetParent(Me.Handle, EZQforms.Main.Handle)
+        Me.Owner = EZQforms.Main
         SetGraphOptionsOnForm(Me)
     End Sub
 

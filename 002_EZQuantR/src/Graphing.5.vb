@@ -296,7 +296,7 @@ Partial Module Graphing
                     ' in the collection.
                     WB0 = CType(.Workbooks.Item(.Workbooks.Count), Excel.Workbook)
                     .Windows.Item(WB0.Name).WindowState = Excel.XlWindowState.xlMinimized
-                    BringWindowToTop(EZQforms.Main.Handle())
+                    EZQforms.Main.BringToFront()
                     .Windows.Item(GrfHost.WkBk.Name).Visible = False
                 End With
             Else   'Don't create new workbook; copy to existing workbook.

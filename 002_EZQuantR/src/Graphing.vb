@@ -7,10 +7,9 @@ Imports VB = Microsoft.VisualBasic
 Partial Module Graphing
 #Region "GLOBAL VARIABLES"
     ''' <summary>
-    ''' This is assigned once, when the module is first used. A later replacement of Image1 is not
-    ''' picked up here.
+    ''' The current Regress_form's Image1; each new Regress_form sets it.
     ''' </summary>
-    Friend PicBox_Graph As PictureBox = EZQforms.RegressForm.Image1    '4.0.6.05
+    Friend PicBox_Graph As PictureBox    '4.0.6.05
     Friend bGraphCtrlsOn As Boolean
     Private WithEvents GrfXL As Excel.Application
     Friend DatHst As Series, CrvPrj As Series, KtrPrj As Series, CrvSrs As Series, DatRng As Series

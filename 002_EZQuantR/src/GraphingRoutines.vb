@@ -4,7 +4,6 @@ Imports Microsoft.Office.Interop
 
 Partial Module Graphing
 
-    Private Property GrfXL As Excel.Application
 
     Public Sub GenerateDataRangeSeries()
         Dim dWidth As Double
@@ -144,14 +143,10 @@ Partial Module Graphing
         End If
 
         Try
-            ' Clearing first makes ContainsImage reflect only this copy. True is still returned
-            ' when no image arrived, leaving the old picture in place.
-            My.Computer.Clipboard.Clear()
-            CType(GrfHost.WkSht.ChartObjects(1), Excel.ChartObject).Chart.ChartArea.Copy()
-            If My.Computer.Clipboard.ContainsImage() Then
-                PicBox_Graph.Image = CType(My.Computer.Clipboard.GetImage(), Image)
-                My.Computer.Clipboard.Clear()
-            End If
+            ' The chart's picture is exported to a file and loaded from there.
+            Dim sPicFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "EZQ_Graph.png")
+            CType(GrfHost.WkSht.ChartObjects(1), Excel.ChartObject).Chart.Export(sPicFile, "PNG")
+            Using img As Image = Image.FromFile(sPicFile) : PicBox_Graph.Image = New Bitmap(img) : End Using
             Return True
         Catch ex As Exception
             Display_Error(ex.Message, Err.Number, "XferChartToImage")

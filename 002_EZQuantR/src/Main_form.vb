@@ -232,6 +232,18 @@ Friend Class Main_form
         End Try
 
     End Sub
+    Private Sub mnuFileHistory_4_9_Click(sender As Object, e As EventArgs) Handles mnuFileHistory_4.Click, mnuFileHistory_5.Click, mnuFileHistory_6.Click, mnuFileHistory_7.Click, mnuFileHistory_8.Click, mnuFileHistory_9.Click
+
+        Try
+
+            mnuFileHistory_Click_Handler(sender, CType(sender, ToolStripMenuItem).Text)
+
+
+        Catch
+
+        End Try
+
+    End Sub
     Private Sub mnuFileHistory_Click_Handler(ByVal Obj As Object, ByVal FileName As String)
 
         Dim sString = FileName
@@ -240,7 +252,7 @@ Friend Class Main_form
         ' gives 12 - (12 - 4) = 4, which keeps the last 8 characters. Math.Max stops a negative
         ' start. With fewer than 4 non-space characters the start passes the length and Substring
         ' throws, and the calling handler's empty Catch swallows it.
-        sEZQFile(0) = sString.Substring(Math.Max(sString.Length - (sString.Trim.Length - 4), 0))
+        sEZQFile(0) = sString.Substring(Math.Max(sString.Length - (sString.Trim.Length - 4), 0)).Trim
         sString = Nothing
         AddFileToHistory()
         ShowHistoryList()

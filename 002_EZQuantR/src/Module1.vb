@@ -1904,7 +1904,7 @@ Module Module1
                         Else
                             iParm += 1
                             .Cells(iRow, 0).Text = sCoeffLabel(iParm).Trim
-                            .Cells(iRow, 1).Text = sVarLabel(iParm)
+                            .Cells(iRow, 1).Text = sVarLabel(iV)
                             If Not Vbl(iVarPtr).sDesc = "" Then .Cells(iRow, 1).Text &= " is " & Vbl(iVarPtr).sDesc
                             .Cells(iRow, 3).CellType = TypeNumEdit(Vbl(iVarPtr).iRgtDP + 4)
                             .Cells(iRow, 3).Text = sProjInput(iVarPtr)
@@ -1996,7 +1996,7 @@ Module Module1
                     .Cells(iRow + 3, 1).Text = "    T value (at " + RegStats.DFRes.ToString + " deg fdm)"
                     .Cells(iRow + 3, 3).CellType = x11
 
-                    .SetFormula(iRow + 3, 3, "Limits(""TValue""," + RegStats.DFRes.ToString + "," + .Cells(iRow + 2, 3).ToString + ")")
+                    .SetFormula(iRow + 3, 3, "Limits(""TValue""," + RegStats.DFRes.ToString + ",R[-1]C)")
 
                     If giCrvNdx = 0 Then
                         .Cells(iRow + 4, 1).Text = "    Std error of projection"

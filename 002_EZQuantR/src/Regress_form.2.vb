@@ -30,6 +30,7 @@ Partial Public Class Regress_form
     Friend Sub New()
         Try
             InitializeComponent()            '--> This line holds the key to all form elements
+            PicBox_Graph = Image1
             'hide the tab headers.
             'Tab control shifted by a couple of pixels
             Me.Height = Me.Height - (TabControl.ItemSize.Height - 1)
@@ -50,7 +51,7 @@ Partial Public Class Regress_form
             Me.Enabled = True
             ' No file name means new data entry: one independent variable, a free choice of count,
             ' and two starting rows.
-            If sEZQFile(0) Is String.Empty Then
+            If String.IsNullOrEmpty(sEZQFile(0)) Then
                 UpDown_NumberIndepedentVars.Value = 1
                 UpDown_NumberIndepedentVars.Enabled = True
                 spdData_Sheet1.RowCount = 2

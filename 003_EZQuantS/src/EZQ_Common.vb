@@ -1039,12 +1039,12 @@ Module EZQ_Common
                 If IsNothing(MyExcel) Then
                     MyExcel = CType(Marshal.GetActiveObject("Excel.Application"), Microsoft.Office.Interop.Excel.Application)
                     If IsNothing(MyExcel) Then
-                        MyExcel = CType(Activator.CreateInstance(Marshal.GetTypeFromCLSID(New System.Guid("00024500-0000-0000-C000-000000000046"))), Microsoft.Office.Interop.Excel.Application)
+                        MyExcel = CType(CreateObject("Excel.Application"), Microsoft.Office.Interop.Excel.Application)
                         NewInstance = True
                     End If
                 End If
             Else 'Excel is not running
-                MyExcel = CType(Activator.CreateInstance(Marshal.GetTypeFromCLSID(New System.Guid("00024500-0000-0000-C000-000000000046"))), Microsoft.Office.Interop.Excel.Application)
+                MyExcel = CType(CreateObject("Excel.Application"), Microsoft.Office.Interop.Excel.Application)
                 NewInstance = True
             End If
 
@@ -2562,7 +2562,7 @@ Module EZQ_Common
                 End If
                 .SheetsInNewWorkbook = n
                 ' Puts the main form back above Excel after the workbook is created.
-                BringWindowToTop(EZQforms.Main.Handle)
+                EZQforms.Main.BringToFront()
             End With
             Return (True)
         Catch ex As Exception

@@ -844,19 +844,17 @@ Module Module1
         StartByte(0) = 0
 
         Using bf As New FileStream(ImportFile.Path, FileMode.Open)
-            ' Asc takes only the first character of NewLine, the carriage return on Windows, so
-            ' only CR bytes are counted.
-            Dim b As Byte = CByte(Asc(Environment.NewLine))
+            ' Line feeds are counted, which ends both CR LF and LF lines.
+            Dim b As Byte = 10
             Dim ByteCount As Long = 0
             bf.Seek(0, SeekOrigin.Begin)
 
             For i As Long = 0 To bf.Length - 1
                 If bf.ReadByte() = b Then
                     ByteCount += 1
-                    ' Position is already past the CR, and adding 1 also skips the LF, which
-                    ' assumes CRLF line ends. Example: in "AB" CR LF "CD" the CR is at 2, Position
-                    ' is 3, and "CD" starts at 4.
-                    StartByte(ByteCount) = bf.Position + 1
+                    ' Position is already past the LF. Example: in "AB" CR LF "CD" the LF is at 3,
+                    ' Position is 4, and "CD" starts at 4.
+                    StartByte(ByteCount) = bf.Position
                 End If
             Next
         End Using
@@ -935,7 +933,7 @@ Module Module1
             Next i
             Return StringToInt(StartAsStr)
         Catch
-            Return CInt(String.Empty)
+            Return 0
         End Try
     End Function
 
@@ -1362,6 +1360,32 @@ Module Module1
             Return Not IsNothing(MyWord)
         End Try
     End Function
+    ''' <summary>
+    ''' As ExcelCleanUp for Word: closes each document in WordFilesAdded that Word reports as saved
+    ''' and quits Word when no document remains open. MyWord is always dropped, and any failure is
+    ''' ignored.
+    ''' </summary>
+    Friend Sub WordCleanUp()
+        Try
+            If WordFilesAdded Is Nothing Then Exit Sub
+            If IsNothing(MyWord) Then
+                If Not bWordRunning() Then Exit Sub
+                MyWord = CType(Marshal.GetActiveObject("Word.Application"), Word.Application)
+            End If
+            For ix As Integer = 0 To WordFilesAdded.Length - 1
+                For Each Doc As Word.Document In MyWord.Documents
+                    If Doc.Name = WordFilesAdded(ix).sFile AndAlso Doc.Saved Then
+                        Doc.Close()
+                        Exit For
+                    End If
+                Next
+            Next
+            If MyWord.Documents.Count = 0 Then MyWord.Quit()
+        Catch
+        Finally
+            MyWord = Nothing
+        End Try
+    End Sub
 #End Region
     Friend Sub ClearSplan(Optional ClearFileName As Boolean = False)
         ' Assigning Nothing resets every field of the structure to its default.

@@ -83,6 +83,7 @@ Public Class MultipleFiles_form
     End Sub
 
     Private Sub cmbPlan_TextChanged(sender As Object, e As EventArgs) Handles cmbPlan.TextChanged
-        cmbPlan.Text = String.Empty
+        ' Only a listed file can be the plan source; typed text is cleared.
+        If cmbPlan.Items.IndexOf(cmbPlan.Text) < 0 Then cmbPlan.Text = String.Empty
     End Sub
 End Class

@@ -293,6 +293,7 @@ Partial Public Class SampleEvaluator_Amounts_form
           ValidateOK = ChkStrataData(spdStrataDefinitions_Sheet1)
           If ValidateOK Then
             ValidateOK = ReadStrataDefsFromSpread(spdStrataDefinitions_Sheet1)
+            If ValidateOK And Samp_Inf.IsNewApp Then SetDetailRowsFromStrata()
           End If
 
         Case 1

@@ -14,9 +14,9 @@ Partial Public Class SampleEvaluator_Amounts_form
             Dim I As Integer
             With FPSheet
                 ' Rows 1 through numStrata hold the strata; row 0 is header data. numStrata is the
-                ' last non-empty row index minus one, so a last data row at index 4 gives strata
-                ' in rows 1-3.
-                numStrata = .GetLastNonEmptyRow(FarPoint.Win.Spread.NonEmptyItemFlag.Data) - 1
+                ' number of sampling strata, which a file's total row or a new evaluation's strata
+                ' count sets.
+                numStrata = CInt(UpDown_NumberOfStrata.Value)
                 If .Cells(0, .ColumnCount - 3).Text <> String.Empty Then Strata(0).ReviewItems = .Cells(0, .ColumnCount - 3).Value
                 If .Cells(0, .ColumnCount - 2).Text <> String.Empty Then Strata(0).Items = .Cells(0, .ColumnCount - 2).Value
                 ' The slot after the last stratum holds totals. It starts from the header row's
@@ -44,9 +44,9 @@ Partial Public Class SampleEvaluator_Amounts_form
                     Else
                         Strata(I).FileIndex = 0
                     End If
-                    If .Columns(2).Visible Then
+                    If .Cells(I, 1).Text <> String.Empty Then
                         ' The row counts as dollar-unit when its text contains "dlr/u" in any
-                        ' case.
+                        ' case; a new evaluation leaves the method blank and takes the sample type.
                         Strata(I).bDus = .Cells(I, 1).Text.ToLower.IndexOf("dlr/u") >= 0
                     Else
                         Strata(I).bDus = Samp_Inf.bDUSsngl
@@ -354,7 +354,7 @@ Partial Public Class SampleEvaluator_Amounts_form
                 Exit Sub
             End If
 
-            If TabControl.SelectedIndex = 2 Then
+            If TabControl.SelectedIndex = 0 Then
                 'on Sample Definition page.
                 'save it in case changed
                 'only do check if this is first save

@@ -365,6 +365,7 @@ Partial Public Class SampleEvaluator_Amounts_form
                 lbl_spdShow.Text = "Summary of " & sAppDesc() & " Results"
                 TableLayoutPanel_TabOGen.RowStyles(0).SizeType = SizeType.AutoSize
                 lblRptType.Text = "SHOWSUM"
+                pnlConfLim.Visible = False
                 Me.Text = SampType & "Sample summary"
                 TabControl.SelectTab(3)
                 SetNavButtons(btnBack, True, btnNext, False, Nothing, False)

@@ -46,12 +46,6 @@ Partial Public Class Sampling_Attributes_form
         Dim AccNum1 As Integer
         Dim AccNum2 As Integer
     End Structure
-
-    Friend Structure ReturnTab_struct
-        Dim Indx As Integer
-        Dim Title As String
-        Dim DefaultWSname As String
-    End Structure
 #End Region
 
     Private Sub txtRanStart_TextChanged(sender As Object, e As EventArgs) Handles txtRanStart.TextChanged

@@ -1,0 +1,154 @@
+Imports System.IO
+Imports EZQuantS
+Imports Xunit
+
+''' <summary>
+''' Amounts evaluation (SampleEvaluator_Amounts_form) from .ezq files and typed data: summary,
+''' projection with limits and contributions against hand-worked figures.
+''' </summary>
+Public Class EvaluatorTests
+
+    ' High dollar item {500, 20}; one physical unit stratum of 100 items, 10,000, reviewed
+    ' {100, 10}, {200, 0}, {50, 5}, {150, -5}. By hand: mean error 2.5, difference projection 250,
+    ' ratio 10/500 = 0.02 and projection 200; df 3; SE(diff) = 100 * Sqrt(125/3 * 0.24) = 316.228,
+    ' SE(ratio) = 100 * Sqrt(160/3 * 0.24) = 357.771; t(3, 95%) = 3.182.
+    Private Shared ReadOnly PusHiDlr As Double(,) = {{500, 20}}
+    Private Shared ReadOnly PusItems As Double(,) = {{100, 10}, {200, 0}, {50, 5}, {150, -5}}
+    ' One dollar unit stratum of 100,000 with four items all in error, ratios 0.1, 0.2, 0.3, 0.4.
+    ' By hand: mean ratio 0.25, projection 25,000; SE of the ratios Sqrt(0.05/3/4) = 0.0645497, so
+    ' the limits are (0.25 -/+ 3.182 * 0.0645497) * 100,000 = 4,460.3 and 45,539.7.
+    Private Shared ReadOnly DusItems As Double(,) = {{1000, 100}, {500, 100}, {2000, 600}, {250, 100}}
+
+    Private Shared Function PusFile() As String
+        Return StartTests.WriteEzq("Physical Unit Sampling", PusHiDlr, {New Object() {"P/U", 4, 100, 10000}}, PusItems)
+    End Function
+
+    Private Shared Function DusFile() As String
+        Return StartTests.WriteEzq("Dollar Unit Sampling", New Double(-1, 1) {}, {New Object() {"D/U", 4, 4000, 100000}}, DusItems)
+    End Function
+
+    ''' <summary>Strata tab to detail tab to evaluation, as the user presses Next twice.</summary>
+    Private Shared Function Evaluate() As SampleEvaluator_Amounts_form
+        Dim frm As SampleEvaluator_Amounts_form = EZQforms.Evaluation_Amounts
+        frm.btnNext.PerformClick()
+        frm.btnNext.PerformClick()
+        Assert.Equal(2, frm.TabControl.SelectedIndex)
+        Return frm
+    End Function
+
+    Private Shared Function Projection(frm As SampleEvaluator_Amounts_form, sConf As String) As FarPoint.Win.Spread.SheetView
+        frm.txt_Conf.Text = sConf
+        frm.btnShowProjection.PerformClick()
+        Assert.Equal("var.eval.project", CurrentAction_ID())
+        Return frm.spdShow_Sheet1
+    End Function
+
+    Private Shared Sub AssertRow(sheet As FarPoint.Win.Spread.SheetView, iRow As Integer, ParamArray Expected() As Double)
+        For c As Integer = 0 To Expected.Length - 1
+            Assert.InRange(CDbl(sheet.Cells(iRow, c).Value), Expected(c) - 1, Expected(c) + 1)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub PhysicalUnitFile_SummaryProjectionContributions()
+        StartTests.StartMain()
+        Dim sFile As String = PusFile()
+        EZQforms.Main.mnuFileOpen_Click_Handler(sFile)
+        Dim frm = Evaluate()
+
+        frm.btnShowSampleSummary.PerformClick()
+        Assert.Equal("var.eval.summary", CurrentAction_ID())
+        AssertRow(frm.spdShow_Sheet1, 4, 20, 10, 30)                   ' questioned amounts
+        Assert.Equal(2.5, CDbl(frm.spdShow_Sheet1.Cells(5, 1).Value))  ' mean questioned, stratum 1
+        frm.btnBack.PerformClick()
+
+        Dim sheet = Projection(frm, "95")
+        AssertRow(sheet, 0, 20, 20, 20, 20, 20, 20)
+        AssertRow(sheet, 1, 250, -756.24, 1256.24, 200, -938.43, 1338.43)
+        AssertRow(sheet, 2, 270, -736.24, 1276.24, 220, -918.43, 1358.43)
+
+        ' A confidence outside 0 to 100 is refused with the form's message.
+        frm.txt_Conf.Text = "150"
+        frm.btn_ConfOK.PerformClick()
+        Assert.Contains("The confidence level must be greater than 0 and less than 100.", StartTests.Messages)
+
+        frm.btnBack.PerformClick()
+        frm.btnShowContributions.PerformClick()
+        Assert.Equal("var.eval.contrib", CurrentAction_ID())
+        AssertRow(frm.spdShow_Sheet1, 0, 500, 20, 20, 7.41, 20, 9.09)
+        AssertRow(frm.spdShow_Sheet1, 1, 10000, 10, 250, 92.59, 200, 90.91)
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub DollarUnitFile_ProjectionLimits_AndCombinedWithPhysicalUnitFile()
+        StartTests.StartMain()
+        Dim sDus As String = DusFile(), sPus As String = PusFile()
+        EZQforms.Main.mnuFileOpen_Click_Handler(sDus)
+        Assert.Equal(5, Samp_Inf.AppId)
+        Dim sheet = Projection(Evaluate(), "95")
+        Assert.Equal(3, sheet.ColumnCount)
+        AssertRow(sheet, 1, 25000, 4460.3, 45539.7)
+        EZQforms.Evaluation_Amounts.Close()
+
+        ' File > Combine (mnuFileCombine_Click's calls): both files and the plan taken from the second,
+        ' chosen in the dialog.
+        Dim Driver As New Timer With {.Interval = 100, .Enabled = True}
+        AddHandler Driver.Tick,
+            Sub()
+                If Not FormExists(EZQforms.GetMultipleFiles) OrElse Not EZQforms.GetMultipleFiles.Visible Then Exit Sub
+                Driver.Stop()
+                With EZQforms.GetMultipleFiles
+                    For Each f As String In {sPus, sDus}
+                        .lst_FileNames.Items.Add(f)
+                        .cmbPlan.Items.Add(f)
+                    Next
+                    .cmbPlan.SelectedIndex = 1
+                    .btn_OK.Enabled = True
+                    .btn_OK.PerformClick()
+                End With
+            End Sub
+        SPlan = Nothing
+        MultipleExistingFilesSelectionHandler("Smp", sEZQFile)
+        Driver.Dispose()
+        Assert.Equal(sDus, Samp_Inf.sPlanFile)
+        Assert.True(Samp_Inf.bMultiFile And Samp_Inf.bMixed)
+        sheet = Projection(Evaluate(), "95")
+        ' High dollar 20 + physical unit 250 (-/+ 1,006.24) + dollar unit 25,000 (4,460.3 to 45,539.7).
+        AssertRow(sheet, 3, 25270, 3724.06, 46815.94)
+        EZQforms.Evaluation_Amounts.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TypedData_SavedAndReopened_GivesSameResults()
+        StartTests.StartMain()
+        EZQforms.InitOpen.ListBox1.SelectedIndex = 7            ' physical unit sample evaluation
+        StartTests.Answer = DialogResult.No                      ' no existing file: new evaluation
+        EZQforms.Main.mnuFileNew_Click(Nothing, EventArgs.Empty)
+        Dim frm As SampleEvaluator_Amounts_form = EZQforms.Evaluation_Amounts
+        frm.chkIncludeHiDlrStratum.Checked = False
+        With frm.spdStrataDefinitions_Sheet1
+            .Cells(1, 2).Value = 4 : .Cells(1, 3).Value = 100 : .Cells(1, 4).Value = 10000
+        End With
+        frm.btnNext.PerformClick()
+        With frm.spdReviewItemsDetail_Sheet1
+            Assert.Equal(4, .RowCount)
+            For r As Integer = 0 To 3
+                .Cells(r, 5).Value = PusItems(r, 0) : .Cells(r, 6).Value = PusItems(r, 1)
+            Next
+        End With
+        frm.btnNext.PerformClick()
+        Dim Typed = {Prj(1).QDiff, Prj(1).SE_QDiff, Prj(1).QRatio, Prj(1).SE_QRatio}
+        Assert.Equal(250, Typed(0), 3)
+
+        sEZQFile(0) = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".ezq")
+        frm.Save_EZQ_Sampling_File(False)
+        frm.Close()
+        EZQforms.Main.mnuFileOpen_Click_Handler(sEZQFile(0))
+        Evaluate()
+        Assert.Equal(Typed, {Prj(1).QDiff, Prj(1).SE_QDiff, Prj(1).QRatio, Prj(1).SE_QRatio})
+        Assert.Empty(StartTests.Messages)
+        EZQforms.Evaluation_Amounts.Close()
+    End Sub
+
+End Class
