@@ -106,6 +106,7 @@ Module ImprovementCurve
             ClearImprovementModelStats(0)
             ClearProj_Graph(True, False)
             ProcFlags.ReadAgain = False
+            ProcFlags.OKToSave = True
             Return True
         Catch ex As Exception
             Display_Error(ex.Message, Err.Number, "ReadDataFromSpread")

@@ -45,8 +45,12 @@ Public Class Dialog_form
         Dim ctrlWidth As Long
         Dim ctlHeight As Long
 
+        ' Under Mono an auto-sized form keeps its docked panels at their designed size when
+        ' resized here, and Height counts the caption only after the form is shown, so the height
+        ' is set through ClientSize.
+        AutoSize = False
         formMargins = Me.Width - RichTextBox1.Width + 5
-        ctlHeight = Me.Height - RichTextBox1.Height + 5
+        ctlHeight = Me.ClientSize.Height - RichTextBox1.Height + 5
         msgWidth = Me.CreateGraphics.MeasureString(RichTextBox1.Text, RichTextBox1.Font).Width()
         ctrlWidth = Me.CreateGraphics.MeasureString(Me.Text, Me.Font).Width()
         If ctrlWidth > msgWidth Then msgWidth = ctrlWidth
@@ -59,7 +63,7 @@ Public Class Dialog_form
         If btnGroupWidth > msgWidth Then msgWidth = btnGroupWidth
 
         Me.Width = msgWidth + formMargins
-        Me.Height = ctlHeight + Me.CreateGraphics.MeasureString(RichTextBox1.Text, RichTextBox1.Font).Height()
+        Me.ClientSize = New Size(Me.ClientSize.Width, ctlHeight + Me.CreateGraphics.MeasureString(RichTextBox1.Text, RichTextBox1.Font).Height())
         If msgWidth + formMargins > EZQforms.Main.Width * maxAllowed Then
             msgWidth = (EZQforms.Main.Width - formMargins) * maxAllowed
             Me.Width = msgWidth + formMargins

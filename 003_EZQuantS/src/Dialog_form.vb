@@ -66,6 +66,9 @@ Public Class Dialog_form
         Dim HBorder As Long 'Height taken by border of the form
         Dim TextW As Long  'Width required for text
         '
+        ' The size is set below; under Mono an auto-sized form keeps its docked panels at their
+        ' designed size when resized here, which leaves the buttons outside the form.
+        AutoSize = False
         WBorder = Me.Width - RichTextBox1.Width + 10    'Get width taken by border including extra 10 pixel margin
         HBorder = Me.Height - RichTextBox1.Height + 10 'Get height taken by border plus margin
         '

@@ -574,6 +574,20 @@ Module EZQ_Common
 
     End Sub
 
+    ''' <summary>
+    ''' Pushes the page being left, its title and its default worksheet name; ShowTab pops them.
+    ''' </summary>
+    Friend Sub ToTopOfTabStack(ByVal CurrentTab As Integer, ByRef TabTitle As String, ByVal WSDefaultName As String)
+        ' ReturnTab(0).Indx holds the stack depth and entries start at 1, so the depth is raised
+        ' before the new top is written.
+        ReturnTab(0).Indx += 1
+        With ReturnTab(ReturnTab(0).Indx)
+            .Indx = CurrentTab
+            .Title = TabTitle
+            .DefaultWSname = WSDefaultName
+        End With
+    End Sub
+
     Friend Sub SetNavButtons(Optional ByRef btnBack As Button = Nothing, Optional ByVal On_Back As Boolean = False,
                              Optional ByRef btnNext As Button = Nothing, Optional ByVal On_Next As Boolean = False,
                              Optional ByRef btnCancel As Button = Nothing, Optional ByVal On_Cancel As Boolean = False)
@@ -2357,6 +2371,7 @@ Module EZQ_Common
     Friend Sub SelectTBoxText(ByVal TBox As TextBox)
 
         If Not String.IsNullOrEmpty(TBox.Text) Then
+            TBox.SelectAll()
         End If
 
     End Sub
@@ -2785,7 +2800,7 @@ Module EZQ_Common
             With ContextMenuDataSpread
                 .CanCut = .Sheet.SelectionCount > 0
                 .CanCopy = .Sheet.SelectionCount > 0
-                .CanPaste = .Sheet.SelectionCount > 0 And System.Windows.Forms.Clipboard.GetDataObject().GetFormats().Length > 0
+                .CanPaste = .Sheet.SelectionCount > 0 And If(System.Windows.Forms.Clipboard.GetDataObject()?.GetFormats().Length, 0) > 0
                 .CanDelete = .Sheet.SelectionCount > 0
                 .CanUndo = .UnDoMgr.CanUndo
                 .CanRedo = .UnDoMgr.CanRedo
@@ -2940,7 +2955,7 @@ Module EZQ_Common
 
         If IsNothing(AF) Then
             Return (False)
-        ElseIf My.Computer.Clipboard.GetDataObject.GetFormats.Length > 0 Then
+        ElseIf My.Computer.Clipboard.GetDataObject?.GetFormats.Length > 0 Then
             If TypeOf AF.ActiveControl Is TextBox Then
                 Return (True)
             ElseIf TypeOf AF.ActiveControl Is FarPoint.Win.Spread.FpSpread Then

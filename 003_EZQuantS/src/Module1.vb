@@ -54,6 +54,10 @@ Module Module1
     Friend sNewDocName As String
     Friend bWordWasRunning As Boolean
     Friend bWordHdrFtr As Boolean
+    ''' <summary>
+    ''' The program's title on the splash and About forms (shared with 002).
+    ''' </summary>
+    Friend sMsgTitle As String = "EZ-Quant Statistical Sampling"
 
     ''' <summary>
     ''' Returns an identifier for the screen in use, from Samp_Inf.AppId and the selected tab of the

@@ -41,7 +41,7 @@ Public Class Msg_form_SetRange
             With EZQforms.Selection_Amounts
                 ' Excel is brought to the top first so the Escape keystroke reaches Excel and not
                 ' this dialog. True makes SendKeys wait until it is processed.
-                BringWindowToTop(MyExcel.Hwnd)
+                Control.FromHandle(New IntPtr(MyExcel.Hwnd))?.BringToFront()
                 MyExcel.Application.SendKeys("{ESC}", True)
                 .spdExcelFileFields.Enabled = True '0 - turn spreadsheet back on
             End With
@@ -59,7 +59,7 @@ Public Class Msg_form_SetRange
         Dim Indx As Integer
         Try
             With EZQforms.Selection_Amounts
-                BringWindowToTop(MyExcel.Hwnd)
+                Control.FromHandle(New IntPtr(MyExcel.Hwnd))?.BringToFront()
                 MyExcel.Application.SendKeys("{ESC}", True)
                 .spdExcelFileFields.Enabled = True '0 - turn spreadsheet back on
             End With
@@ -94,7 +94,67 @@ Public Class Msg_form_SetRange
         Me.Close()
     End Sub
 
+    ''' <summary>
+    ''' Follows the selection in Excel: the active sheet reports each selection change and Excel
+    ''' reports each sheet that becomes active. FormClosed detaches both.
+    ''' </summary>
+    Private Sub Msg_form_SetRange_Shown(ByVal sender As Object, ByVal e As System.EventArgs)
+        Try
+            Event_Delegate_RangeChanged = New Excel.DocEvents_SelectionChangeEventHandler(AddressOf XL_RangeChanged)
+            Event_Delegate_AnySheetActivated = New Excel.AppEvents_SheetActivateEventHandler(AddressOf XL_AnySheetActivated)
+            Dim DocEvent_SelectionChange As New Runtime.InteropServices.ComAwareEventInfo(GetType(Microsoft.Office.Interop.Excel.DocEvents_Event), "SelectionChange")
+            DocEvent_SelectionChange.AddEventHandler(MyExcel.ActiveSheet, Event_Delegate_RangeChanged)
+            Dim AppEvents_SheetActivate As New Runtime.InteropServices.ComAwareEventInfo(GetType(Microsoft.Office.Interop.Excel.AppEvents_Event), "SheetActivate")
+            AppEvents_SheetActivate.AddEventHandler(MyExcel, Event_Delegate_AnySheetActivated)
+            Dim Sht As Excel.Worksheet = CType(MyExcel.ActiveSheet, Excel.Worksheet)
+            Me.lblWorkBook_Name.Text = CType(Sht.Parent, Excel.Workbook).Name
+            Me.lblWorkSheet_Name.Text = Sht.Name
+        Catch ex As Exception
+            Display_Error(ex.Message, Err.Number, "Msg_form_SetRange_Shown")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Shows the marked range and keeps its column, first and last row and first cell's text for
+    ''' OK.
+    ''' </summary>
+    Private Sub XL_RangeChanged(ByVal Target As Excel.Range)
+        Try
+            Me.lblWorkBook_Name.Text = CType(Target.Worksheet.Parent, Excel.Workbook).Name
+            Me.lblWorkSheet_Name.Text = Target.Worksheet.Name
+            Me.lblSelection_Range.Text = CStr(Target.Address(False, False))
+            Me.lblNumRows_Rows.Text = Target.Rows.Count.ToString
+            Me.lblhidden_Col.Text = XLColHead_NumberToAlpha(Target.Column)
+            Me.lblhidden_Row1.Text = Target.Row.ToString
+            Me.lblhidden_Row2.Text = (Target.Row + Target.Rows.Count - 1).ToString
+            Me.lblhidden_ColTitle.Text = CStr(CType(Target.Cells(1, 1), Excel.Range).Text)
+        Catch ex As Exception
+            Display_Error(ex.Message, Err.Number, "Msg_form_SetRange.XL_RangeChanged")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Moves the selection handler to the sheet that became active.
+    ''' </summary>
+    Private Sub XL_AnySheetActivated(ByVal Sh As Object)
+        Try
+            Dim DocEvent_SelectionChange As New Runtime.InteropServices.ComAwareEventInfo(GetType(Microsoft.Office.Interop.Excel.DocEvents_Event), "SelectionChange")
+            For Each WB As Excel.Workbook In MyExcel.Workbooks
+                For Each Sht As Excel.Worksheet In WB.Worksheets
+                    DocEvent_SelectionChange.RemoveEventHandler(Sht, Event_Delegate_RangeChanged)
+                Next
+            Next
+            DocEvent_SelectionChange.AddEventHandler(Sh, Event_Delegate_RangeChanged)
+            Me.lblWorkBook_Name.Text = CType(CType(Sh, Excel.Worksheet).Parent, Excel.Workbook).Name
+            Me.lblWorkSheet_Name.Text = CType(Sh, Excel.Worksheet).Name
+        Catch ex As Exception
+            Display_Error(ex.Message, Err.Number, "Msg_form_SetRange.XL_AnySheetActivated")
+        End Try
+    End Sub
+
     Private Sub Msg_form_SetRange_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        EZQforms.XL_RangeMsg = Nothing
+        If EZQforms.Selection_Amounts IsNot Nothing Then EZQforms.Selection_Amounts.spdExcelFileFields.Enabled = True
         'Event_Delegate_RangeChanged.
         Dim DocumentEvents_Class As Type = GetType(Microsoft.Office.Interop.Excel.DocEvents_Event)
         Dim DocEvent_SelectionChange As Runtime.InteropServices.ComAwareEventInfo = New System.Runtime.InteropServices.ComAwareEventInfo(DocumentEvents_Class, "SelectionChange")

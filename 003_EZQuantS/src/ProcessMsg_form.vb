@@ -6,7 +6,9 @@ Public Class ProcessMsg_form
     Friend Cancelled As Boolean = False
     Private PredForm_Name As String = String.Empty
 
-    Private Sub Msg_form_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    ' Disposed as well: under Mono the window set up again in Load is lost, and Close then
+    ' disposes the form without FormClosed.
+    Private Sub Msg_form_FormClosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.FormClosed, MyBase.Disposed
         Try
 
             Dim F As Form
@@ -31,6 +33,8 @@ Public Class ProcessMsg_form
     End Sub
 
     Private Sub Msg_form_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+        ' Under Mono, setting MdiParent below recreates the window and raises Load again.
+        If Me.MdiParent IsNot Nothing Then Exit Sub
         Dim F As Form = Nothing
         Dim bSetBack_PredForm As Boolean = False
         Try

@@ -331,17 +331,6 @@ Partial Public Class SampleEvaluator_Amounts_form
     End Try
   End Sub
 
-  Friend Sub ToTopOfTabStack(ByVal CurrentTab As Integer, ByRef TabTitle As String, ByVal WSDefaultName As String)
-    ' ReturnTab(0).Indx holds the stack depth and entries start at 1, so the depth is raised
-    ' before the new top is written.
-    ReturnTab(0).Indx += 1
-    With ReturnTab(ReturnTab(0).Indx)
-      .Indx = CurrentTab
-      .Title = TabTitle
-      .DefaultWSname = WSDefaultName
-    End With
-  End Sub
-
   Private Sub btnBack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBack.Click
     'revert to prior tab
     Try

@@ -241,7 +241,7 @@ Private Sub AutoHi(ReviewItems As Integer)
                 txtSmpParms_Hi_ThreshAmt.Text = FormatNumText(Math.Abs(InRecord(Sort_Index(sampSize - 1)).Amt).ToString, Universe.DP_Amt, True)
                 lblSmpParms_AmtPerSampItem.Text = String.Empty
             Else
-                Samp_Inf.SampleSize_Recommended = sampAmount / (ReviewItems - sampSize)
+                Samp_Inf.SampleSize_Recommended = ReviewItems - sampSize
                 txtSmpParms_Hi_ThreshAmt.Text = FormatNumText(Math.Abs(InRecord(Sort_Index(sampSize - 1)).Amt).ToString, Universe.DP_Amt, True)
                 lblSmpParms_AmtPerSampItem.Text = FormatNumText((sampAmount / (ReviewItems - sampSize)).ToString,
                                                          Universe.DP_Amt, True)
@@ -344,7 +344,7 @@ Private Sub AutoSmpHi(SampleItems As Integer, ByRef sTmp As String, ByRef sTmp1 
             Else
                 txtSmpParms_Hi_ThreshAmt.Text = FormatNumText(Math.Abs(InRecord(Sort_Index(sampSize - 1)).Amt).ToString, Universe.DP_Amt, True)
                 lblSmpParms_AmtPerSampItem.Text = FormatNumText((sampAmount / SampleItems).ToString, Universe.DP_Amt, True)
-                Samp_Inf.SampleSize_Recommended = CInt(Math.Floor(CDbl(sampAmount) / SampleItems))
+                Samp_Inf.SampleSize_Recommended = SampleItems
             End If
 
             If Universe.AbsoluteAmounts_Total > 0 Then

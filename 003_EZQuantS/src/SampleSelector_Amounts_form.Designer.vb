@@ -495,7 +495,7 @@ Partial Class SampleSelector_Amounts_form
         Me.TableLayoutPanel_Tab1.RowCount = 5
         Me.TableLayoutPanel_Tab1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.AutoSize))
         Me.TableLayoutPanel_Tab1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 36.0!))
-        Me.TableLayoutPanel_Tab1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 150.0!))
+        Me.TableLayoutPanel_Tab1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 130.0!))
         Me.TableLayoutPanel_Tab1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.AutoSize))
         Me.TableLayoutPanel_Tab1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
         Me.TableLayoutPanel_Tab1.Dock = System.Windows.Forms.DockStyle.Fill
@@ -504,7 +504,7 @@ Partial Class SampleSelector_Amounts_form
         'lblTab1_1
         '
         Me.lblTab1_1.AutoSize = True
-        Me.lblTab1_1.MaximumSize = New System.Drawing.Size(860, 0)
+        Me.lblTab1_1.MaximumSize = New System.Drawing.Size(680, 0)
         Me.lblTab1_1.Text = "The first field row is the amount to sample; the other rows are optional descriptions listed with the sample items. Click a field row, then select its columns in the records below (fixed length records) or type its start and stop columns. A use value of 0 leaves a field out."
         Me.lblTab1_1.Name = "lblTab1_1"
         '
@@ -560,7 +560,7 @@ Partial Class SampleSelector_Amounts_form
         'spdTextfileFields_Sheet1
         '
         Me.spdTextfileFields_Sheet1.ColumnCount = 10
-        Me.spdTextfileFields_Sheet1.RowCount = 1
+        Me.spdTextfileFields_Sheet1.RowCount = 0
         Me.spdTextfileFields_Sheet1.SheetName = "Sheet1"
         '
         'lblTab1_2
@@ -622,7 +622,7 @@ Partial Class SampleSelector_Amounts_form
         'Label3
         '
         Me.Label3.AutoSize = True
-        Me.Label3.MaximumSize = New System.Drawing.Size(860, 0)
+        Me.Label3.MaximumSize = New System.Drawing.Size(680, 0)
         Me.Label3.Text = "Choose a table or query, the numeric amount field to sample, and any description fields to list with the sample items."
         Me.Label3.Name = "Label3"
         '
@@ -852,7 +852,7 @@ Partial Class SampleSelector_Amounts_form
         'Label2
         '
         Me.Label2.AutoSize = True
-        Me.Label2.MaximumSize = New System.Drawing.Size(860, 0)
+        Me.Label2.MaximumSize = New System.Drawing.Size(680, 0)
         Me.Label2.Text = "The first field row is the amount to sample; the other rows are optional descriptions listed with the sample items. Click a cell of a field row to mark its range in the workbook."
         Me.Label2.Name = "Label2"
         '
@@ -903,7 +903,7 @@ Partial Class SampleSelector_Amounts_form
         'chkIgnoreHiddenRows
         '
         Me.chkIgnoreHiddenRows.AutoSize = True
-        Me.chkIgnoreHiddenRows.Location = New System.Drawing.Point(440, 6)
+        Me.chkIgnoreHiddenRows.Location = New System.Drawing.Point(380, 6)
         Me.chkIgnoreHiddenRows.Text = "Ignore hidden rows"
         Me.chkIgnoreHiddenRows.UseVisualStyleBackColor = True
         Me.chkIgnoreHiddenRows.Name = "chkIgnoreHiddenRows"
@@ -911,7 +911,7 @@ Partial Class SampleSelector_Amounts_form
         'btnExcel_ViewInput
         '
         Me.btnExcel_ViewInput.AutoSize = True
-        Me.btnExcel_ViewInput.Location = New System.Drawing.Point(440, 35)
+        Me.btnExcel_ViewInput.Location = New System.Drawing.Point(380, 35)
         Me.btnExcel_ViewInput.Text = "View workbook"
         Me.btnExcel_ViewInput.UseVisualStyleBackColor = True
         Me.btnExcel_ViewInput.Name = "btnExcel_ViewInput"
@@ -933,7 +933,7 @@ Partial Class SampleSelector_Amounts_form
         'spdExcelFileFields_Sheet1
         '
         Me.spdExcelFileFields_Sheet1.ColumnCount = 12
-        Me.spdExcelFileFields_Sheet1.RowCount = 1
+        Me.spdExcelFileFields_Sheet1.RowCount = 0
         Me.spdExcelFileFields_Sheet1.SheetName = "Sheet1"
         '
         'Label17
@@ -978,14 +978,14 @@ Partial Class SampleSelector_Amounts_form
         'lbl_4_2
         '
         Me.lbl_4_2.AutoSize = True
-        Me.lbl_4_2.MaximumSize = New System.Drawing.Size(860, 0)
+        Me.lbl_4_2.MaximumSize = New System.Drawing.Size(680, 0)
         Me.lbl_4_2.Text = ""
         Me.lbl_4_2.Name = "lbl_4_2"
         '
         'lbl_4_3
         '
         Me.lbl_4_3.AutoSize = True
-        Me.lbl_4_3.MaximumSize = New System.Drawing.Size(860, 0)
+        Me.lbl_4_3.MaximumSize = New System.Drawing.Size(680, 0)
         Me.lbl_4_3.Text = "Universe Profile breaks the amounts down; List Universe shows the records. Click Next to set the high dollar stratum and the sampling parameters."
         Me.lbl_4_3.Name = "lbl_4_3"
         '
@@ -1031,7 +1031,7 @@ Partial Class SampleSelector_Amounts_form
         Me.TableLayoutPanel_Tab5.Controls.Add(Me.grpHighDollarOptions, 0, 1)
         Me.TableLayoutPanel_Tab5.Controls.Add(Me.grpSamplingParameters, 1, 1)
         Me.TableLayoutPanel_Tab5.RowCount = 2
-        Me.TableLayoutPanel_Tab5.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 165.0!))
+        Me.TableLayoutPanel_Tab5.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 130.0!))
         Me.TableLayoutPanel_Tab5.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
         Me.TableLayoutPanel_Tab5.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TableLayoutPanel_Tab5.Name = "TableLayoutPanel_Tab5"
@@ -1187,8 +1187,8 @@ Partial Class SampleSelector_Amounts_form
         'lblHiDlrOptions
         '
         Me.lblHiDlrOptions.AutoSize = True
-        Me.lblHiDlrOptions.Location = New System.Drawing.Point(10, 25)
-        Me.lblHiDlrOptions.MaximumSize = New System.Drawing.Size(420, 0)
+        Me.lblHiDlrOptions.Location = New System.Drawing.Point(10, 22)
+        Me.lblHiDlrOptions.MaximumSize = New System.Drawing.Size(320, 0)
         Me.lblHiDlrOptions.Text = "Items with the largest absolute amounts are reviewed in full. Set them by:"
         Me.lblHiDlrOptions.Name = "lblHiDlrOptions"
         '
@@ -1196,8 +1196,8 @@ Partial Class SampleSelector_Amounts_form
         '
         Me.pnl_Auto_ReviewItems.Controls.Add(Me.rbtn_Auto_ReviewItems)
         Me.pnl_Auto_ReviewItems.Controls.Add(Me.txtSmpParms_Hi_ReviewItems)
-        Me.pnl_Auto_ReviewItems.Location = New System.Drawing.Point(10, 75)
-        Me.pnl_Auto_ReviewItems.Size = New System.Drawing.Size(420, 32)
+        Me.pnl_Auto_ReviewItems.Location = New System.Drawing.Point(8, 65)
+        Me.pnl_Auto_ReviewItems.Size = New System.Drawing.Size(330, 32)
         Me.pnl_Auto_ReviewItems.Name = "pnl_Auto_ReviewItems"
         '
         'rbtn_Auto_ReviewItems
@@ -1210,8 +1210,8 @@ Partial Class SampleSelector_Amounts_form
         '
         'txtSmpParms_Hi_ReviewItems
         '
-        Me.txtSmpParms_Hi_ReviewItems.Location = New System.Drawing.Point(280, 2)
-        Me.txtSmpParms_Hi_ReviewItems.Size = New System.Drawing.Size(120, 26)
+        Me.txtSmpParms_Hi_ReviewItems.Location = New System.Drawing.Point(190, 2)
+        Me.txtSmpParms_Hi_ReviewItems.Size = New System.Drawing.Size(110, 26)
         Me.txtSmpParms_Hi_ReviewItems.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.txtSmpParms_Hi_ReviewItems.Name = "txtSmpParms_Hi_ReviewItems"
         '
@@ -1219,8 +1219,8 @@ Partial Class SampleSelector_Amounts_form
         '
         Me.pnl_Auto_SampleItems.Controls.Add(Me.rbtn_Auto_SampleItems)
         Me.pnl_Auto_SampleItems.Controls.Add(Me.txtSmpParms_Hi_SampleSize)
-        Me.pnl_Auto_SampleItems.Location = New System.Drawing.Point(10, 110)
-        Me.pnl_Auto_SampleItems.Size = New System.Drawing.Size(420, 32)
+        Me.pnl_Auto_SampleItems.Location = New System.Drawing.Point(8, 98)
+        Me.pnl_Auto_SampleItems.Size = New System.Drawing.Size(330, 32)
         Me.pnl_Auto_SampleItems.Name = "pnl_Auto_SampleItems"
         '
         'rbtn_Auto_SampleItems
@@ -1233,8 +1233,8 @@ Partial Class SampleSelector_Amounts_form
         '
         'txtSmpParms_Hi_SampleSize
         '
-        Me.txtSmpParms_Hi_SampleSize.Location = New System.Drawing.Point(280, 2)
-        Me.txtSmpParms_Hi_SampleSize.Size = New System.Drawing.Size(120, 26)
+        Me.txtSmpParms_Hi_SampleSize.Location = New System.Drawing.Point(190, 2)
+        Me.txtSmpParms_Hi_SampleSize.Size = New System.Drawing.Size(110, 26)
         Me.txtSmpParms_Hi_SampleSize.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.txtSmpParms_Hi_SampleSize.Name = "txtSmpParms_Hi_SampleSize"
         '
@@ -1243,8 +1243,8 @@ Partial Class SampleSelector_Amounts_form
         Me.pnl_ThresholdAmt.Controls.Add(Me.rbtn_ThresholdAmt)
         Me.pnl_ThresholdAmt.Controls.Add(Me.txtSmpParms_Hi_ThreshAmt)
         Me.pnl_ThresholdAmt.Controls.Add(Me.lblThresholdAmt)
-        Me.pnl_ThresholdAmt.Location = New System.Drawing.Point(10, 145)
-        Me.pnl_ThresholdAmt.Size = New System.Drawing.Size(420, 32)
+        Me.pnl_ThresholdAmt.Location = New System.Drawing.Point(8, 131)
+        Me.pnl_ThresholdAmt.Size = New System.Drawing.Size(330, 32)
         Me.pnl_ThresholdAmt.Name = "pnl_ThresholdAmt"
         '
         'rbtn_ThresholdAmt
@@ -1257,8 +1257,8 @@ Partial Class SampleSelector_Amounts_form
         '
         'txtSmpParms_Hi_ThreshAmt
         '
-        Me.txtSmpParms_Hi_ThreshAmt.Location = New System.Drawing.Point(280, 2)
-        Me.txtSmpParms_Hi_ThreshAmt.Size = New System.Drawing.Size(120, 26)
+        Me.txtSmpParms_Hi_ThreshAmt.Location = New System.Drawing.Point(190, 2)
+        Me.txtSmpParms_Hi_ThreshAmt.Size = New System.Drawing.Size(110, 26)
         Me.txtSmpParms_Hi_ThreshAmt.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.txtSmpParms_Hi_ThreshAmt.Name = "txtSmpParms_Hi_ThreshAmt"
         '
@@ -1267,8 +1267,8 @@ Partial Class SampleSelector_Amounts_form
         Me.pnl_ThresholdPct.Controls.Add(Me.rbtn_ThresholdPct)
         Me.pnl_ThresholdPct.Controls.Add(Me.txtSmpParms_Hi_ThreshPct)
         Me.pnl_ThresholdPct.Controls.Add(Me.lblThresholdPct)
-        Me.pnl_ThresholdPct.Location = New System.Drawing.Point(10, 180)
-        Me.pnl_ThresholdPct.Size = New System.Drawing.Size(420, 32)
+        Me.pnl_ThresholdPct.Location = New System.Drawing.Point(8, 164)
+        Me.pnl_ThresholdPct.Size = New System.Drawing.Size(330, 32)
         Me.pnl_ThresholdPct.Name = "pnl_ThresholdPct"
         '
         'rbtn_ThresholdPct
@@ -1281,37 +1281,37 @@ Partial Class SampleSelector_Amounts_form
         '
         'txtSmpParms_Hi_ThreshPct
         '
-        Me.txtSmpParms_Hi_ThreshPct.Location = New System.Drawing.Point(280, 2)
-        Me.txtSmpParms_Hi_ThreshPct.Size = New System.Drawing.Size(120, 26)
+        Me.txtSmpParms_Hi_ThreshPct.Location = New System.Drawing.Point(190, 2)
+        Me.txtSmpParms_Hi_ThreshPct.Size = New System.Drawing.Size(110, 26)
         Me.txtSmpParms_Hi_ThreshPct.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.txtSmpParms_Hi_ThreshPct.Name = "txtSmpParms_Hi_ThreshPct"
         '
         'lblThresholdAmt
         '
         Me.lblThresholdAmt.AutoSize = True
-        Me.lblThresholdAmt.Location = New System.Drawing.Point(262, 6)
+        Me.lblThresholdAmt.Location = New System.Drawing.Point(176, 6)
         Me.lblThresholdAmt.Text = "$"
         Me.lblThresholdAmt.Name = "lblThresholdAmt"
         '
         'lblThresholdPct
         '
         Me.lblThresholdPct.AutoSize = True
-        Me.lblThresholdPct.Location = New System.Drawing.Point(402, 6)
+        Me.lblThresholdPct.Location = New System.Drawing.Point(302, 6)
         Me.lblThresholdPct.Text = "%"
         Me.lblThresholdPct.Name = "lblThresholdPct"
         '
         'btnOK_HiDollar
         '
-        Me.btnOK_HiDollar.Location = New System.Drawing.Point(10, 225)
-        Me.btnOK_HiDollar.Size = New System.Drawing.Size(100, 32)
+        Me.btnOK_HiDollar.Location = New System.Drawing.Point(10, 205)
+        Me.btnOK_HiDollar.Size = New System.Drawing.Size(90, 32)
         Me.btnOK_HiDollar.Text = "OK"
         Me.btnOK_HiDollar.UseVisualStyleBackColor = True
         Me.btnOK_HiDollar.Name = "btnOK_HiDollar"
         '
         'btnSampSizer
         '
-        Me.btnSampSizer.Location = New System.Drawing.Point(120, 225)
-        Me.btnSampSizer.Size = New System.Drawing.Size(160, 32)
+        Me.btnSampSizer.Location = New System.Drawing.Point(110, 205)
+        Me.btnSampSizer.Size = New System.Drawing.Size(140, 32)
         Me.btnSampSizer.Text = "Sample Sizer"
         Me.btnSampSizer.UseVisualStyleBackColor = True
         Me.btnSampSizer.Name = "btnSampSizer"
@@ -1332,8 +1332,8 @@ Partial Class SampleSelector_Amounts_form
         '
         Me.pnl_SampleSize.Controls.Add(Me.lblSampleSize)
         Me.pnl_SampleSize.Controls.Add(Me.txtSmpParms_SampSize)
-        Me.pnl_SampleSize.Location = New System.Drawing.Point(10, 30)
-        Me.pnl_SampleSize.Size = New System.Drawing.Size(420, 32)
+        Me.pnl_SampleSize.Location = New System.Drawing.Point(8, 30)
+        Me.pnl_SampleSize.Size = New System.Drawing.Size(330, 32)
         Me.pnl_SampleSize.Name = "pnl_SampleSize"
         '
         'lblSampleSize
@@ -1345,8 +1345,8 @@ Partial Class SampleSelector_Amounts_form
         '
         'txtSmpParms_SampSize
         '
-        Me.txtSmpParms_SampSize.Location = New System.Drawing.Point(280, 2)
-        Me.txtSmpParms_SampSize.Size = New System.Drawing.Size(120, 26)
+        Me.txtSmpParms_SampSize.Location = New System.Drawing.Point(190, 2)
+        Me.txtSmpParms_SampSize.Size = New System.Drawing.Size(110, 26)
         Me.txtSmpParms_SampSize.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.txtSmpParms_SampSize.Name = "txtSmpParms_SampSize"
         '
@@ -1354,8 +1354,8 @@ Partial Class SampleSelector_Amounts_form
         '
         Me.pnl_NumStrata.Controls.Add(Me.lblNumStrata)
         Me.pnl_NumStrata.Controls.Add(Me.txtSmpParms_SampStrata)
-        Me.pnl_NumStrata.Location = New System.Drawing.Point(10, 65)
-        Me.pnl_NumStrata.Size = New System.Drawing.Size(420, 32)
+        Me.pnl_NumStrata.Location = New System.Drawing.Point(8, 65)
+        Me.pnl_NumStrata.Size = New System.Drawing.Size(330, 32)
         Me.pnl_NumStrata.Name = "pnl_NumStrata"
         '
         'lblNumStrata
@@ -1367,8 +1367,8 @@ Partial Class SampleSelector_Amounts_form
         '
         'txtSmpParms_SampStrata
         '
-        Me.txtSmpParms_SampStrata.Location = New System.Drawing.Point(280, 2)
-        Me.txtSmpParms_SampStrata.Size = New System.Drawing.Size(120, 26)
+        Me.txtSmpParms_SampStrata.Location = New System.Drawing.Point(190, 2)
+        Me.txtSmpParms_SampStrata.Size = New System.Drawing.Size(110, 26)
         Me.txtSmpParms_SampStrata.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.txtSmpParms_SampStrata.Name = "txtSmpParms_SampStrata"
         '
@@ -1376,8 +1376,8 @@ Partial Class SampleSelector_Amounts_form
         '
         Me.pnl_RandomStart.Controls.Add(Me.lblRandomStart)
         Me.pnl_RandomStart.Controls.Add(Me.txtSmpParms_RanStart)
-        Me.pnl_RandomStart.Location = New System.Drawing.Point(10, 100)
-        Me.pnl_RandomStart.Size = New System.Drawing.Size(420, 32)
+        Me.pnl_RandomStart.Location = New System.Drawing.Point(8, 100)
+        Me.pnl_RandomStart.Size = New System.Drawing.Size(330, 32)
         Me.pnl_RandomStart.Name = "pnl_RandomStart"
         '
         'lblRandomStart
@@ -1389,8 +1389,8 @@ Partial Class SampleSelector_Amounts_form
         '
         'txtSmpParms_RanStart
         '
-        Me.txtSmpParms_RanStart.Location = New System.Drawing.Point(280, 2)
-        Me.txtSmpParms_RanStart.Size = New System.Drawing.Size(120, 26)
+        Me.txtSmpParms_RanStart.Location = New System.Drawing.Point(190, 2)
+        Me.txtSmpParms_RanStart.Size = New System.Drawing.Size(110, 26)
         Me.txtSmpParms_RanStart.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.txtSmpParms_RanStart.Name = "txtSmpParms_RanStart"
         '
@@ -1398,8 +1398,8 @@ Partial Class SampleSelector_Amounts_form
         '
         Me.pnl_AmtPerUnivItem.Controls.Add(Me.lblAmtPerUnivItem)
         Me.pnl_AmtPerUnivItem.Controls.Add(Me.lblSmpParms_AmtPerSampItem)
-        Me.pnl_AmtPerUnivItem.Location = New System.Drawing.Point(10, 135)
-        Me.pnl_AmtPerUnivItem.Size = New System.Drawing.Size(420, 32)
+        Me.pnl_AmtPerUnivItem.Location = New System.Drawing.Point(8, 135)
+        Me.pnl_AmtPerUnivItem.Size = New System.Drawing.Size(330, 32)
         Me.pnl_AmtPerUnivItem.Name = "pnl_AmtPerUnivItem"
         '
         'lblAmtPerUnivItem
@@ -1411,23 +1411,23 @@ Partial Class SampleSelector_Amounts_form
         '
         'lblSmpParms_AmtPerSampItem
         '
-        Me.lblSmpParms_AmtPerSampItem.Location = New System.Drawing.Point(260, 3)
-        Me.lblSmpParms_AmtPerSampItem.Size = New System.Drawing.Size(140, 26)
+        Me.lblSmpParms_AmtPerSampItem.Location = New System.Drawing.Point(170, 3)
+        Me.lblSmpParms_AmtPerSampItem.Size = New System.Drawing.Size(130, 26)
         Me.lblSmpParms_AmtPerSampItem.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.lblSmpParms_AmtPerSampItem.Name = "lblSmpParms_AmtPerSampItem"
         '
         'btnOK_SampParms
         '
-        Me.btnOK_SampParms.Location = New System.Drawing.Point(10, 225)
-        Me.btnOK_SampParms.Size = New System.Drawing.Size(100, 32)
+        Me.btnOK_SampParms.Location = New System.Drawing.Point(10, 205)
+        Me.btnOK_SampParms.Size = New System.Drawing.Size(90, 32)
         Me.btnOK_SampParms.Text = "OK"
         Me.btnOK_SampParms.UseVisualStyleBackColor = True
         Me.btnOK_SampParms.Name = "btnOK_SampParms"
         '
         'btnSampSizer_2
         '
-        Me.btnSampSizer_2.Location = New System.Drawing.Point(120, 225)
-        Me.btnSampSizer_2.Size = New System.Drawing.Size(160, 32)
+        Me.btnSampSizer_2.Location = New System.Drawing.Point(110, 205)
+        Me.btnSampSizer_2.Size = New System.Drawing.Size(140, 32)
         Me.btnSampSizer_2.Text = "Sample Sizer"
         Me.btnSampSizer_2.UseVisualStyleBackColor = True
         Me.btnSampSizer_2.Name = "btnSampSizer_2"
@@ -1468,14 +1468,14 @@ Partial Class SampleSelector_Amounts_form
         'Label15
         '
         Me.Label15.AutoSize = True
-        Me.Label15.MaximumSize = New System.Drawing.Size(860, 0)
+        Me.Label15.MaximumSize = New System.Drawing.Size(680, 0)
         Me.Label15.Text = "The items to review are the high dollar items and the sample items. Save the selection (File, Save) to evaluate it later."
         Me.Label15.Name = "Label15"
         '
         'Label16
         '
         Me.Label16.AutoSize = True
-        Me.Label16.MaximumSize = New System.Drawing.Size(860, 0)
+        Me.Label16.MaximumSize = New System.Drawing.Size(680, 0)
         Me.Label16.Text = "Strata Profile shows the strata, Items Selected lists the items to review, and List Universe shows the records in selection order."
         Me.Label16.Name = "Label16"
         '
@@ -1573,7 +1573,7 @@ Partial Class SampleSelector_Amounts_form
         'rbtn_OrderAtSelection
         '
         Me.rbtn_OrderAtSelection.AutoSize = True
-        Me.rbtn_OrderAtSelection.Location = New System.Drawing.Point(410, 8)
+        Me.rbtn_OrderAtSelection.Location = New System.Drawing.Point(390, 8)
         Me.rbtn_OrderAtSelection.Text = "At selection"
         Me.rbtn_OrderAtSelection.UseVisualStyleBackColor = True
         Me.rbtn_OrderAtSelection.Name = "rbtn_OrderAtSelection"
@@ -1665,7 +1665,7 @@ Partial Class SampleSelector_Amounts_form
         'Panel13
         '
         Me.Panel13.Controls.Add(Me.ToolStrip_Show)
-        Me.Panel13.Size = New System.Drawing.Size(260, 34)
+        Me.Panel13.Size = New System.Drawing.Size(240, 34)
         Me.Panel13.Name = "Panel13"
         '
         'ToolStrip_Show
@@ -1713,7 +1713,7 @@ Partial Class SampleSelector_Amounts_form
         'spdShow_Sheet1
         '
         Me.spdShow_Sheet1.ColumnCount = 1
-        Me.spdShow_Sheet1.RowCount = 1
+        Me.spdShow_Sheet1.RowCount = 0
         Me.spdShow_Sheet1.SheetName = "Sheet1"
         '
         'lblNote_OGenrl
@@ -1787,7 +1787,7 @@ Partial Class SampleSelector_Amounts_form
         'SampleSelector_Amounts_form
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
-        Me.ClientSize = New System.Drawing.Size(900, 640)
+        Me.ClientSize = New System.Drawing.Size(706, 546)
         Me.Controls.Add(Me.TableLayoutPanel_Form)
         Me.Font = New System.Drawing.Font("Microsoft Sans Serif", 16.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
         Me.Name = "SampleSelector_Amounts_form"

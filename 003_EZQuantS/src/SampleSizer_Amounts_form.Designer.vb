@@ -364,14 +364,13 @@ Partial Class SampleSizer_Amounts_form
         '
         'ToolStrip_Show
         '
-        Me.ToolStrip_Show.AutoSize = False
-        Me.ToolStrip_Show.Dock = System.Windows.Forms.DockStyle.Right
+        Me.ToolStrip_Show.Dock = System.Windows.Forms.DockStyle.Top
         Me.ToolStrip_Show.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
-        Me.ToolStrip_Show.ImageScalingSize = New System.Drawing.Size(30, 30)
+        Me.ToolStrip_Show.ImageScalingSize = New System.Drawing.Size(24, 24)
         Me.ToolStrip_Show.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Tool_Show_PrtPvw, Me.Tool_Show_Prt, Me.Tool_Show_ToXL, Me.Tool_Show_Close})
         Me.ToolStrip_Show.Name = "ToolStrip_Show"
         Me.ToolStrip_Show.RenderMode = System.Windows.Forms.ToolStripRenderMode.System
-        Me.ToolStrip_Show.Size = New System.Drawing.Size(139, 30)
+        Me.ToolStrip_Show.Size = New System.Drawing.Size(150, 32)
         Me.ToolStrip_Show.TabIndex = 10
         '
         'Tool_Show_PrtPvw, Tool_Show_Prt, Tool_Show_ToXL, Tool_Show_Close

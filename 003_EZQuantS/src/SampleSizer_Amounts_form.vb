@@ -213,6 +213,7 @@ Partial Public Class SampleSizer_Amounts_form
             .ColumnHeaderRowCount = 1 : .RowHeaderColumnCount = 1
             .ColumnCount = If(VarSSz.UnvItemsPrev > 0, 2, 1) : .RowCount = Rows.Count
             ApplySpreadTemplate_General(spdShow, spdShow_Sheet1)
+            .Cells(0, 0, .RowCount - 1, .ColumnCount - 1).CellType = New FarPoint.Win.Spread.CellType.TextCellType
             .Cells(0, 0, .RowCount - 1, .ColumnCount - 1).Locked = True
             .Cells(0, 0, .RowCount - 1, .ColumnCount - 1).HorizontalAlignment = CellHorizontalAlignment.Right
             .RowHeader.Columns(0).Width = 320

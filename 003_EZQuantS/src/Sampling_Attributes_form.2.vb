@@ -243,7 +243,7 @@ Partial Public Class Sampling_Attributes_form
             ElseIf Me.rbtSizerTwoStep.Checked Then
                 .iApp4 = 3
                 .iEval2 = 4
-                .lSmpSize = StringToInt(Me.txtEvalSamSize.Text)
+                .lSmpSize = StringToInt(Me.lblSizerSamSize1.Text)
             ElseIf Me.rbtSizerEst.Checked Then
 
 

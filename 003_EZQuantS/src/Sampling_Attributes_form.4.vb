@@ -114,28 +114,20 @@ Partial Public Class Sampling_Attributes_form
         End Try
     End Sub
 
-    Friend Sub ToTopOfTabStack(ByVal CurrentTab As Integer, ByRef TabTitle As String, ByVal WSDefaultName As String)
-        ReturnTab(0).Indx += 1
-        With ReturnTab(ReturnTab(0).Indx)
-            .Indx = CurrentTab
-            .Title = TabTitle
-            .DefaultWSname = WSDefaultName
-        End With
-    End Sub
-
 #End Region
 
 #Region " Input layout "
 
     ''' <summary>
-    ''' Sets the rows from startRow to endRow (-1: the last row) to zero height; RowHeight() keeps the
-    ''' designed heights for ShowRows.
+    ''' Sets the rows from startRow to endRow (-1: the last row) to zero height and hides their
+    ''' controls; RowHeight() keeps the designed heights for ShowRows.
     ''' </summary>
     Private Sub ZeroRowHeights(ByVal Tbl As TableLayoutPanel, ByVal startRow As Integer, ByVal endRow As Integer)
         If endRow = -1 Then endRow = Tbl.RowCount - 1
         For i As Integer = startRow To endRow
             Tbl.RowStyles(i).SizeType = SizeType.Absolute
             Tbl.RowStyles(i).Height = 0
+            If Tbl.GetControlFromPosition(0, i) IsNot Nothing Then Tbl.GetControlFromPosition(0, i).Visible = False
         Next
     End Sub
 
@@ -143,6 +135,7 @@ Partial Public Class Sampling_Attributes_form
         ZeroRowHeights(Tbl, 2, -1)
         For Each i As Integer In Rows
             Tbl.RowStyles(i).Height = RowHeight(i)
+            Tbl.GetControlFromPosition(0, i).Visible = True
         Next
     End Sub
 
@@ -157,10 +150,6 @@ Partial Public Class Sampling_Attributes_form
         Else
             ShowRows(TableLayoutSizer, 4, 5, 6)
         End If
-        grpFalseAccept.Visible = Not rbtSizerEst.Checked
-        grpFalseReject.Visible = rbtSizerOneStep.Checked Or rbtSizerTwoStep.Checked
-        grpSizerUnvRate.Visible = rbtSizerEst.Checked
-        grpPrecGoal.Visible = rbtSizerEst.Checked
         lblStepOne.Visible = rbtSizerTwoStep.Checked
         label_GovRisk.Text = If(rbtSizerDisc.Checked, "Risk of finding no error (%)", "Risk of false acceptance (%)")
         label_SizerAcc1.Visible = Not rbtSizerEst.Checked
@@ -175,9 +164,6 @@ Partial Public Class Sampling_Attributes_form
         Else
             ShowRows(TableLayoutEval, 3, 4, 5, 6, 7, 8)
         End If
-        grpEvalResults_1Step.Visible = rbtEvalOneStep.Checked
-        grpEvalResults_2Step.Visible = rbtEvalTwoStep.Checked
-        grpLimitOptions.Visible = True
         SetLimitPanels()
     End Sub
 

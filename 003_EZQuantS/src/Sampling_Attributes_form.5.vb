@@ -223,10 +223,11 @@ Partial Public Class Sampling_Attributes_form
 
     Private Function bPrecisionMet(ByVal N As Long, ByVal n_ As Long) As Boolean
         With AttSSz
-            Dim x As Long = CLng(Math.Round(.UnvErrRateGuess * n_))
-            Dim Risk As Double = (1 - .Conf) / 2
-            Dim pHat As Double = x / n_
-            Return UpperLimitCount(x, N, n_, Risk) / N - pHat <= .PrecThresh AndAlso pHat - LowerLimitCount(x, N, n_, Risk) / N <= .PrecThresh
+            ' The rates are taken at their typed decimal value (0.05, not the Single's 0.0500000007).
+            Dim x As Long = CLng(Math.Round(CDbl(CDec(.UnvErrRateGuess)) * n_))
+            Dim Risk As Double = (1 - CDbl(CDec(.Conf))) / 2
+            Dim pHat As Double = x / n_, Prec As Double = CDbl(CDec(.PrecThresh)) + 0.0000000001
+            Return UpperLimitCount(x, N, n_, Risk) / N - pHat <= Prec AndAlso pHat - LowerLimitCount(x, N, n_, Risk) / N <= Prec
         End With
     End Function
 
@@ -403,9 +404,8 @@ Partial Public Class Sampling_Attributes_form
                     Rows.Add({"False alarm rate (%)", (.FARate * 100).ToString("0.00")})
                     Rows.Add({"Risk of false alarm (%)", (.FARisk * 100).ToString("0.00")})
                 End If
-                Dim sStep As String = If(rbtSizerTwoStep.Checked, "Step 1 ", String.Empty)
-                Rows.Add({sStep & "sample size", FormatNumText(.SmpSize1.ToString, 0, True)})
-                Rows.Add({sStep & "acceptance number", .AccNum1.ToString})
+                Rows.Add({If(rbtSizerTwoStep.Checked, "Step 1 sample size", "Sample size"), FormatNumText(.SmpSize1.ToString, 0, True)})
+                Rows.Add({If(rbtSizerTwoStep.Checked, "Step 1 acceptance number", "Acceptance number"), .AccNum1.ToString})
                 If rbtSizerTwoStep.Checked Then
                     Rows.Add({"Step 2 sample size", FormatNumText(.SmpSize2.ToString, 0, True)})
                     Rows.Add({"Step 2 acceptance number (both steps)", .AccNum2.ToString})
@@ -442,6 +442,7 @@ Partial Public Class Sampling_Attributes_form
             .ColumnHeaderRowCount = 1 : .RowHeaderColumnCount = 1
             .ColumnCount = 1 : .RowCount = Rows.Count
             ApplySpreadTemplate_General(spdShow, spdShow_Sheet1)
+            .Cells(0, 0, .RowCount - 1, 0).CellType = New FarPoint.Win.Spread.CellType.TextCellType
             .Cells(0, 0, .RowCount - 1, 0).Locked = True
             .Cells(0, 0, .RowCount - 1, 0).HorizontalAlignment = CellHorizontalAlignment.Right
             .RowHeader.Columns(0).Width = 340

@@ -322,7 +322,7 @@ Partial Class Sampling_Attributes_form
         'rbtSizerOneStep
         '
         Me.rbtSizerOneStep.AutoSize = True
-        Me.rbtSizerOneStep.Location = New System.Drawing.Point(140, 26)
+        Me.rbtSizerOneStep.Location = New System.Drawing.Point(122, 26)
         Me.rbtSizerOneStep.Name = "rbtSizerOneStep"
         Me.rbtSizerOneStep.TabIndex = 1
         Me.rbtSizerOneStep.Text = "One-step acceptance"
@@ -330,7 +330,7 @@ Partial Class Sampling_Attributes_form
         'rbtSizerTwoStep
         '
         Me.rbtSizerTwoStep.AutoSize = True
-        Me.rbtSizerTwoStep.Location = New System.Drawing.Point(330, 26)
+        Me.rbtSizerTwoStep.Location = New System.Drawing.Point(340, 26)
         Me.rbtSizerTwoStep.Name = "rbtSizerTwoStep"
         Me.rbtSizerTwoStep.TabIndex = 2
         Me.rbtSizerTwoStep.Text = "Two-step acceptance"
@@ -338,7 +338,7 @@ Partial Class Sampling_Attributes_form
         'rbtSizerEst
         '
         Me.rbtSizerEst.AutoSize = True
-        Me.rbtSizerEst.Location = New System.Drawing.Point(520, 26)
+        Me.rbtSizerEst.Location = New System.Drawing.Point(560, 26)
         Me.rbtSizerEst.Name = "rbtSizerEst"
         Me.rbtSizerEst.TabIndex = 3
         Me.rbtSizerEst.Text = "Estimation"
@@ -1281,14 +1281,13 @@ Partial Class Sampling_Attributes_form
         '
         'ToolStrip_Show
         '
-        Me.ToolStrip_Show.AutoSize = False
-        Me.ToolStrip_Show.Dock = System.Windows.Forms.DockStyle.Right
+        Me.ToolStrip_Show.Dock = System.Windows.Forms.DockStyle.Top
         Me.ToolStrip_Show.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
-        Me.ToolStrip_Show.ImageScalingSize = New System.Drawing.Size(30, 30)
+        Me.ToolStrip_Show.ImageScalingSize = New System.Drawing.Size(24, 24)
         Me.ToolStrip_Show.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Tool_Show_PrtPvw, Me.Tool_Show_Prt, Me.Tool_Show_ToXL, Me.Tool_Show_Close})
         Me.ToolStrip_Show.Name = "ToolStrip_Show"
         Me.ToolStrip_Show.RenderMode = System.Windows.Forms.ToolStripRenderMode.System
-        Me.ToolStrip_Show.Size = New System.Drawing.Size(139, 30)
+        Me.ToolStrip_Show.Size = New System.Drawing.Size(150, 32)
         Me.ToolStrip_Show.TabIndex = 10
         '
         'Tool_Show_PrtPvw, Tool_Show_Prt, Tool_Show_ToXL, Tool_Show_Close

@@ -246,7 +246,7 @@ Namespace Microsoft.Office.Interop.Excel
                 Case "BMP" : fmt = Imaging.ImageFormat.Bmp
             End Select
             Using bmp As Bitmap = ChartPicture.Draw(Me_)
-                bmp.Save(Filename, fmt)
+                bmp.Save(ExcelFile.FullPath(Filename), fmt)
             End Using
             Return True
         End Function
@@ -371,7 +371,7 @@ Namespace Microsoft.Office.Interop.Excel
             s.XValuesSource = Repoint(XValuesSource, fromWs, toWs)
             s.Filtered = Filtered
             s.MarkerStyle = MarkerStyle : s.MarkerSize = MarkerSize
-            s.MarkerForegroundColor = MarkerForegroundColor : s.MarkerBackgroundColor = MarkerBackgroundColor
+            s._fore = _fore : s.MarkerBackgroundColor = MarkerBackgroundColor
             s.InvertIfNegative = InvertIfNegative
             For Each kv In Fmt.Values : s.Fmt.Values(kv.Key) = kv.Value : Next
             Return s
@@ -454,8 +454,28 @@ Namespace Microsoft.Office.Interop.Excel
 
         Public Property MarkerStyle As XlMarkerStyle = XlMarkerStyle.xlMarkerStyleAutomatic
         Public Property MarkerSize As Integer = 5
+        Private _fore As Integer?
+
         Public Property MarkerForegroundColor As Integer
+            Get
+                Return If(_fore, 0)
+            End Get
+            Set(value As Integer)
+                _fore = value
+            End Set
+        End Property
+
         Public Property MarkerBackgroundColor As Integer
+
+        ''' <summary>The colour the points are drawn in: the marker colour the program set (Excel's BGR number), else a plain one.</summary>
+        Friend Function DotColor(k As Integer) As System.Drawing.Color
+            If _fore.HasValue Then
+                Dim c As Integer = _fore.Value
+                Return System.Drawing.Color.FromArgb(c And &HFF, (c >> 8) And &HFF, (c >> 16) And &HFF)
+            End If
+            Dim palette() As System.Drawing.Color = {System.Drawing.Color.Navy, System.Drawing.Color.DarkRed, System.Drawing.Color.DarkGreen, System.Drawing.Color.DarkOrange, System.Drawing.Color.Purple}
+            Return palette(k Mod palette.Length)
+        End Function
         Public Property InvertIfNegative As Boolean
         Public Property Smooth As Boolean
         Public Property AxisGroup As XlAxisGroup = XlAxisGroup.xlPrimary
@@ -545,13 +565,14 @@ Namespace Microsoft.Office.Interop.Excel
         ''' divisions, the ends on whole steps, zero kept in view when the data lie close enough to it; powers of ten
         ''' on a log scale. Values set by the program stay as set.</summary>
         Friend Sub Scale(ByRef mn As Double, ByRef mx As Double, ByRef major As Double, ByRef minor As Double)
+            Dim isLog As Boolean = ScaleType = XlScaleType.xlScaleLogarithmic
             Dim lo, hi As Double
             If Not DataRange(lo, hi) Then
-                lo = If(ScaleType = XlScaleType.xlScaleLogarithmic, 1, 0) : hi = If(ScaleType = XlScaleType.xlScaleLogarithmic, 10, 1)
+                lo = If(isLog, 1, 0) : hi = If(isLog, 10, 1)
             End If
-            If Not _minAuto Then lo = Math.Min(_min, If(_maxAuto, lo, _min))
-            If Not _maxAuto Then hi = Math.Max(_max, If(_minAuto, hi, _max))
-            If ScaleType = XlScaleType.xlScaleLogarithmic Then
+            If Not _minAuto Then lo = _min
+            If Not _maxAuto Then hi = _max
+            If isLog Then
                 mn = If(_minAuto, Math.Pow(10, Math.Floor(Math.Log10(Math.Max(lo, 1.0E-300)))), _min)
                 mx = If(_maxAuto, Math.Pow(10, Math.Ceiling(Math.Log10(Math.Max(hi, 1.0E-300)))), _max)
                 If mx <= mn Then mx = mn * 10
@@ -559,16 +580,15 @@ Namespace Microsoft.Office.Interop.Excel
                 minor = If(_minorAuto, 10, _minor)
                 Return
             End If
-            If _minAuto AndAlso lo >= 0 AndAlso (hi - lo) >= hi / 6 Then lo = 0
-            If _maxAuto AndAlso hi <= 0 AndAlso (hi - lo) >= -lo / 6 Then hi = 0
-            If hi = lo Then
-                If lo = 0 Then hi = 1 Else If lo > 0 Then lo = 0 Else hi = 0
+            If _minAuto AndAlso lo > 0 AndAlso (hi - lo) >= hi / 6 Then lo = 0
+            If _maxAuto AndAlso hi < 0 AndAlso (hi - lo) >= -lo / 6 Then hi = 0
+            If hi <= lo Then
+                If _maxAuto Then hi = lo + If(lo = 0, 1, Math.Abs(lo)) Else lo = hi - If(hi = 0, 1, Math.Abs(hi))
             End If
-            Dim stp As Double = If(_majorAuto, NiceStep((If(_maxAuto, hi, _max) - If(_minAuto, lo, _min)) / 5), _major)
+            Dim stp As Double = If(_majorAuto, NiceStep((hi - lo) / 5), _major)
             If stp <= 0 Then stp = 1
             mn = If(_minAuto, Math.Floor(lo / stp) * stp, _min)
             mx = If(_maxAuto, Math.Ceiling(hi / stp) * stp, _max)
-            If _maxAuto AndAlso mx <= hi AndAlso mx < lo + stp Then mx += stp
             If mx <= mn Then mx = mn + stp
             major = stp
             minor = If(_minorAuto, stp / 5, _minor)
@@ -1235,19 +1255,19 @@ Namespace Microsoft.Office.Interop.Excel
                     g.DrawLine(pen, pl, pt + ph, pl + pw, pt + ph)
                     g.DrawLine(pen, pl, pt, pl, pt + ph)
                 End Using
-                Dim palette() As System.Drawing.Color = {System.Drawing.Color.Navy, System.Drawing.Color.DarkRed, System.Drawing.Color.DarkGreen, System.Drawing.Color.DarkOrange, System.Drawing.Color.Purple}
                 Dim k As Integer = 0
                 For Each s As Series In c.SeriesList
                     If s.Filtered Then Continue For
                     Dim ys() As Double = Series.Numbers(s.ValuesSource)
                     Dim xs() As Double = If(s.XValuesSource Is Nothing, Enumerable.Range(1, ys.Length).Select(Function(i) CDbl(i)).ToArray(), Series.Numbers(s.XValuesSource))
-                    Using br As New SolidBrush(palette(k Mod palette.Length))
+                    Dim d As Single = If(s.MarkerStyle = XlMarkerStyle.xlMarkerStyleNone, 3.0F, CSng(Math.Max(3, Math.Min(s.MarkerSize, 12))))
+                    Using br As New SolidBrush(s.DotColor(k))
                         For i As Integer = 0 To Math.Min(xs.Length, ys.Length) - 1
                             Dim x As Double = xs(i), y As Double = ys(i)
                             If Double.IsNaN(x) OrElse Double.IsNaN(y) Then Continue For
                             If (xlog AndAlso x <= 0) OrElse (ylog AndAlso y <= 0) Then Continue For
                             If x < xmn OrElse x > xmx OrElse y < ymn OrElse y > ymx Then Continue For
-                            g.FillEllipse(br, fx(x) - 2.5F, fy(y) - 2.5F, 5.0F, 5.0F)
+                            g.FillEllipse(br, fx(x) - d / 2, fy(y) - d / 2, d, d)
                         Next
                     End Using
                     k += 1

@@ -695,8 +695,7 @@ Namespace Microsoft.Office.Interop.Excel
 
         Public Property ColumnWidth As Object
             Get
-                Dim w As Double = 8.43
-                Sheet.ColWidths.TryGetValue(C1, w)
+                Dim w As Double = _Worksheet.SizeOf(Sheet.ColWidths, C1, 8.43)
                 Return w
             End Get
             Set(value As Object)
@@ -709,8 +708,7 @@ Namespace Microsoft.Office.Interop.Excel
 
         Public Property RowHeight As Object
             Get
-                Dim h As Double = 15
-                Sheet.RowHeights.TryGetValue(R1, h)
+                Dim h As Double = _Worksheet.SizeOf(Sheet.RowHeights, R1, 15)
                 Return h
             End Get
             Set(value As Object)
@@ -725,8 +723,7 @@ Namespace Microsoft.Office.Interop.Excel
             Get
                 Dim h As Double = 0
                 For r As Integer = R1 To Math.Min(R2, R1 + 100000)
-                    Dim v As Double = 15
-                    Sheet.RowHeights.TryGetValue(r, v)
+                    Dim v As Double = _Worksheet.SizeOf(Sheet.RowHeights, r, 15)
                     If Not Sheet.HiddenRows.Contains(r) Then h += v
                 Next
                 Return h
@@ -737,8 +734,7 @@ Namespace Microsoft.Office.Interop.Excel
             Get
                 Dim w As Double = 0
                 For c As Integer = C1 To Math.Min(C2, C1 + 100000)
-                    Dim v As Double = 8.43
-                    Sheet.ColWidths.TryGetValue(c, v)
+                    Dim v As Double = _Worksheet.SizeOf(Sheet.ColWidths, c, 8.43)
                     If Not Sheet.HiddenCols.Contains(c) Then w += v * 6
                 Next
                 Return w

@@ -60,6 +60,13 @@ Namespace Microsoft.Office.Interop.Excel
             Return CLng(r) * 100000L + c
         End Function
 
+        ''' <summary>A column width or row height: the one set, or the standard one.</summary>
+        Friend Shared Function SizeOf(d As Dictionary(Of Integer, Double), k As Integer, standard As Double) As Double
+            Dim v As Double
+            If d.TryGetValue(k, v) Then Return v
+            Return standard
+        End Function
+
         Friend Function GetCell(r As Integer, c As Integer) As XCell
             Dim x As XCell = Nothing
             CellMap.TryGetValue(Key(r, c), x)
@@ -195,6 +202,9 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         Public Sub Delete()
+            If Not Book.SheetList.Any(Function(s) s.Visible = XlSheetVisibility.xlSheetVisible AndAlso s IsNot Me) Then
+                Throw New COMException("A workbook must contain at least one visible worksheet.", &H800A03EC)
+            End If
             Dim i As Integer = Book.SheetList.IndexOf(Me_)
             Book.SheetList.Remove(Me_)
             If Book.ActiveWs Is Me Then Book.ActiveWs = If(Book.SheetList.Count > 0, Book.SheetList(Math.Min(i, Book.SheetList.Count - 1)), Nothing)

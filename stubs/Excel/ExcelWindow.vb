@@ -14,6 +14,7 @@ Namespace Microsoft.Office.Interop.Excel
         Private ReadOnly _timer As New Timer With {.Interval = 250}
         Private _dirty As Boolean
         Private _building As Boolean
+        Private ReadOnly _userGrids As New HashSet(Of DataGridView)
 
         Friend Sub New()
             Text = "Excel"
@@ -42,6 +43,7 @@ Namespace Microsoft.Office.Interop.Excel
             Try
                 Dim selected As Worksheet = Nothing
                 _tabs.TabPages.Clear()
+                _userGrids.Clear()
                 For Each wb As Workbook In XlState.Books
                     If Not wb.WindowVisible Then Continue For
                     For Each ws As Worksheet In wb.SheetList
@@ -76,8 +78,7 @@ Namespace Microsoft.Office.Interop.Excel
             Dim nc As Integer = Math.Max(lc, 1) + 2
             Dim nr As Integer = Math.Max(lr, 1) + 5
             For c As Integer = 1 To nc
-                Dim w As Double = 8.43
-                ws.ColWidths.TryGetValue(c, w)
+                Dim w As Double = _Worksheet.SizeOf(ws.ColWidths, c, 8.43)
                 g.Columns.Add("C" & c, Range.ColLetters(c))
                 g.Columns(c - 1).Width = CInt(Math.Max(20, w * 8))
                 g.Columns(c - 1).SortMode = DataGridViewColumnSortMode.NotSortable
@@ -93,6 +94,9 @@ Namespace Microsoft.Office.Interop.Excel
                 g.Rows(x.Row - 1).Cells(x.Col - 1).Value = all.CellText(x.Row, x.Col)
             Next
             g.ClearSelection()
+            ' Only a selection the user makes counts (not the one the grid makes by itself when shown).
+            AddHandler g.MouseDown, Sub() _userGrids.Add(g)
+            AddHandler g.KeyDown, Sub() _userGrids.Add(g)
             AddHandler g.SelectionChanged, AddressOf GridSelectionChanged
         End Sub
 
@@ -104,7 +108,7 @@ Namespace Microsoft.Office.Interop.Excel
         Private Sub GridSelectionChanged(sender As Object, e As EventArgs)
             If _building Then Return
             Dim g As DataGridView = DirectCast(sender, DataGridView)
-            If g.SelectedCells.Count = 0 Then Return
+            If Not _userGrids.Contains(g) OrElse g.SelectedCells.Count = 0 Then Return
             Dim r1 As Integer = Integer.MaxValue, c1 As Integer = Integer.MaxValue, r2 As Integer = 0, c2 As Integer = 0
             For Each cell As DataGridViewCell In g.SelectedCells
                 r1 = Math.Min(r1, cell.RowIndex + 1) : c1 = Math.Min(c1, cell.ColumnIndex + 1)
@@ -122,17 +126,14 @@ Namespace Microsoft.Office.Interop.Excel
             MyBase.OnFormClosing(e)
         End Sub
 
-        ''' <summary>Shows the window while Excel is visible (minimized when Excel is), and closes it otherwise.</summary>
+        ''' <summary>Shows the window while Excel is visible, and closes it otherwise. WindowState is kept as a property only:
+        ''' the window stays in normal size, as there is no taskbar here to bring a minimized window back from.</summary>
         Friend Shared Sub ShowOrHide()
             If XlState.Visible Then
                 If XlState.Viewer Is Nothing Then
                     XlState.Viewer = New ExcelViewer()
                     XlState.Viewer.Show()
                 End If
-                Dim st As FormWindowState = FormWindowState.Normal
-                If XlState.WindowState = XlWindowState.xlMinimized Then st = FormWindowState.Minimized
-                If XlState.WindowState = XlWindowState.xlMaximized Then st = FormWindowState.Maximized
-                XlState.Viewer.WindowState = st
                 XlState.Viewer.RefreshView()
             ElseIf XlState.Viewer IsNot Nothing Then
                 Dim v As ExcelViewer = XlState.Viewer

@@ -201,7 +201,9 @@ Namespace FarPoint.Win.Spread
         End Sub
 
         Friend Sub ActiveCellMoved(sheet As SheetView)
-            If mEditing AndAlso sheet Is ActiveSheet AndAlso Not mCommitting Then EndEdit(False)
+            If sheet IsNot ActiveSheet Then Return
+            If mEditing AndAlso Not mCommitting Then EndEdit(False)
+            If sheet.ActiveRowIndex < sheet.RowCount AndAlso sheet.ActiveColumnIndex < sheet.ColumnCount Then EnsureVisible(sheet.ActiveRowIndex, sheet.ActiveColumnIndex)
         End Sub
 
         ' ---------------- layout ----------------
@@ -304,8 +306,8 @@ Namespace FarPoint.Win.Spread
             Dim area As Rectangle = DataRect()
             Dim pageRows As Integer = Math.Max(1, PageCount(sv, True, area.Height - ColumnHeaderHeight(sv)))
             Dim pageCols As Integer = Math.Max(1, PageCount(sv, False, area.Width - RowHeaderWidth(sv)))
-            Dim maxTop As Integer = Math.Max(sv.FrozenRowCount, sv.RowCount - 1)
-            Dim maxLeft As Integer = Math.Max(sv.FrozenColumnCount, sv.ColumnCount - 1)
+            Dim maxTop As Integer = LastPageStart(sv, True, area.Height - ColumnHeaderHeight(sv))
+            Dim maxLeft As Integer = LastPageStart(sv, False, area.Width - RowHeaderWidth(sv))
             If mTopRow > maxTop Then mTopRow = maxTop
             If mLeftCol > maxLeft Then mLeftCol = maxLeft
             If mTopRow < sv.FrozenRowCount Then mTopRow = sv.FrozenRowCount
@@ -323,6 +325,24 @@ Namespace FarPoint.Win.Spread
             value = Math.Max(min, Math.Min(value, max))
             If bar.Value <> value Then bar.Value = value
         End Sub
+
+        ''' <summary>The first scroll row (or column) from which the last rows (columns) fill the space.</summary>
+        Private Function LastPageStart(sv As SheetView, rows As Boolean, space As Integer) As Integer
+            Dim frozen As Integer = If(rows, Math.Min(sv.FrozenRowCount, sv.RowCount), Math.Min(sv.FrozenColumnCount, sv.ColumnCount))
+            Dim count As Integer = If(rows, sv.RowCount, sv.ColumnCount)
+            For i As Integer = 0 To frozen - 1
+                space -= CInt(If(rows, sv.mRows.Item(i).Height, sv.mCols.Item(i).Width))
+            Next
+            Dim start As Integer = count
+            For i As Integer = count - 1 To frozen Step -1
+                Dim vis As Boolean = If(rows, sv.mRows.Item(i).Visible, sv.mCols.Item(i).Visible)
+                Dim sz As Integer = If(vis, CInt(If(rows, sv.mRows.Item(i).Height, sv.mCols.Item(i).Width)), 0)
+                If space - sz < 0 AndAlso start < count Then Exit For
+                space -= sz
+                start = i
+            Next
+            Return Math.Max(frozen, Math.Min(start, count - 1))
+        End Function
 
         ''' <summary>How many scroll rows (or columns) fit in the space left after the frozen ones.</summary>
         Private Function PageCount(sv As SheetView, rows As Boolean, space As Integer) As Integer
@@ -348,23 +368,36 @@ Namespace FarPoint.Win.Spread
             If row >= sv.FrozenRowCount Then
                 If row < mTopRow Then
                     mTopRow = row
-                Else
-                    While mTopRow < row AndAlso Not bFits(sv, True, mTopRow, row, rc.Height - ColumnHeaderHeight(sv))
-                        mTopRow += 1
-                    End While
+                ElseIf Not bFits(sv, True, mTopRow, row, rc.Height - ColumnHeaderHeight(sv)) Then
+                    mTopRow = FirstThatFits(sv, True, row, rc.Height - ColumnHeaderHeight(sv))
                 End If
             End If
             If col >= sv.FrozenColumnCount Then
                 If col < mLeftCol Then
                     mLeftCol = col
-                Else
-                    While mLeftCol < col AndAlso Not bFits(sv, False, mLeftCol, col, rc.Width - RowHeaderWidth(sv))
-                        mLeftCol += 1
-                    End While
+                ElseIf Not bFits(sv, False, mLeftCol, col, rc.Width - RowHeaderWidth(sv)) Then
+                    mLeftCol = FirstThatFits(sv, False, col, rc.Width - RowHeaderWidth(sv))
                 End If
             End If
             Invalidate()
         End Sub
+
+        ''' <summary>The first scroll row (column) from which rows (columns) up to last fit in the space; last itself when nothing more fits.</summary>
+        Private Function FirstThatFits(sv As SheetView, rows As Boolean, last As Integer, space As Integer) As Integer
+            Dim frozen As Integer = If(rows, sv.FrozenRowCount, sv.FrozenColumnCount)
+            For i As Integer = 0 To Math.Min(frozen, If(rows, sv.RowCount, sv.ColumnCount)) - 1
+                space -= CInt(If(rows, sv.mRows.Item(i).Height, sv.mCols.Item(i).Width))
+            Next
+            Dim first As Integer = last
+            For i As Integer = last To frozen Step -1
+                Dim vis As Boolean = If(rows, sv.mRows.Item(i).Visible, sv.mCols.Item(i).Visible)
+                Dim sz As Integer = If(vis, CInt(If(rows, sv.mRows.Item(i).Height, sv.mCols.Item(i).Width)), 0)
+                If space - sz < 0 AndAlso i < last Then Exit For
+                space -= sz
+                first = i
+            Next
+            Return first
+        End Function
 
         Private Function bFits(sv As SheetView, rows As Boolean, first As Integer, last As Integer, space As Integer) As Boolean
             Dim frozen As Integer = If(rows, sv.FrozenRowCount, sv.FrozenColumnCount)
@@ -489,11 +522,13 @@ Namespace FarPoint.Win.Spread
             Next
             ' frozen lines
             If sv.FrozenRowCount > 0 OrElse sv.FrozenColumnCount > 0 Then
+                Dim right As Integer = If(cols.Count > 0, cols(cols.Count - 1).Pos + cols(cols.Count - 1).Size, rc.Left)
+                Dim bottom As Integer = If(rows.Count > 0, rows(rows.Count - 1).Pos + rows(rows.Count - 1).Size, rc.Top)
                 For Each rb In rows
-                    If rb.Index = sv.FrozenRowCount - 1 Then g.DrawLine(Pens.DimGray, rc.Left, rb.Pos + rb.Size - 1, rc.Right, rb.Pos + rb.Size - 1)
+                    If rb.Index = sv.FrozenRowCount - 1 Then g.DrawLine(Pens.DimGray, rc.Left, rb.Pos + rb.Size - 1, right - 1, rb.Pos + rb.Size - 1)
                 Next
                 For Each cb In cols
-                    If cb.Index = sv.FrozenColumnCount - 1 Then g.DrawLine(Pens.DimGray, cb.Pos + cb.Size - 1, rc.Top, cb.Pos + cb.Size - 1, rc.Bottom)
+                    If cb.Index = sv.FrozenColumnCount - 1 Then g.DrawLine(Pens.DimGray, cb.Pos + cb.Size - 1, rc.Top, cb.Pos + cb.Size - 1, bottom - 1)
                 Next
             End If
             ' active cell and the editor
@@ -628,6 +663,10 @@ Namespace FarPoint.Win.Spread
             Dim shift As Boolean = (ModifierKeys And Keys.Shift) <> 0
             Select Case kind
                 Case 1
+                    If Not sv.mData.GetCanFocus(r, c) Then
+                        RaiseEvent CellClick(Me, New CellClickEventArgs(mView, r, c, e.Button, False, False))
+                        Return
+                    End If
                     If shift Then
                         ExtendTo(r, c)
                     Else
@@ -702,7 +741,7 @@ Namespace FarPoint.Win.Spread
 
         Protected Overrides Sub OnLostFocus(e As EventArgs)
             MyBase.OnLostFocus(e)
-            If mEditing Then EndEdit(False)
+            If mEditing AndAlso Not EndEdit(False) Then EndEdit(True)
             Invalidate()
         End Sub
 
@@ -750,10 +789,12 @@ Namespace FarPoint.Win.Spread
             Invalidate()
         End Sub
 
-        Private Function NextVisibleCol(sv As SheetView, c As Integer, dir As Integer) As Integer
+        ''' <summary>The next column the active cell can go to in the row: shown, and not marked CanFocus = False.</summary>
+        Private Function NextVisibleCol(sv As SheetView, c As Integer, dir As Integer, Optional row As Integer = -1) As Integer
             Dim i As Integer = c + dir
+            If row < 0 Then row = sv.ActiveRowIndex
             While i >= 0 AndAlso i < sv.ColumnCount
-                If sv.mCols.Item(i).Visible Then Return i
+                If sv.mCols.Item(i).Visible AndAlso sv.mData.GetCanFocus(row, i) Then Return i
                 i += dir
             End While
             Return -1
@@ -775,6 +816,25 @@ Namespace FarPoint.Win.Spread
                     Return True
             End Select
             Return MyBase.IsInputKey(keyData)
+        End Function
+
+        ''' <summary>Ctrl/Alt, Delete, Insert and function keys the grid maps act in the grid before a menu shortcut of the form can take them.</summary>
+        Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
+            Dim code As Keys = keyData And Keys.KeyCode
+            Dim commandKey As Boolean = (keyData And (Keys.Control Or Keys.Alt)) <> 0 OrElse code = Keys.Delete OrElse code = Keys.Insert OrElse (code >= Keys.F1 AndAlso code <= Keys.F24)
+            If commandKey AndAlso ActiveSheet IsNot Nothing Then
+                If code <> Keys.ControlKey AndAlso code <> Keys.Menu AndAlso code <> Keys.ShiftKey Then
+                    Dim ks As New Keystroke(code, keyData And Keys.Modifiers)
+                    Dim action As Object = If(mEditing, Nothing, If(mFocusedMap.Get(ks), mAncestorMap.Get(ks)))
+                    If action IsNot Nothing OrElse (mEditing AndAlso code = Keys.Delete) OrElse (mEditing AndAlso (keyData And Keys.Control) <> 0 AndAlso
+                                                    (code = Keys.V OrElse code = Keys.C OrElse code = Keys.X OrElse code = Keys.Z OrElse code = Keys.Y)) Then
+                        Dim e As New KeyEventArgs(keyData)
+                        OnKeyDown(e)
+                        If e.Handled Then Return True
+                    End If
+                End If
+            End If
+            Return MyBase.ProcessCmdKey(msg, keyData)
         End Function
 
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
@@ -910,7 +970,7 @@ Namespace FarPoint.Win.Spread
                         MoveTo(r, nc)
                     Else
                         Dim nr As Integer = NextVisibleRow(sv, r, 1)
-                        If nr >= 0 Then MoveTo(nr, Math.Max(0, NextVisibleCol(sv, -1, 1))) Else If mEditing Then EndEdit(False)
+                        If nr >= 0 Then MoveTo(nr, Math.Max(0, NextVisibleCol(sv, -1, 1, nr))) Else If mEditing Then EndEdit(False)
                     End If
                 Case "MoveToPreviousColumnWrap"
                     Dim pc As Integer = NextVisibleCol(sv, c, -1)
@@ -918,7 +978,7 @@ Namespace FarPoint.Win.Spread
                         MoveTo(r, pc)
                     Else
                         Dim pr As Integer = NextVisibleRow(sv, r, -1)
-                        If pr >= 0 Then MoveTo(pr, Math.Max(0, NextVisibleCol(sv, sv.ColumnCount, -1))) Else If mEditing Then EndEdit(False)
+                        If pr >= 0 Then MoveTo(pr, Math.Max(0, NextVisibleCol(sv, sv.ColumnCount, -1, pr))) Else If mEditing Then EndEdit(False)
                     End If
                 Case "MoveToNextRow"
                     Dim nr As Integer = NextVisibleRow(sv, r, 1)
@@ -1122,7 +1182,11 @@ Namespace FarPoint.Win.Spread
                 Dim a As New PrintPreviewShowingEventArgs(dlg)
                 RaiseEvent PrintPreviewShowing(Me, a)
                 If a.Cancel Then Return
-                dlg.Document = doc
+                If doc.PrinterSettings.IsValid Then
+                    dlg.Document = doc
+                Else
+                    ShowPagesIn(dlg, job)
+                End If
                 dlg.ShowDialog(FindForm())
             Else
                 If pi.ShowPrintDialog Then
@@ -1134,6 +1198,22 @@ Namespace FarPoint.Win.Spread
                 End If
                 doc.Print()
             End If
+        End Sub
+
+        ''' <summary>With no printer installed the preview dialog cannot lay pages out itself: it shows the pages drawn as pictures.</summary>
+        Private Shared Sub ShowPagesIn(dlg As PrintPreviewDialog, job As SheetPrinter)
+            dlg.Document = Nothing
+            Dim old As Control = dlg.Controls("SheetPages")
+            If old IsNot Nothing Then dlg.Controls.Remove(old) : old.Dispose()
+            Dim pnl As New Panel With {.Name = "SheetPages", .Dock = DockStyle.Fill, .AutoScroll = True, .BackColor = SystemColors.AppWorkspace}
+            Dim y As Integer = 10
+            For Each bmp In job.RenderPages()
+                Dim pb As New PictureBox With {.Image = bmp, .SizeMode = PictureBoxSizeMode.AutoSize, .Location = New Point(10, y), .BorderStyle = BorderStyle.FixedSingle}
+                pnl.Controls.Add(pb)
+                y += bmp.Height + 10
+            Next
+            dlg.Controls.Add(pnl)
+            pnl.BringToFront()
         End Sub
 
         Protected Overrides Sub OnResize(e As EventArgs)
@@ -1161,6 +1241,10 @@ Namespace FarPoint.Win.Spread
         End Sub
 
         Private Sub OnBegin(sender As Object, e As PrintEventArgs)
+            Start()
+        End Sub
+
+        Private Sub Start()
             mSheet.EnsureCalculated()
             If mInfo.PrintType = PrintType.CellRange Then
                 mR1 = Math.Max(0, mInfo.RowStart) : mR2 = Math.Min(mSheet.RowCount - 1, mInfo.RowEnd)
@@ -1170,8 +1254,26 @@ Namespace FarPoint.Win.Spread
             End If
             mNextRow = mR1
             mPage = 0
-            mPageCount = CountPages()
+            mPageCount = 0
         End Sub
+
+        ''' <summary>All pages drawn as pictures of a letter-size sheet (for a preview where no printer is installed).</summary>
+        Friend Function RenderPages() As List(Of Bitmap)
+            Dim pages As New List(Of Bitmap)
+            Start()
+            Do
+                Dim bmp As New Bitmap(850, 1100)
+                bmp.SetResolution(100, 100)
+                Dim more As Boolean
+                Using g As Graphics = Graphics.FromImage(bmp)
+                    g.Clear(Color.White)
+                    more = RenderPage(g, New Rectangle(0, 0, 850, 1100))
+                End Using
+                pages.Add(bmp)
+                If Not more OrElse pages.Count > 500 Then Exit Do
+            Loop
+            Return pages
+        End Function
 
         Private ReadOnly Property Zoom As Single
             Get
@@ -1191,8 +1293,7 @@ Namespace FarPoint.Win.Spread
             Return bounds.Height - TextBlockHeight(mInfo.Header) - TextBlockHeight(mInfo.Footer)
         End Function
 
-        Private Function CountPages() As Integer
-            Dim b As Rectangle = PageArea(Document.DefaultPageSettings)
+        Private Function CountPages(b As Rectangle) As Integer
             Dim avail As Single = BodyHeight(b) - If(ShowColHeader(), HeaderRowsHeight(), 0)
             Dim n As Integer = 1
             Dim used As Single = 0
@@ -1206,11 +1307,10 @@ Namespace FarPoint.Win.Spread
             Return n
         End Function
 
-        Private Function PageArea(ps As PageSettings) As Rectangle
+        ''' <summary>The printable part of a page (hundredths of an inch) inside the PrintInfo margins.</summary>
+        Private Function PageArea(page As Rectangle) As Rectangle
             Dim m As PrintMargin = If(mInfo.Margin, New PrintMargin(50, 50, 50, 50, 25, 25))
-            Dim w As Integer = If(ps.Landscape, ps.PaperSize.Height, ps.PaperSize.Width)
-            Dim h As Integer = If(ps.Landscape, ps.PaperSize.Width, ps.PaperSize.Height)
-            Return New Rectangle(m.Left + 25, m.Top, Math.Max(100, w - m.Left - m.Right - 50), Math.Max(100, h - m.Top - m.Bottom))
+            Return New Rectangle(page.Left + m.Left + 25, page.Top + m.Top, Math.Max(100, page.Width - m.Left - m.Right - 50), Math.Max(100, page.Height - m.Top - m.Bottom))
         End Function
 
         Private Function HeaderRowsHeight() As Single
@@ -1222,9 +1322,15 @@ Namespace FarPoint.Win.Spread
         End Function
 
         Private Sub OnPage(sender As Object, e As PrintPageEventArgs)
+            e.HasMorePages = RenderPage(e.Graphics, e.PageBounds)
+            If Not e.HasMorePages Then mNextRow = mR1 : mPage = 0
+        End Sub
+
+        ''' <summary>Draws the next page; True while more pages follow.</summary>
+        Private Function RenderPage(g As Graphics, page As Rectangle) As Boolean
             mPage += 1
-            Dim g As Graphics = e.Graphics
-            Dim b As Rectangle = PageArea(e.PageSettings)
+            Dim b As Rectangle = PageArea(page)
+            If mPageCount = 0 Then mPageCount = CountPages(b)
             Dim y As Single = b.Top
             y += DrawTextBlock(g, mInfo.Header, b, y)
             Dim bottom As Single = b.Bottom - TextBlockHeight(mInfo.Footer)
@@ -1276,9 +1382,8 @@ Namespace FarPoint.Win.Spread
                 mNextRow += 1
             End While
             DrawTextBlock(g, mInfo.Footer, b, bottom)
-            e.HasMorePages = mNextRow <= mR2
-            If Not e.HasMorePages Then mNextRow = mR1 : mPage = 0
-        End Sub
+            Return mNextRow <= mR2
+        End Function
 
         Private Sub DrawPrintCell(g As Graphics, a As Area, r As Integer, c As Integer, text As String, rc As RectangleF, header As Boolean)
             If mInfo.ShowColor OrElse header Then

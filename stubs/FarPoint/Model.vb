@@ -580,8 +580,8 @@ Namespace FarPoint.Win.Spread
         End Property
 
         Private Sub ForEachCell(a As Action(Of CellData))
-            For r As Integer = R1 To R2
-                For c As Integer = C1 To C2
+            For r As Integer = Math.Max(0, R1) To R2
+                For c As Integer = Math.Max(0, C1) To C2
                     a(mArea.GetOrAdd(r, c))
                 Next
             Next
@@ -600,8 +600,8 @@ Namespace FarPoint.Win.Spread
                 Return mArea.GetValue(R1, C1)
             End Get
             Set(v As Object)
-                For r As Integer = R1 To R2
-                    For c As Integer = C1 To C2
+                For r As Integer = Math.Max(0, R1) To R2
+                    For c As Integer = Math.Max(0, C1) To C2
                         mArea.SetValue(r, c, v)
                     Next
                 Next
@@ -613,8 +613,8 @@ Namespace FarPoint.Win.Spread
                 Return mArea.GetText(R1, C1)
             End Get
             Set(v As String)
-                For r As Integer = R1 To R2
-                    For c As Integer = C1 To C2
+                For r As Integer = Math.Max(0, R1) To R2
+                    For c As Integer = Math.Max(0, C1) To C2
                         If Not mArea.SetText(r, c, v) Then mArea.SetValue(r, c, v)
                     Next
                 Next
@@ -635,6 +635,7 @@ Namespace FarPoint.Win.Spread
                                 d.Computed = False
                                 d.Value = Nothing
                             End Sub)
+                If v IsNot Nothing Then mArea.Sheet.mHasFormulas = True
                 mArea.Sheet.DataChanged()
             End Set
         End Property
@@ -741,7 +742,7 @@ Namespace FarPoint.Win.Spread
 
         Default Public ReadOnly Property Item(row As Integer, column As Integer, row2 As Integer, column2 As Integer) As Cell
             Get
-                Return New Cell(mArea, Math.Min(row, row2), Math.Min(column, column2), Math.Max(row, row2), Math.Max(column, column2))
+                Return New Cell(mArea, row, column, row2, column2)
             End Get
         End Property
 
@@ -791,10 +792,13 @@ Namespace FarPoint.Win.Spread
             End Set
         End Property
 
+        Private mIndex As Integer = -1
         Friend ReadOnly Property Index As Integer
             Get
                 If mAxis Is Nothing Then Return -1
-                Return mAxis.Items.IndexOf(Me)
+                If mIndex >= 0 AndAlso mIndex < mAxis.Items.Count AndAlso mAxis.Items(mIndex) Is Me Then Return mIndex
+                mIndex = mAxis.Items.IndexOf(Me)
+                Return mIndex
             End Get
         End Property
 
@@ -843,10 +847,13 @@ Namespace FarPoint.Win.Spread
             End Set
         End Property
 
+        Private mIndex As Integer = -1
         Friend ReadOnly Property Index As Integer
             Get
                 If mAxis Is Nothing Then Return -1
-                Return mAxis.Items.IndexOf(Me)
+                If mIndex >= 0 AndAlso mIndex < mAxis.Items.Count AndAlso mAxis.Items(mIndex) Is Me Then Return mIndex
+                mIndex = mAxis.Items.IndexOf(Me)
+                Return mIndex
             End Get
         End Property
 
@@ -883,7 +890,10 @@ Namespace FarPoint.Win.Spread
             Set(value As String)
                 If value IsNot Nothing AndAlso value.StartsWith("=") Then value = value.Substring(1)
                 mFormula = If(String.IsNullOrEmpty(value), Nothing, value)
-                If Sheet IsNot Nothing Then Sheet.DataChanged()
+                If Sheet IsNot Nothing Then
+                    If mFormula IsNot Nothing Then Sheet.mHasFormulas = True
+                    Sheet.DataChanged()
+                End If
             End Set
         End Property
 

@@ -74,6 +74,7 @@ Namespace FarPoint.Win.Spread
         Private mActiveRow, mActiveCol As Integer
         Private ReadOnly mFunctions As New Dictionary(Of String, FunctionInfo)(StringComparer.OrdinalIgnoreCase)
         Private mCalcDirty As Boolean
+        Friend mHasFormulas As Boolean
         Private mCalculating As Boolean
         Private mModels As SheetViewModels
 
@@ -148,6 +149,7 @@ Namespace FarPoint.Win.Spread
             VerticalGridLine = New GridLine(GridLineType.Flat, Color.LightGray)
             GrayAreaBackColor = SystemColors.ControlDark
             mCalcDirty = True
+            mHasFormulas = False
             Changed()
         End Sub
 
@@ -478,6 +480,7 @@ Namespace FarPoint.Win.Spread
 
         Private Function CompareLines(a As Integer, b As Integer, keys As SortInfo(), byRows As Boolean) As Integer
             For Each k In keys
+                If k Is Nothing Then Continue For
                 Dim va As Object = If(byRows, mData.Peek(a, k.Index), mData.Peek(k.Index, a))
                 Dim vb As Object = If(byRows, mData.Peek(b, k.Index), mData.Peek(k.Index, b))
                 Dim x As Object = If(va Is Nothing, Nothing, DirectCast(va, CellData).Value)
@@ -524,6 +527,7 @@ Namespace FarPoint.Win.Spread
 
         ''' <summary>Copies the selection to the clipboard and empties its cells.</summary>
         Public Sub ClipboardCut()
+            If Owner IsNot Nothing AndAlso Owner.ActiveSheet Is Me Then Owner.PerformAction(SpreadActions.ClipboardCut) : Return
             Dim r1, c1, r2, c2 As Integer
             If Not SelectionBounds(r1, c1, r2, c2) Then Return
             CopyBlock(r1, c1, r2, c2)
@@ -538,6 +542,7 @@ Namespace FarPoint.Win.Spread
 
         ''' <summary>Writes the clipboard's tab-separated text into the cells from the active cell on.</summary>
         Public Sub ClipboardPaste(options As ClipboardPasteOptions)
+            If Owner IsNot Nothing AndAlso Owner.ActiveSheet Is Me Then Owner.PerformAction(SpreadActions.ClipboardPasteValues) : Return
             If Not Clipboard.ContainsText() Then Return
             Dim text As String = Clipboard.GetText()
             Dim lines As String() = text.Replace(vbCrLf, vbLf).Replace(vbCr, vbLf).Split(ChrW(10))
@@ -626,7 +631,17 @@ Namespace FarPoint.Win.Spread
         Friend Function PreferredColumnWidth(a As Area, c As Integer) As Single
             Dim w As Single = 0
             For r As Integer = 0 To Math.Min(a.RowCount, a.StoredRowCount) - 1
-                If a.Peek(r, c) IsNot Nothing Then w = Math.Max(w, MeasureCell(a, r, c, False).Width)
+                If a.Peek(r, c) Is Nothing Then Continue For
+                Dim ct As EditBaseCellType = TryCast(a.GetCellType(r, c), EditBaseCellType)
+                If ct IsNot Nothing AndAlso ct.WordWrap Then
+                    ' a wrapping cell needs room for its longest word
+                    Dim f As Font = a.GetFont(r, c)
+                    For Each word In a.GetText(r, c).Split(New Char() {" "c, ChrW(13), ChrW(10), ChrW(9)}, StringSplitOptions.RemoveEmptyEntries)
+                        w = Math.Max(w, TextRenderer.MeasureText(word, f).Width + 6)
+                    Next
+                Else
+                    w = Math.Max(w, MeasureCell(a, r, c, False).Width)
+                End If
             Next
             Return w
         End Function
@@ -660,6 +675,7 @@ Namespace FarPoint.Win.Spread
 
         Friend Sub EnsureCalculated()
             If Not mCalcDirty OrElse mCalculating Then Return
+            If Not mHasFormulas Then mCalcDirty = False : Return
             mCalculating = True
             Try
                 mCalcDirty = False

@@ -352,6 +352,63 @@ Namespace Microsoft.Office.Interop.Word
             SaveAs(If(_full, CObj(Nothing)))
         End Sub
 
+        ''' <summary>Prints the document's text, a page at a time, through the default printer.</summary>
+        Public Sub PrintOut(Optional Background As Object = Nothing, Optional Append As Object = Nothing, Optional Range As Object = Nothing,
+                            Optional OutputFileName As Object = Nothing, Optional From As Object = Nothing, Optional [To] As Object = Nothing,
+                            Optional Item As Object = Nothing, Optional Copies As Object = Nothing, Optional Pages As Object = Nothing)
+            Dim all As List(Of List(Of String)) = Paginate()
+            Dim n As Integer = 0
+            Using pd As New System.Drawing.Printing.PrintDocument With {.DocumentName = _name}
+                AddHandler pd.PrintPage, Sub(sender, e)
+                                             e.Graphics.PageUnit = System.Drawing.GraphicsUnit.Point
+                                             DrawPage(e.Graphics, all(n))
+                                             n += 1
+                                             e.HasMorePages = n < all.Count
+                                         End Sub
+                pd.Print()
+            End Using
+        End Sub
+
+        ''' <summary>Shows the document's pages (its text laid out on the page size and margins) in a plain window.</summary>
+        Public Sub PrintPreview()
+            Dim f As New System.Windows.Forms.Form With {.Text = _name & " - Print Preview", .Width = 700, .Height = 900}
+            Dim panel As New System.Windows.Forms.FlowLayoutPanel With {.Dock = System.Windows.Forms.DockStyle.Fill, .AutoScroll = True,
+                .FlowDirection = System.Windows.Forms.FlowDirection.TopDown, .WrapContents = False, .BackColor = System.Drawing.Color.Gray}
+            f.Controls.Add(panel)
+            For Each page As List(Of String) In Paginate()
+                Dim bmp As New System.Drawing.Bitmap(CInt(_setup.PageWidth), CInt(_setup.PageHeight))
+                Using g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(bmp)
+                    g.Clear(System.Drawing.Color.White)
+                    DrawPage(g, page)
+                End Using
+                panel.Controls.Add(New System.Windows.Forms.PictureBox With {.Image = bmp, .Size = bmp.Size})
+            Next
+            f.Show()
+        End Sub
+
+        Private Const LineHeight As Single = 12
+
+        ''' <summary>The document's plain text cut into pages of the lines that fit between the margins.</summary>
+        Private Function Paginate() As List(Of List(Of String))
+            Dim perPage As Integer = Math.Max(1, CInt(Math.Floor((_setup.PageHeight - _setup.TopMargin - _setup.BottomMargin) / LineHeight)))
+            Dim all As New List(Of List(Of String))
+            For Each line As String In PlainText().Replace(vbCrLf, vbLf).Split(ControlChars.Lf)
+                If all.Count = 0 OrElse all(all.Count - 1).Count >= perPage Then all.Add(New List(Of String))
+                all(all.Count - 1).Add(line.Replace(vbTab, "    "))
+            Next
+            Return all
+        End Function
+
+        Private Sub DrawPage(g As System.Drawing.Graphics, lines As List(Of String))
+            Using f As New System.Drawing.Font("Times New Roman", 10, System.Drawing.GraphicsUnit.Point)
+                Dim y As Single = _setup.TopMargin
+                For Each line As String In lines
+                    g.DrawString(line, f, System.Drawing.Brushes.Black, _setup.LeftMargin, y)
+                    y += LineHeight
+                Next
+            End Using
+        End Sub
+
         Public Sub Close(Optional SaveChanges As Object = Nothing, Optional OriginalFormat As Object = Nothing, Optional RouteDocument As Object = Nothing)
             If SaveChanges IsNot Nothing AndAlso Not TypeOf SaveChanges Is System.Reflection.Missing AndAlso CInt(SaveChanges) <> 0 Then Save()
             WdState.Docs.Remove(Me)
@@ -837,6 +894,8 @@ Namespace Microsoft.Office.Interop.Word
             _box.ScrollBars = System.Windows.Forms.ScrollBars.Both
             _box.WordWrap = False
             _box.Font = New System.Drawing.Font(System.Drawing.FontFamily.GenericMonospace, 9)
+            _box.BackColor = System.Drawing.Color.White
+            _box.ForeColor = System.Drawing.Color.Black
             _box.Dock = System.Windows.Forms.DockStyle.Fill
             Controls.Add(_box)
         End Sub
@@ -857,15 +916,14 @@ Namespace Microsoft.Office.Interop.Word
             If WdState.Viewer IsNot Nothing Then WdState.Viewer.RefreshView()
         End Sub
 
-        ''' <summary>Shows the window while Word is visible (minimized when Word is), and closes it otherwise.</summary>
+        ''' <summary>Shows the window while Word is visible, and closes it otherwise. WindowState is kept as a property only:
+        ''' the window stays in normal size, as there is no taskbar here to bring a minimized window back from.</summary>
         Friend Shared Sub ShowOrHide()
             If WdState.Visible Then
                 If WdState.Viewer Is Nothing Then
                     WdState.Viewer = New WordViewer()
                     WdState.Viewer.Show()
                 End If
-                WdState.Viewer.WindowState = If(WdState.WindowState = WdWindowState.wdWindowStateMinimize, System.Windows.Forms.FormWindowState.Minimized,
-                                              If(WdState.WindowState = WdWindowState.wdWindowStateMaximize, System.Windows.Forms.FormWindowState.Maximized, System.Windows.Forms.FormWindowState.Normal))
                 WdState.Viewer.RefreshView()
             ElseIf WdState.Viewer IsNot Nothing Then
                 Dim v As WordViewer = WdState.Viewer

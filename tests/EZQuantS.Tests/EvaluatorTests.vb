@@ -27,12 +27,18 @@ Public Class EvaluatorTests
         Return StartTests.WriteEzq("Dollar Unit Sampling", New Double(-1, 1) {}, {New Object() {"D/U", 4, 4000, 100000}}, DusItems)
     End Function
 
+    ''' <summary>File > Open's handler, as it is called with the chosen file in sEZQFile(0).</summary>
+    Friend Shared Sub OpenFile(sFile As String)
+        sEZQFile(0) = sFile
+        OpenFile(sEZQFile(0))
+    End Sub
+
     ''' <summary>Strata tab to detail tab to evaluation, as the user presses Next twice.</summary>
     Private Shared Function Evaluate() As SampleEvaluator_Amounts_form
         Dim frm As SampleEvaluator_Amounts_form = EZQforms.Evaluation_Amounts
         frm.btnNext.PerformClick()
         frm.btnNext.PerformClick()
-        Assert.Equal(2, frm.TabControl.SelectedIndex)
+        Assert.True(frm.TabControl.SelectedIndex = 2, String.Join(" | ", StartTests.Messages))
         Return frm
     End Function
 
@@ -53,7 +59,7 @@ Public Class EvaluatorTests
     Public Sub PhysicalUnitFile_SummaryProjectionContributions()
         StartTests.StartMain()
         Dim sFile As String = PusFile()
-        EZQforms.Main.mnuFileOpen_Click_Handler(sFile)
+        OpenFile(sFile)
         Dim frm = Evaluate()
 
         frm.btnShowSampleSummary.PerformClick()
@@ -84,7 +90,7 @@ Public Class EvaluatorTests
     Public Sub DollarUnitFile_ProjectionLimits_AndCombinedWithPhysicalUnitFile()
         StartTests.StartMain()
         Dim sDus As String = DusFile(), sPus As String = PusFile()
-        EZQforms.Main.mnuFileOpen_Click_Handler(sDus)
+        OpenFile(sDus)
         Assert.Equal(5, Samp_Inf.AppId)
         Dim sheet = Projection(Evaluate(), "95")
         Assert.Equal(3, sheet.ColumnCount)
@@ -144,7 +150,7 @@ Public Class EvaluatorTests
         sEZQFile(0) = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".ezq")
         frm.Save_EZQ_Sampling_File(False)
         frm.Close()
-        EZQforms.Main.mnuFileOpen_Click_Handler(sEZQFile(0))
+        OpenFile(sEZQFile(0))
         Evaluate()
         Assert.Equal(Typed, {Prj(1).QDiff, Prj(1).SE_QDiff, Prj(1).QRatio, Prj(1).SE_QRatio})
         Assert.Empty(StartTests.Messages)

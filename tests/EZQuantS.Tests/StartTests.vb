@@ -107,7 +107,7 @@ Public Class StartTests
         Driver.Dispose()
         If Failure IsNot Nothing Then Throw Failure
         Assert.True(bStartScreen)
-        Assert.True(bEvaluator)
+        Assert.True(bEvaluator, String.Join(" | ", Messages))
         Assert.Equal(sFile, sFileList(0))
     End Sub
 

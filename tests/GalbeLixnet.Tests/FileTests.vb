@@ -31,7 +31,7 @@ Public Class FileTests
         ImpCrv_Inf.AppId = 1
         iDpY = 0
         EZQforms.Main.mnuFileOpen_Click_Handler(sFile)
-        Assert.Empty(StartTests.Messages)
+        Assert.True(StartTests.Messages.Count = 0, String.Join(vbLf, StartTests.Messages))
         Assert.Equal(7, ImpCrv_Inf.AppId)
         With EZQforms.ImpCrvForm
             Assert.Equal(3, iDpY)

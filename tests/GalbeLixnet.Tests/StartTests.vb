@@ -20,6 +20,10 @@ Public Class StartTests
         Next
         Messages.Clear()
         gsAppVer = "2.0.0"
+        ' Sub Main fills the recent-file list from the registry before the main form shows.
+        For i As Integer = 0 To UBound(sFileList)
+            sFileList(i) = String.Empty
+        Next
         EZQforms.Main = New Main_form
         EZQforms.Main.Show()
         Application.DoEvents()
@@ -40,7 +44,7 @@ Public Class StartTests
         ' Start screen, procedure list row 0: projection from a reference lot, unit theory.
         EZQforms.InitOpen.ListBox1.SelectedIndex = 0
         EZQforms.Main.mnuFileNew_Click(Nothing, EventArgs.Empty)
-        Assert.Empty(Messages)
+        Assert.True(Messages.Count = 0, String.Join(vbLf, Messages))
         Assert.False(FormExists(EZQforms.InitOpen))
         Assert.Same(EZQforms.Main, EZQforms.ImpCrvForm.MdiParent)
         Assert.Equal(4, EZQforms.ImpCrvForm.TabControl.SelectedIndex)
@@ -51,7 +55,7 @@ Public Class StartTests
         ImpCrv_Inf.AppId = 3
         sEZQFile(0) = String.Empty
         Assert.True(Initiate_App_Form())
-        Assert.Empty(Messages)
+        Assert.True(Messages.Count = 0, String.Join(vbLf, Messages))
         Assert.Equal(0, EZQforms.ImpCrvForm.TabControl.SelectedIndex)
         Assert.True(EZQforms.ImpCrvForm.optCrvtype_CA.Checked)
         Assert.Equal("imp.data", CurrentAction_ID())

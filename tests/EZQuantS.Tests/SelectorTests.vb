@@ -1,0 +1,277 @@
+Imports System.IO
+Imports EZQuantS
+Imports Xunit
+
+''' <summary>
+''' Amounts sample selection (SampleSelector_Amounts_form) from the start screen: text and Access
+''' imports to the universe summary, dollar unit and physical unit selections, and the saved .ezq
+''' read back by the evaluator.
+''' </summary>
+Public Class SelectorTests
+
+    ''' <summary>
+    ''' 40 amounts: two high ones (25,000 and 18,000), one negative, one zero; absolute total
+    ''' 64,403.00 and net 63,902.00.
+    ''' </summary>
+    Private Shared Function Amounts() As Double()
+        Dim a(39) As Double
+        For i As Integer = 1 To 40
+            a(i - 1) = Math.Round(100 + ((i * 37) Mod 23) * 41.3, 2)
+        Next
+        a(4) = 25000 : a(16) = 18000 : a(22) = -250.5 : a(29) = 0
+        Return a
+    End Function
+
+    ''' <summary>
+    ''' Fixed length records "ID NAME AMOUNT", or delimited "AMOUNT,ID,NAME" under a title line;
+    ''' BadRecord (1-based, 0 for none) gets "n/a" for its amount.
+    ''' </summary>
+    Private Shared Function WriteTextFile(bDelimited As Boolean, Optional BadRecord As Integer = 0) As String
+        Dim sFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N") & If(bDelimited, ".csv", ".txt"))
+        Dim a() As Double = Amounts()
+        Dim sb As New Text.StringBuilder
+        If bDelimited Then sb.Append("Amount,Invoice,Customer" & vbCrLf)
+        For i As Integer = 1 To a.Length
+            Dim sAmt As String = If(i = BadRecord, "n/a", a(i - 1).ToString("0.00"))
+            If bDelimited Then
+                sb.Append(sAmt & "," & i.ToString & ",Customer " & i.ToString & vbCrLf)
+            Else
+                sb.Append(String.Format("{0:00000} {1,-12} {2,10}", i, "Part" & i.ToString, sAmt) & vbCrLf)
+            End If
+        Next
+        File.WriteAllText(sFile, sb.ToString)
+        Return sFile
+    End Function
+
+    ''' <summary>
+    ''' Starts the program, takes AppId from the start screen's list and fills the import dialog
+    ''' as the user does; returns the selector that opens.
+    ''' </summary>
+    Private Shared Function OpenSelector(AppId As Integer, iFileType As Integer, sPath As String) As SampleSelector_Amounts_form
+        StartTests.StartMain()
+        Samp_Inf.AppId = AppId
+        Dim Filler As New Timer With {.Interval = 50, .Enabled = True}
+        AddHandler Filler.Tick,
+            Sub()
+                If EZQforms.GetImportFile Is Nothing OrElse Not EZQforms.GetImportFile.Visible Then Exit Sub
+                Filler.Stop()
+                With EZQforms.GetImportFile
+                    .cmbFileTypes.SelectedIndex = iFileType
+                    .txtFileName.Text = sPath
+                    .btnOK.PerformClick()
+                End With
+            End Sub
+        EZQforms.Main.mnuFileNew_Click(Nothing, EventArgs.Empty)
+        Filler.Dispose()
+        Assert.True(FormExists(EZQforms.Selection_Amounts))
+        Return EZQforms.Selection_Amounts
+    End Function
+
+    ''' <summary>
+    ''' Fixed length import: the amount (columns 20 to 29) and the ID and name as descriptions,
+    ''' then Next to the universe summary.
+    ''' </summary>
+    Private Shared Function ImportFixed(AppId As Integer) As SampleSelector_Amounts_form
+        Dim frm = OpenSelector(AppId, 2, WriteTextFile(False))
+        With frm.spdTextfileFields.Sheets(0)
+            Assert.Equal(3, .RowCount)
+            .Cells(0, 4).Value = 20 : .Cells(0, 5).Value = 29
+            .Cells(2, 4).Value = 1 : .Cells(2, 5).Value = 5 : .Cells(2, 3).Text = "ID"
+        End With
+        frm.btnNext.PerformClick()
+        Assert.Equal(3, frm.TabControl.SelectedIndex)
+        Return frm
+    End Function
+
+    ''' <summary>
+    ''' High dollar option and sampling parameters as typed on the parameters page; OK on both.
+    ''' </summary>
+    Private Shared Sub SelectSample(frm As SampleSelector_Amounts_form, rbtn As RadioButton, txtHi As TextBox, sHi As String,
+                                    sSize As String, sStrata As String, sSeed As String)
+        rbtn.PerformClick()
+        txtHi.Text = sHi
+        frm.btnOK_HiDollar.PerformClick()
+        If sSize IsNot Nothing Then frm.txtSmpParms_SampSize.Text = sSize
+        frm.txtSmpParms_SampStrata.Text = sStrata
+        frm.txtSmpParms_RanStart.Text = String.Empty
+        frm.txtSmpParms_RanStart.Text = sSeed
+        frm.btnOK_SampParms.PerformClick()
+        Assert.False(ProcFlags.NeedToSample)
+    End Sub
+
+    <Fact>
+    Public Sub FixedLengthText_UniverseSummaryAndListing()
+        Dim frm = ImportFixed(2)
+        Dim a() As Double = Amounts()
+        Assert.Equal(40, Universe.Items_Number)
+        Assert.Equal(a.Sum(Function(x) Math.Abs(x)), Universe.AbsoluteAmounts_Total, 6)
+        Assert.Equal(a.Sum(), Universe.NetAmounts_Total, 6)
+        Assert.Equal("40", frm.lblAuditUniverse_count.Text)
+        Assert.Equal(FormatNumText(a.Sum(Function(x) Math.Abs(x)).ToString, 2, True), frm.lblAuditUniverse_amount.Text)
+
+        frm.btnUnivProfile.PerformClick()
+        Assert.Equal("var.sel.univ.profile", CurrentAction_ID())
+        Assert.Equal("40", frm.spdShow_Sheet1.Cells(3, 1).Text)
+        frm.btnBack.PerformClick()
+        Assert.Equal(3, frm.TabControl.SelectedIndex)
+
+        ' The listing shows the records in file order: record number and amount.
+        frm.btnListUniv.PerformClick()
+        Assert.Equal("var.sel.univ.list", CurrentAction_ID())
+        Assert.Equal(1L, CLng(frm.DataGridView_Univ.Rows(0).Cells(0).Value))
+        Assert.Equal(a(0), CDbl(frm.DataGridView_Univ.Rows(0).Cells(2).Value))
+        frm.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Delimited text with a title line and one amount "n/a": the record is left out with the
+    ''' code's message; then a physical unit sample with a 10,000 threshold and two strata: the
+    ''' high dollar items first, each stratum's items drawn from that stratum, the same start
+    ''' giving the same items.
+    ''' </summary>
+    <Fact>
+    Public Sub DelimitedText_NonNumericAmount_ThenPhysicalUnitSelection()
+        Dim frm = OpenSelector(2, 3, WriteTextFile(True, 12))
+        frm.chkTextFileHasFieldTitles.Checked = True
+        Assert.Equal("Amount", frm.spdTextfileFields.Sheets(0).Cells(0, 3).Text)
+        frm.btnNext.PerformClick()
+        Assert.Equal("Non-numeric values were encountered in the amount field for 1 record(s)." & vbCrLf & "The records were ignored",
+                     StartTests.Messages.Single)
+        Assert.Equal(39, Universe.Items_Number)
+        frm.btnNext.PerformClick()
+        Assert.Equal("var.sel.parms", CurrentAction_ID())
+
+        SelectSample(frm, frm.rbtn_ThresholdAmt, frm.txtSmpParms_Hi_ThreshAmt, "10000", "12", "2", "4711")
+        Assert.Equal(2, CInt(Strata(0).ReviewItems))
+        Assert.Equal(2, Samp_Inf.NumberOfStrata)
+        Dim iStart As Integer = CInt(Strata(0).Items), iSpl As Integer = CInt(Strata(0).ReviewItems)
+        For k As Integer = 1 To Samp_Inf.NumberOfStrata
+            Dim InStratum As New HashSet(Of Long)
+            For j As Integer = iStart To iStart + CInt(Strata(k).Items) - 1
+                InStratum.Add(frm.Sort_Index(j))
+            Next
+            For j As Integer = iSpl To iSpl + Strata(k).ReviewItems - 1
+                Assert.Contains(frm.Spl(j), InStratum)
+            Next
+            iStart += CInt(Strata(k).Items) : iSpl += Strata(k).ReviewItems
+        Next
+        Assert.Equal(14, iSpl)
+        Assert.Equal(frm.Sort_Index.Take(2), frm.Spl.Take(2))
+
+        Dim First() As Long = CType(frm.Spl.Clone, Long())
+        frm.txtSmpParms_RanStart.Text = String.Empty
+        frm.txtSmpParms_RanStart.Text = "4711"
+        frm.btnOK_SampParms.PerformClick()
+        Assert.Equal(First, frm.Spl)
+        frm.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Dollar unit sample of 10 review items: two high dollar items and 8 hits at the interval
+    ''' (sampling universe / 8) from a start below one interval, walked over the random order; the
+    ''' same start repeats the selection; the saved .ezq opens in the evaluator with those items.
+    ''' </summary>
+    <Fact>
+    Public Sub DollarUnitSelection_SavedFileOpensInEvaluator()
+        Dim frm = ImportFixed(3)
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "1\n")
+        frm.btnNext.PerformClick()
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "2\n")
+        SelectSample(frm, frm.rbtn_Auto_ReviewItems, frm.txtSmpParms_Hi_ReviewItems, "10", Nothing, "1", "12345")
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "3\n")
+
+        Dim H As Integer = CInt(Strata(0).Items)
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "4\n")
+        Dim Interval As Double = Samp_Inf.SamplingUniverseAmt / 8
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "5\n")
+        Assert.Equal(2, H)
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "6\n")
+        Assert.Equal(8, Samp_Inf.SampleSize)
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "7\n")
+        Assert.Equal(Interval, Samp_Inf.SamplingThresholdAmt, 6)
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "8\n")
+        Assert.InRange(Samp_Inf.FirstDollarHit, 0, Interval)
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "9\n")
+        Dim Hits As New List(Of Long), Cum As Double = 0, NextHit As Double = Samp_Inf.FirstDollarHit
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "10\n")
+        For j As Integer = H To frm.Rand_Index.Length - 1
+            Cum += Math.Abs(frm.InRecord(frm.Rand_Index(j)).Amt)
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "11\n")
+            If Cum >= NextHit Then Hits.Add(frm.Rand_Index(j)) : NextHit += Interval
+        Next
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "12\n")
+        Assert.Equal(8, Hits.Count)
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "13\n")
+        Assert.Equal(Hits.OrderBy(Function(x) x), frm.Spl.Skip(H))
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "14\n")
+
+        Dim First() As Long = CType(frm.Spl.Clone, Long())
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "15\n")
+        frm.txtSmpParms_RanStart.Text = String.Empty
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "16\n")
+        frm.txtSmpParms_RanStart.Text = "12345"
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "17\n")
+        frm.btnOK_SampParms.PerformClick()
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "18\n")
+        Assert.Equal(First, frm.Spl)
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "19\n")
+
+        Dim sFile As String = "/tmp/h8/probe/dus.ezq"
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "20\n")
+        sEZQFile(0) = sFile
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "21\n")
+        SampleFileSave(False)
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "22\n")
+        Dim RecIDs = frm.Spl.Select(Function(x) frm.InRecord(x).RecID).ToList
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "23\n")
+        Dim Amts = frm.Spl.Select(Function(x) frm.InRecord(x).Amt).ToList
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "24\n")
+        frm.Close()
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "25\n")
+
+        EZQforms.Main.mnuFileOpen_Click_Handler(sFile)
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "26\n")
+        Assert.Equal(5, Samp_Inf.AppId)
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "27\n")
+        With EZQforms.Evaluation_Amounts.spdReviewItemsDetail_Sheet1
+            Assert.Equal(10, .RowCount)
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "28\n")
+            For r As Integer = 0 To 9
+                Assert.Equal(RecIDs(r), CLng(.Cells(r, .ColumnCount - 1).Value))
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "29\n")
+                Assert.Equal(Amts(r), CDbl(.Cells(r, .ColumnCount - 4).Value), 2)
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "30\n")
+                Assert.Equal(RecIDs(r), CLng(.Cells(r, 5).Text))
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "31\n")
+            Next
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "32\n")
+        End With
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "33\n")
+        EZQforms.Evaluation_Amounts.Close()
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "34\n")
+        Assert.Empty(StartTests.Messages)
+        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "35\n")
+    End Sub
+
+    ''' <summary>
+    ''' Access import of Debian's Monitor.mdb (mrtg-contrib): table, numeric amount field and a
+    ''' description field chosen, the one record read through the DAO stand-in. Without the file
+    ''' there is nothing to read and the test ends.
+    ''' </summary>
+    <Fact>
+    Public Sub AccessImport_MonitorMdb()
+        Const sMdb As String = "/usr/share/doc/mrtg-contrib/examples/contrib/monitor/Monitor.mdb"
+        If Not File.Exists(sMdb) Then Exit Sub
+        Dim frm = OpenSelector(3, 0, sMdb)
+        Assert.Equal("Monitor_Authenticate", frm.ComboBox_Tables_Queries.Text)
+        frm.lstNumberFields.SelectedItem = "LineSpeed"
+        frm.lstDescFields.SelectedItem = "EMail_Address"
+        frm.btnSelectOne.PerformClick()
+        frm.btnNext.PerformClick()
+        Assert.Equal(3, frm.TabControl.SelectedIndex)
+        Assert.Equal(1, Universe.Items_Number)
+        Assert.Equal(33600, Universe.AbsoluteAmounts_Total)
+        frm.Close()
+    End Sub
+
+End Class

@@ -1,0 +1,38 @@
+Imports EZQuantS
+Imports Xunit
+
+''' <summary>
+''' Amounts sample sizer (SampleSizer_Amounts_form) opened from the start screen (AppId 0).
+''' </summary>
+Public Class SizerTests
+
+    ''' <summary>
+    ''' 1,000 items, 1,000,000, precision 50,000 (5%), 95%, no expected rate. Dollar unit with no
+    ''' errors: 1 - 0.05^(1/n) &lt;= 0.05 first at n = 59 (ln 0.05 / ln 0.95 = 58.4). Physical unit with
+    ''' p = 50%: n0 = (1.969 / 0.05)^2 * 0.25 = 387.7, n = 387.7 / 1.3877 = 279.4, so 280. A missing
+    ''' universe amount first gives the message.
+    ''' </summary>
+    <Fact>
+    Public Sub Sizer_GivesDusAndPusSizes_AndMissingAmountMessage()
+        StartTests.StartMain()
+        Samp_Inf.AppId = 0
+        Assert.True(Initiate_App_Form())
+        Dim frm As SampleSizer_Amounts_form = EZQforms.SampleSizer_Amounts
+        frm.txtUnvItems.Text = "1,000" : frm.txtPrec.Text = "50000" : frm.txtConf.Text = "95"
+        frm.btnNext.PerformClick()
+        Assert.Equal("The universe amount must be more than zero.", StartTests.Messages.Single)
+        Assert.Equal("var.sizer", CurrentAction_ID())
+        frm.txtUnvAmt.Text = "1000000"
+        frm.btnNext.PerformClick()
+        Assert.Equal("var.sizer.output", CurrentAction_ID())
+        Dim Report As New Dictionary(Of String, String)
+        For i As Integer = 0 To frm.spdShow_Sheet1.RowCount - 1
+            Report(frm.spdShow_Sheet1.RowHeader.Cells(i, 0).Text) = frm.spdShow_Sheet1.Cells(i, 0).Text
+        Next
+        Assert.Equal("59", Report("Dollar unit sample size"))
+        Assert.Equal("280", Report("Physical unit sample size"))
+        Assert.Equal(280, Samp_Inf.SampleSize_Recommended)
+        Assert.Equal(280, SPlan.lSmpSize)
+    End Sub
+
+End Class
