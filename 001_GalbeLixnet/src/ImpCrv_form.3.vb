@@ -74,6 +74,8 @@ Partial Public Class ImpCrv_form
                 Else
                     spdData_Sheet1.RowCount = 1
                     ReDim PrjScrn(5)
+                    Integer.TryParse(cmbxDec_Lots.Text, iDpX)
+                    Integer.TryParse(cmbxDec_Hours.Text, iDpY)
                 End If
             Else
                 'cumulative average or unit theory - going to next tab will use EZQ_Common function 

@@ -318,16 +318,16 @@ Module ImprovementCurve
             Add("b, slope coefficient", St.B, 6)
             Add("Slope (%)", 100.0 * 2.0 ^ St.B, 2)
             Select Case iMdl
-                Case 3 : Add("c, equivalent units of improvement retained", St.C, iDpX + 2)
+                Case 3 : Add("c, equivalent units retained", St.C, iDpX + 2)
                 Case 4
-                    Add("Break point, units preceding the break", St.BrkPnt, iDpX)
-                    Add("c, equivalent units of improvement lost", St.C, iDpX + 2)
+                    Add("Units preceding the break", St.BrkPnt, iDpX)
+                    Add("c, equivalent units lost", St.C, iDpX + 2)
                 Case 6 : Add("c, hours per time period", St.C, iDpY + 4)
                 Case 7 To 20
-                    Add("Design change, units preceding the change", St.BrkPnt, iDpX)
-                    Add("a2, first unit value of original work after the change", St.A2, iDpY + 4)
-                    If St.A3 > 0.0 Then
-                        Add("a3, first unit value of added work", St.A3, iDpY + 4)
+                    Add("Units preceding the change", St.BrkPnt, iDpX)
+                    Add("a2, original work after the change", St.A2, iDpY + 4)
+                    If St.A3 > 0.0 Then Add("a3, added work", St.A3, iDpY + 4)
+                    If iMdl = 11 Or iMdl = 12 Or iMdl >= 17 Then
                         Add("b2, slope coefficient of added work", St.B2, 6)
                         Add("Slope of added work (%)", 100.0 * 2.0 ^ St.B2, 2)
                     End If
@@ -342,8 +342,8 @@ Module ImprovementCurve
             Add("Degrees of freedom, residual", St.DFRes, 0)
             Add("F ratio", St.FCalc, 3)
             Add("Comparative assurance (%)", St.CompAssure, 1)
-            If iMdl = 3 Or iMdl = 4 Or iMdl >= 6 Then Add("Assurance of improvement over the standard unit curve (%)", St.CompAssure2, 1)
-            If ImpCrv_Inf.PrecursorModel >= 9 Then Add("Assurance of improvement from the unique slope (%)", St.CompAssure3, 1)
+            If iMdl = 3 Or iMdl = 4 Or iMdl >= 6 Then Add("Assurance of a better fit than the unit curve (%)", St.CompAssure2, 1)
+            If ImpCrv_Inf.PrecursorModel >= 9 Then Add("Assurance of a better fit from the added slope (%)", St.CompAssure3, 1)
 
             NewReportSheet(FPSpd, FPSheet, New String() {"Coefficient or Statistic", "Value"}, sLbl.Count)
             With FPSheet
@@ -381,7 +381,8 @@ Module ImprovementCurve
                     dMid = dMidPoint(dCalc, iLot)
                     .Cells(iLot, 0).CellType = NumType(0)
                     .Cells(iLot, 0).Value = iLot + 1
-                    .Cells(iLot, 1, iLot, 3).CellType = NumType(iDpX)
+                    .Cells(iLot, 1, iLot, 2).CellType = NumType(iDpX)
+                    .Cells(iLot, 3).CellType = NumType(iDpX + 2)
                     .Cells(iLot, 4, iLot, 6).CellType = NumType(iDpY + 1)
                     .Cells(iLot, 7).CellType = NumType(1)
                     .Cells(iLot, 1).Value = ICLotData(iLot).Bgn
@@ -548,10 +549,8 @@ Module ImprovementCurve
                     Case 7 To 20
                         sAddRow(FPSheet, "Design change at unit", iDpX, , .BrkPnt)
                         sAddRow(FPSheet, "a2, original work after the change", iDpY + 4, , .A2)
-                        If .A3 > 0.0 Then
-                            sAddRow(FPSheet, "a3, added work", iDpY + 4, , .A3)
-                            sAddRow(FPSheet, "b2, slope coefficient of added work", 6, , .B2)
-                        End If
+                        If .A3 > 0.0 Then sAddRow(FPSheet, "a3, added work", iDpY + 4, , .A3)
+                        If iMdl = 11 Or iMdl = 12 Or iMdl >= 17 Then sAddRow(FPSheet, "b2, slope coefficient of added work", 6, , .B2)
                 End Select
                 AddProjLotRows(FPSheet, sB, sA)
             End With
@@ -657,6 +656,9 @@ Module ImprovementCurve
     Friend Sub ViewClearSavedPoints(ByVal CallingForm As ImpCrv_form)
         Try
             EZQforms.ProjSaves = New ProjSaves_form
+            ' Under Mono the AutoSize button panel measures 0 x 0 and moves its right-anchored
+            ' buttons out of sight, so it is given the size the buttons need.
+            With EZQforms.ProjSaves.Panel1 : .AutoSize = False : .Size = New Size(.Width + 5 - EZQforms.ProjSaves.btnDel.Left, EZQforms.ProjSaves.btnDel.Bottom + 3) : End With
             Dim sHdr As New List(Of String)(New String() {"Units Preceding Lot", "Lot End"})
             Dim iRow() As Integer = {2, 3}
             If ImpCrv_Inf.AppId = 7 Then sHdr.Add("Time Periods") : iRow = {2, 3, 5}
@@ -693,6 +695,7 @@ Module ImprovementCurve
                 End If
             End With
             SizeRowsAndCols(EZQforms.ProjSaves.spdProjSaves.Sheets(0), False, 1.1F, 1.1F)
+            With EZQforms.ProjSaves : .Width = Math.Max(.Width, .Width - .Panel2.Width + GetSheetWidth(.spdProjSaves, .spdProjSaves.Sheets(0)) + 10) : End With
             EZQforms.ProjSaves.btnDel.Enabled = False
             DisablePredecessorForm(CallingForm)
             EZQforms.ProjSaves.ShowDialog()
@@ -714,11 +717,11 @@ Module ImprovementCurve
         Try
             With EZQforms.ImpCrvForm
                 Dim sWhat As String = If(ImpCrv_Inf.AppId = 8, "design change", "production break")
-                .lbl_UnitsPreceding.Text = "Enter or select the cumulative number of units preceding the " & sWhat & "." &
+                .lbl_UnitsPreceding.Text = "Enter or select the cumulative units preceding the " & sWhat & "." &
                     vbCrLf & "For a graph of the lot data itself, click the graph data button."
                 .grpbx_UnitPreceding.Text = "Units preceding " & If(ImpCrv_Inf.AppId = 8, "change", "break")
-                .lblBrkPnt_1.Text = "Lots preceding " & If(ImpCrv_Inf.AppId = 8, "change", "break")
-                .lblBrkPnt_2.Text = "Lots following " & If(ImpCrv_Inf.AppId = 8, "change", "break")
+                .lblBrkPnt_1.Text = If(ImpCrv_Inf.AppId = 8, "Lots before change", "Lots preceding break")
+                .lblBrkPnt_2.Text = If(ImpCrv_Inf.AppId = 8, "Lots after change", "Lots following break")
                 .pnl_DesignChangeSpecs.Visible = ImpCrv_Inf.AppId = 8
                 .DataGridView_Lots.Rows.Clear()
                 If ICLotData IsNot Nothing Then

@@ -263,9 +263,10 @@ Module Module1
     End Function
 
     ''' <summary>
-    ''' Loads the lots of a file into FPSheet (columns 0, 1, 3 and 4) and sets AppId, Model and the
-    ''' decimal places. It runs inside ImpCrv_form's constructor, so it does not use
-    ''' EZQforms.ImpCrvForm. OKToSave becomes True only after a full read.
+    ''' Loads the lots of a file into FPSheet (columns 0, 1, 3 and 4) and sets the decimal places;
+    ''' AppId and Model were set from the header before the form was built. It runs inside
+    ''' ImpCrv_form's constructor, so it does not use EZQforms.ImpCrvForm. OKToSave becomes True
+    ''' only after a full read.
     ''' </summary>
     Friend Function bRead_EZQImprovementCurveFile(ByRef File As String, ByRef FPSheet As SheetView) As Boolean
         Try
@@ -281,11 +282,9 @@ Module Module1
                 Dim sCurrentRow As String()
                 MyTextFieldParser.ReadLine()
                 sCurrentRow = MyTextFieldParser.ReadFields()
-                ImpCrv_Inf.AppId = CInt(sCurrentRow(0))
-                ImpCrv_Inf.Model = CInt(sCurrentRow(1))
                 iDpX = CInt(sCurrentRow(2))
                 iDpY = CInt(sCurrentRow(3))
-                If ImpCrv_Inf.AppId = 6 Or ImpCrv_Inf.AppId = 8 Then
+                If sCurrentRow(0) = "6" Or sCurrentRow(0) = "8" Then
                     sFileSpecs = MyTextFieldParser.ReadFields()
                     ReDim Preserve sFileSpecs(8)
                 End If

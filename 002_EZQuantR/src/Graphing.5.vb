@@ -206,7 +206,7 @@ Partial Module Graphing
                 ' The chart is built on a sheet with this fixed name, so any sheet already using
                 ' it in the host workbook is replaced.
                 .sWkSht = "XLGraphHidden"
-                bWkBkOrg = (.WkBk Is Nothing)
+                bWkBkOrg = (.WkBk Is Nothing) OrElse Not bWorkBookExists(.sWkBk, MyExcel)
                 If bWkBkOrg Then
                     If GetNewWorkbook(MyExcel, .WkBk) Then
                         .sWkBk = .WkBk.Name

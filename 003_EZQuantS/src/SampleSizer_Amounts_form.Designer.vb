@@ -212,14 +212,14 @@ Partial Class SampleSizer_Amounts_form
         'lblHiDlrNum
         '
         Me.lblHiDlrNum.AutoSize = True
-        Me.lblHiDlrNum.Location = New System.Drawing.Point(100, 60)
+        Me.lblHiDlrNum.Location = New System.Drawing.Point(120, 60)
         Me.lblHiDlrNum.Name = "lblHiDlrNum"
         Me.lblHiDlrNum.Text = "Number"
         '
         'txtHiDlrNum
         '
         Me.txtHiDlrNum.Enabled = False
-        Me.txtHiDlrNum.Location = New System.Drawing.Point(170, 56)
+        Me.txtHiDlrNum.Location = New System.Drawing.Point(200, 56)
         Me.txtHiDlrNum.Name = "txtHiDlrNum"
         Me.txtHiDlrNum.Size = New System.Drawing.Size(110, 26)
         Me.txtHiDlrNum.TabIndex = 2
@@ -228,14 +228,14 @@ Partial Class SampleSizer_Amounts_form
         'lblHiDlrAmt
         '
         Me.lblHiDlrAmt.AutoSize = True
-        Me.lblHiDlrAmt.Location = New System.Drawing.Point(300, 60)
+        Me.lblHiDlrAmt.Location = New System.Drawing.Point(330, 60)
         Me.lblHiDlrAmt.Name = "lblHiDlrAmt"
         Me.lblHiDlrAmt.Text = "Amount"
         '
         'txtHiDlrAmt
         '
         Me.txtHiDlrAmt.Enabled = False
-        Me.txtHiDlrAmt.Location = New System.Drawing.Point(370, 56)
+        Me.txtHiDlrAmt.Location = New System.Drawing.Point(400, 56)
         Me.txtHiDlrAmt.Name = "txtHiDlrAmt"
         Me.txtHiDlrAmt.Size = New System.Drawing.Size(180, 26)
         Me.txtHiDlrAmt.TabIndex = 3

@@ -294,7 +294,7 @@ Partial Class Sampling_Attributes_form
         Me.TableLayoutSizer.Name = "TableLayoutSizer"
         Me.TableLayoutSizer.Padding = New System.Windows.Forms.Padding(10, 5, 10, 0)
         Me.TableLayoutSizer.RowCount = 8
-        For Each iHt As Single In New Single() {62.0!, 58.0!, 58.0!, 58.0!, 58.0!, 58.0!, 36.0!, 36.0!}
+        For Each iHt As Single In New Single() {62.0!, 62.0!, 62.0!, 62.0!, 62.0!, 62.0!, 36.0!, 36.0!}
             Me.TableLayoutSizer.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, iHt))
         Next
         Me.TableLayoutSizer.TabIndex = 0

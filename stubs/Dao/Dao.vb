@@ -12,6 +12,8 @@ Imports System.Text
 
 Namespace Microsoft.Office.Interop.Access.Dao
 
+    ' The enums the programs name; DataTypeEnum also has the types that Field.Type gives for other fields
+    ' (the numbers DAO gives them).
     Public Enum DataTypeEnum As Short
         dbBoolean = 1
         dbByte = 2
@@ -27,42 +29,17 @@ Namespace Microsoft.Office.Interop.Access.Dao
         dbMemo = 12
         dbGUID = 15
         dbBigInt = 16
-        dbVarBinary = 17
-        dbChar = 18
         dbNumeric = 19
         dbDecimal = 20
         dbFloat = 21
-        dbTime = 22
-        dbTimeStamp = 23
     End Enum
 
     Public Enum RecordsetTypeEnum
-        dbOpenTable = 1
         dbOpenDynaset = 2
-        dbOpenSnapshot = 4
-        dbOpenForwardOnly = 8
-        dbOpenDynamic = 16
     End Enum
 
     Public Enum RecordsetOptionEnum
-        dbDenyWrite = 1
-        dbDenyRead = 2
         dbReadOnly = 4
-        dbAppendOnly = 8
-        dbInconsistent = 16
-        dbConsistent = 32
-        dbSQLPassThrough = 64
-        dbForwardOnly = 256
-        dbSeeChanges = 512
-    End Enum
-
-    Public Enum TableDefAttributeEnum
-        dbAttachExclusive = 65536
-        dbAttachSavePWD = 131072
-        dbSystemObject = -2147483646
-        dbAttachedTable = 1073741824
-        dbAttachedODBC = 536870912
-        dbHiddenObject = 1
     End Enum
 
     ''' <summary>Runs the mdbtools programs on one database file.</summary>
@@ -244,14 +221,11 @@ Namespace Microsoft.Office.Interop.Access.Dao
             Return New Database(full)
         End Function
 
-        Public ReadOnly Property Version As String
-            Get
-                Return "12.0"
-            End Get
-        End Property
     End Class
 
     Public Class Database
+        ''' <summary>DAO's dbSystemObject attribute of a system table.</summary>
+        Private Const SystemObject As Integer = -2147483646
         Private ReadOnly _path As String
         Private _tables As TableDefs
         Private _queries As QueryDefs
@@ -260,12 +234,6 @@ Namespace Microsoft.Office.Interop.Access.Dao
         Friend Sub New(path As String)
             _path = path
         End Sub
-
-        Public ReadOnly Property Name As String
-            Get
-                Return _path
-            End Get
-        End Property
 
         Friend Function FieldsOf(table As String) As List(Of FieldInfo)
             Dim l As List(Of FieldInfo) = Nothing
@@ -282,7 +250,7 @@ Namespace Microsoft.Office.Interop.Access.Dao
                     Dim user As New HashSet(Of String)(MdbTools.Lines(MdbTools.Run("mdb-tables", "-1", _path)), StringComparer.OrdinalIgnoreCase)
                     Dim l As New List(Of TableDef)
                     For Each t As String In MdbTools.Lines(MdbTools.Run("mdb-tables", "-1", "-S", _path))
-                        l.Add(New TableDef(Me, t, If(user.Contains(t), 0, TableDefAttributeEnum.dbSystemObject)))
+                        l.Add(New TableDef(Me, t, If(user.Contains(t), 0, SystemObject)))
                     Next
                     _tables = New TableDefs(l)
                 End If
@@ -358,8 +326,6 @@ Namespace Microsoft.Office.Interop.Access.Dao
             Return New Recordset(idx.Select(Function(k) fields(k)).ToList(), picked)
         End Function
 
-        Public Sub Close()
-        End Sub
     End Class
 
     Public Class TableDef
@@ -389,12 +355,6 @@ Namespace Microsoft.Office.Interop.Access.Dao
             _l = l
         End Sub
 
-        Public ReadOnly Property Count As Short
-            Get
-                Return CShort(_l.Count)
-            End Get
-        End Property
-
         Default Public ReadOnly Property Item(Index As Object) As TableDef
             Get
                 If TypeOf Index Is String Then
@@ -422,7 +382,7 @@ Namespace Microsoft.Office.Interop.Access.Dao
 
         Public Property Name As String
 
-        Public ReadOnly Property SQL As String
+        Friend ReadOnly Property SQL As String
             Get
                 Return _db.QuerySql(Name)
             End Get
@@ -448,12 +408,6 @@ Namespace Microsoft.Office.Interop.Access.Dao
         Friend Sub New(l As List(Of QueryDef))
             _l = l
         End Sub
-
-        Public ReadOnly Property Count As Short
-            Get
-                Return CShort(_l.Count)
-            End Get
-        End Property
 
         Default Public ReadOnly Property Item(Index As Object) As QueryDef
             Get
@@ -627,12 +581,6 @@ Namespace Microsoft.Office.Interop.Access.Dao
             If EOF Then Throw New COMException("No current record.", -2146825267)
             _pos += 1
             Reach()
-        End Sub
-
-        Public Sub MovePrevious()
-            CheckOpen()
-            If BOF Then Throw New COMException("No current record.", -2146825267)
-            _pos -= 1
         End Sub
 
         ''' <summary>Moves Rows records from the current one; past either end it stops at EOF or BOF.</summary>

@@ -28,7 +28,7 @@ Namespace Microsoft.Office.Interop.Excel
         Friend Shared Visible As Boolean
         Friend Shared ScreenUpdating As Boolean = True
         Friend Shared DisplayAlerts As Boolean = True
-        Friend Shared WindowState As XlWindowState = XlWindowState.xlNormal
+        Friend Shared WindowState As XlWindowState = CType(-4143, XlWindowState)   ' Excel's xlNormal
         Friend Shared SheetsInNewWorkbook As Integer = 1
         Friend Shared BookCounter As Integer
         Friend Shared ReadOnly Apps As New List(Of WeakReference)
@@ -64,12 +64,6 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         Public ReadOnly Property Application As Application
-            Get
-                Return Me
-            End Get
-        End Property
-
-        Public ReadOnly Property Parent As Object
             Get
                 Return Me
             End Get
@@ -219,11 +213,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
-        Public Property UserControl As Boolean
-        Public Property Interactive As Boolean = True
-        Public Property EnableEvents As Boolean = True
-        Public Property CutCopyMode As Object = False
-
         ''' <summary>Keystrokes sent to Excel: the stand-in has no keyboard modes to leave, so there is nothing to do.</summary>
         Public Sub SendKeys(Keys As Object, Optional Wait As Object = Nothing)
         End Sub
@@ -246,18 +235,6 @@ Namespace Microsoft.Office.Interop.Excel
         Friend Sub New(app As Application)
             _app = app
         End Sub
-
-        Public ReadOnly Property Application As Application
-            Get
-                Return _app
-            End Get
-        End Property
-
-        Public ReadOnly Property Parent As Object
-            Get
-                Return _app
-            End Get
-        End Property
 
         Public ReadOnly Property Count As Integer
             Get
@@ -313,29 +290,23 @@ Namespace Microsoft.Office.Interop.Excel
             Return nb
         End Function
 
-        Public Sub Close()
-            For Each wb As Workbook In XlState.Books.ToArray()
-                wb.Close()
-            Next
-        End Sub
-
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return XlState.Books.ToArray().GetEnumerator()
         End Function
     End Class
 
     Public Class Workbook
-        Private ReadOnly _app As Application
+        Friend ReadOnly App As Application
         Private _name As String
         Private _full As String
         Friend ReadOnly SheetList As New List(Of Worksheet)
         Friend ActiveWs As Worksheet
         Friend SheetCounter As Integer
         Friend WindowVisible As Boolean = True
-        Friend WindowStateValue As XlWindowState = XlWindowState.xlNormal
+        Friend WindowStateValue As XlWindowState = CType(-4143, XlWindowState)   ' Excel's xlNormal
 
         Friend Sub New(app As Application, name As String, fullName As String)
-            _app = app
+            App = app
             _name = name
             _full = fullName
             XlState.Books.Add(Me)
@@ -373,15 +344,9 @@ Namespace Microsoft.Office.Interop.Excel
             XlState.Touch()
         End Sub
 
-        Public ReadOnly Property Application As Application
-            Get
-                Return _app
-            End Get
-        End Property
-
         Public ReadOnly Property Parent As Object
             Get
-                Return _app
+                Return App
             End Get
         End Property
 
@@ -391,17 +356,10 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public ReadOnly Property FullName As String
+        Friend ReadOnly Property FullName As String
             Get
                 If _full Is Nothing Then Return _name
                 Return _full
-            End Get
-        End Property
-
-        Public ReadOnly Property Path As String
-            Get
-                If _full Is Nothing Then Return String.Empty
-                Return IO.Path.GetDirectoryName(_full)
             End Get
         End Property
 
@@ -437,7 +395,7 @@ Namespace Microsoft.Office.Interop.Excel
         Public Sub BreakLink(Name As String, Type As XlLinkType)
         End Sub
 
-        Public Sub Save()
+        Friend Sub Save()
             If _full Is Nothing Then
                 SaveAs(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), _name & ".xlsx"))
             Else
@@ -483,18 +441,6 @@ Namespace Microsoft.Office.Interop.Excel
         Friend Sub New(wb As Workbook)
             _wb = wb
         End Sub
-
-        Public ReadOnly Property Parent As Object
-            Get
-                Return _wb
-            End Get
-        End Property
-
-        Public ReadOnly Property Application As Application
-            Get
-                Return _wb.Application
-            End Get
-        End Property
 
         Public ReadOnly Property Count As Integer
             Get
@@ -542,12 +488,6 @@ Namespace Microsoft.Office.Interop.Excel
             _wb = wb
         End Sub
 
-        Public ReadOnly Property Caption As Object
-            Get
-                Return _wb.Name
-            End Get
-        End Property
-
         Public Property Visible As Boolean
             Get
                 Return _wb.WindowVisible
@@ -567,21 +507,11 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
-        Public Sub Activate()
-            _wb.ActivateBook()
-        End Sub
     End Class
 
     ''' <summary>Application.Windows: one window per open workbook (the real type is named Windows, which would clash with
     ''' System.Windows in the programs' files).</summary>
     Public Class XlWindows_RealNameIsWindows
-        Implements IEnumerable
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return XlState.Books.Count
-            End Get
-        End Property
 
         Default Public ReadOnly Property Item(Index As Object) As Window
             Get
@@ -597,13 +527,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Dim l As New List(Of Window)
-            For Each wb As Workbook In XlState.Books
-                l.Add(New Window(wb))
-            Next
-            Return l.GetEnumerator()
-        End Function
     End Class
 
     Public Class AutoRecover
@@ -618,7 +541,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
-        Public Property Enabled As Boolean = True
     End Class
 
     ''' <summary>Worksheet functions over ranges, arrays and numbers.</summary>
@@ -646,13 +568,6 @@ Namespace Microsoft.Office.Interop.Excel
             Return l.Max()
         End Function
 
-        Public Function Sum(Arg1 As Object, Optional Arg2 As Object = Nothing, Optional Arg3 As Object = Nothing) As Double
-            Return Numbers(Arg1, Arg2, Arg3).Sum()
-        End Function
-
-        Public Function Count(Arg1 As Object, Optional Arg2 As Object = Nothing, Optional Arg3 As Object = Nothing) As Double
-            Return Numbers(Arg1, Arg2, Arg3).Count
-        End Function
     End Class
 
     ''' <summary>Helpers for COM-style optional arguments and values.</summary>

@@ -12,18 +12,11 @@ Imports System.Runtime.InteropServices
 Namespace Microsoft.Office.Interop.Excel
 
     Public Class ChartObjects
-        Implements IEnumerable
         Private ReadOnly _ws As Worksheet
 
         Friend Sub New(ws As Worksheet)
             _ws = ws
         End Sub
-
-        Public ReadOnly Property Parent As Object
-            Get
-                Return _ws
-            End Get
-        End Property
 
         Public ReadOnly Property Count As Integer
             Get
@@ -54,14 +47,6 @@ Namespace Microsoft.Office.Interop.Excel
             Return co
         End Function
 
-        Public Sub Delete()
-            _ws.ChartObjs.Clear()
-            _ws.Changed()
-        End Sub
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return _ws.ChartObjs.ToArray().GetEnumerator()
-        End Function
     End Class
 
     Public Class ChartObject
@@ -87,30 +72,13 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public ReadOnly Property Parent As Object
-            Get
-                Return Ws
-            End Get
-        End Property
-
-        Public Property Name As String
-        Public Property Left As Double
-        Public Property Top As Double
+        Friend Name As String
+        Friend Left As Double
+        Friend Top As Double
         Public Property Width As Double
         Public Property Height As Double
-        Public Property Placement As Object = XlPlacement.xlMoveAndSize
-        Public Property Visible As Boolean = True
+        Public Property Placement As Object = 1   ' Excel's xlMoveAndSize
 
-        Public Sub Delete()
-            Ws.ChartObjs.Remove(Me)
-            Ws.Changed()
-        End Sub
-
-        Public Sub Activate()
-        End Sub
-
-        Public Sub [Select](Optional Replace As Object = Nothing)
-        End Sub
     End Class
 
     ''' <summary>The members the programs reach on a chart (the real library declares them on _Chart).</summary>
@@ -159,25 +127,7 @@ Namespace Microsoft.Office.Interop.Excel
             Return c
         End Function
 
-        Public ReadOnly Property Parent As Object
-            Get
-                Return Owner
-            End Get
-        End Property
-
-        Public ReadOnly Property Application As Application
-            Get
-                Return Owner.Ws.Application
-            End Get
-        End Property
-
-        Public ReadOnly Property Name As String
-            Get
-                Return Owner.Ws.Name & " " & Owner.Name
-            End Get
-        End Property
-
-        Public Property ChartType As XlChartType = XlChartType.xlColumnClustered
+        Public Property ChartType As XlChartType = CType(51, XlChartType)   ' Excel's xlColumnClustered
         Public Property HasTitle As Boolean
         Public Property HasLegend As Boolean = True
 
@@ -256,12 +206,6 @@ Namespace Microsoft.Office.Interop.Excel
             Return True
         End Function
 
-        Public Sub Activate()
-        End Sub
-
-        Public Sub [Select](Optional Replace As Object = Nothing)
-        End Sub
-
         Friend Sub Changed()
             If Owner IsNot Nothing AndAlso Owner.Ws IsNot Nothing Then Owner.Ws.Book.Saved = False
         End Sub
@@ -289,12 +233,6 @@ Namespace Microsoft.Office.Interop.Excel
             Get
                 If _full Then Return _c.SeriesList
                 Return _c.SeriesList.Where(Function(s) Not s.Filtered).ToList()
-            End Get
-        End Property
-
-        Public ReadOnly Property Parent As Object
-            Get
-                Return _c
             End Get
         End Property
 
@@ -340,7 +278,7 @@ Namespace Microsoft.Office.Interop.Excel
             Return last
         End Function
 
-        Public Function NewSeries() As Series
+        Friend Function NewSeries() As Series
             Dim s As New Series(_c)
             s.Name = "Series" & (_c.SeriesList.Count + 1)
             _c.SeriesList.Add(s)
@@ -411,12 +349,6 @@ Namespace Microsoft.Office.Interop.Excel
             Return a
         End Function
 
-        Public ReadOnly Property Parent As Object
-            Get
-                Return _c
-            End Get
-        End Property
-
         Public Property Name As String
 
         Public Property Values As Object
@@ -452,7 +384,7 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
-        Public Property MarkerStyle As XlMarkerStyle = XlMarkerStyle.xlMarkerStyleAutomatic
+        Public Property MarkerStyle As XlMarkerStyle = CType(-4105, XlMarkerStyle)   ' Excel's xlMarkerStyleAutomatic
         Public Property MarkerSize As Integer = 5
         Private _fore As Integer?
 
@@ -477,17 +409,6 @@ Namespace Microsoft.Office.Interop.Excel
             Return palette(k Mod palette.Length)
         End Function
         Public Property InvertIfNegative As Boolean
-        Public Property Smooth As Boolean
-        Public Property AxisGroup As XlAxisGroup = XlAxisGroup.xlPrimary
-        Public Property HasDataLabels As Boolean
-
-        Public Property ChartType As XlChartType
-            Get
-                Return _c.ChartType
-            End Get
-            Set(value As XlChartType)
-            End Set
-        End Property
 
         Public ReadOnly Property Border As Border
             Get
@@ -495,11 +416,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public Function Delete() As Object
-            _c.SeriesList.Remove(Me)
-            _c.Changed()
-            Return True
-        End Function
     End Class
 
     Public Class Axis
@@ -527,12 +443,6 @@ Namespace Microsoft.Office.Interop.Excel
             a.MajorTickMark = MajorTickMark : a.MinorTickMark = MinorTickMark
             a.AxisTitle.Caption = AxisTitle.Caption
         End Sub
-
-        Public ReadOnly Property Parent As Object
-            Get
-                Return _c
-            End Get
-        End Property
 
         Public Property Type As XlAxisType
             Get
@@ -696,13 +606,11 @@ Namespace Microsoft.Office.Interop.Excel
 
         Public Property ScaleType As XlScaleType = XlScaleType.xlScaleLinear
         Public Property CrossesAt As Double
-        Public Property Crosses As Object = Constants.xlAutomatic
         Public Property HasTitle As Boolean
         Public Property HasMajorGridlines As Boolean
         Public Property HasMinorGridlines As Boolean
         Public Property MajorTickMark As XlTickMark = XlTickMark.xlTickMarkOutside
-        Public Property MinorTickMark As XlTickMark = XlTickMark.xlTickMarkNone
-        Public Property ReversePlotOrder As Boolean
+        Public Property MinorTickMark As XlTickMark = CType(-4142, XlTickMark)   ' Excel's xlTickMarkNone
 
         Public ReadOnly Property AxisTitle As AxisTitle
             Get
@@ -728,11 +636,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public ReadOnly Property Border As Border
-            Get
-                Return New Border(Fmt, "Border.")
-            End Get
-        End Property
     End Class
 
     Public Class AxisTitle
@@ -740,26 +643,12 @@ Namespace Microsoft.Office.Interop.Excel
 
         Public Property Caption As String = String.Empty
 
-        Public Property Text As String
-            Get
-                Return Caption
-            End Get
-            Set(value As String)
-                Caption = value
-            End Set
-        End Property
-
-        Public Property Orientation As Object = Constants.xlHorizontal
-
         Public ReadOnly Property Font As Font
             Get
                 Return New Font(_fmt, "Font.")
             End Get
         End Property
 
-        Public Function Characters(Optional Start As Object = Nothing, Optional Length As Object = Nothing) As Characters
-            Return New Characters(Function() Caption, Sub(v) Caption = v, _fmt, Start, Length)
-        End Function
     End Class
 
     Public Class ChartTitle
@@ -767,24 +656,12 @@ Namespace Microsoft.Office.Interop.Excel
 
         Public Property Text As String = String.Empty
 
-        Public Property Caption As String
-            Get
-                Return Text
-            End Get
-            Set(value As String)
-                Text = value
-            End Set
-        End Property
-
         Public ReadOnly Property Font As Font
             Get
                 Return New Font(_fmt, "Font.")
             End Get
         End Property
 
-        Public Function Characters(Optional Start As Object = Nothing, Optional Length As Object = Nothing) As Characters
-            Return New Characters(Function() Text, Sub(v) Text = v, _fmt, Start, Length)
-        End Function
     End Class
 
     Public Class TickLabels
@@ -796,7 +673,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public Property NumberFormat As Object = "General"
     End Class
 
     Public Class Gridlines
@@ -830,14 +706,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public ReadOnly Property Interior As Interior
-            Get
-                Return New Interior(_fmt, "Interior.")
-            End Get
-        End Property
-
-        Public Property Position As Object = -4152
-
         ''' <summary>The legend's entries: one per visible series not deleted from the legend.</summary>
         Public Function LegendEntries(Optional Index As Object = Nothing) As Object
             Dim le As New LegendEntries(Me, _c.SeriesList.Where(Function(s) Not s.Filtered AndAlso Not Deleted.Contains(s)).ToList())
@@ -847,7 +715,6 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
     Public Class LegendEntries
-        Implements IEnumerable
         Private ReadOnly _l As Legend
         Private ReadOnly _s As List(Of Series)
 
@@ -870,9 +737,6 @@ Namespace Microsoft.Office.Interop.Excel
         End Get
         End Property
 
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return _s.Select(Function(s) New LegendEntry(_l, s)).ToList().GetEnumerator()
-        End Function
     End Class
 
     Public Class LegendEntry
@@ -912,14 +776,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
-        Public Property MarkerStyle As XlMarkerStyle
-            Get
-                Return _s.MarkerStyle
-            End Get
-            Set(value As XlMarkerStyle)
-                _s.MarkerStyle = value
-            End Set
-        End Property
     End Class
 
     Public Class ChartArea
@@ -942,25 +798,7 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public ReadOnly Property Font As Font
-            Get
-                Return New Font(_fmt, "Font.")
-            End Get
-        End Property
-
         Public Property AutoScaleFont As Object = True
-
-        Public ReadOnly Property Width As Double
-            Get
-                Return _c.Owner.Width
-            End Get
-        End Property
-
-        Public ReadOnly Property Height As Double
-            Get
-                Return _c.Owner.Height
-            End Get
-        End Property
 
         ''' <summary>Puts the chart's picture on the clipboard.</summary>
         Public Function Copy() As Object
@@ -968,9 +806,6 @@ Namespace Microsoft.Office.Interop.Excel
             Return True
         End Function
 
-        Public Function [Select]() As Object
-            Return True
-        End Function
     End Class
 
     ''' <summary>The plot area: where the axes are drawn inside the chart (in points from the chart's top-left).
@@ -988,7 +823,7 @@ Namespace Microsoft.Office.Interop.Excel
             p._left = _left : p._top = _top : p._width = _width : p._height = _height
         End Sub
 
-        Public Property Left As Double
+        Friend Property Left As Double
             Get
                 Return If(_left, 50.0)
             End Get
@@ -1024,41 +859,12 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
-        Public ReadOnly Property InsideLeft As Double
-            Get
-                Return Left
-            End Get
-        End Property
-
-        Public ReadOnly Property InsideTop As Double
-            Get
-                Return Top
-            End Get
-        End Property
-
-        Public ReadOnly Property InsideWidth As Double
-            Get
-                Return Width
-            End Get
-        End Property
-
-        Public ReadOnly Property InsideHeight As Double
-            Get
-                Return Height
-            End Get
-        End Property
-
         Public ReadOnly Property Interior As Interior
             Get
                 Return New Interior(_fmt, "Interior.")
             End Get
         End Property
 
-        Public ReadOnly Property Border As Border
-            Get
-                Return New Border(_fmt, "Border.")
-            End Get
-        End Property
     End Class
 
     Public Class Shapes
@@ -1124,9 +930,9 @@ Namespace Microsoft.Office.Interop.Excel
         Public Property Left As Single
         Public Property Top As Single
         Public Property Width As Single
-        Public Property Height As Single
+        Friend Property Height As Single
         Public Property Visible As Microsoft.Office.Core.MsoTriState = Microsoft.Office.Core.MsoTriState.msoTrue
-        Public Property Placement As XlPlacement = XlPlacement.xlMoveAndSize
+        Public Property Placement As XlPlacement = CType(1, XlPlacement)   ' Excel's xlMoveAndSize
 
         Public ReadOnly Property TextFrame As TextFrame
             Get
@@ -1136,9 +942,6 @@ Namespace Microsoft.Office.Interop.Excel
 
         Public Sub Delete()
             If _owner IsNot Nothing Then _owner.Remove(Me)
-        End Sub
-
-        Public Sub [Select](Optional Replace As Object = Nothing)
         End Sub
 
         ''' <summary>With AutoSize on, the box takes the size of its text (about 7 points a character, 16 a line).</summary>
@@ -1210,21 +1013,6 @@ Namespace Microsoft.Office.Interop.Excel
                 Dim n As Integer = If(_len < 0, t.Length - s, Math.Min(_len, t.Length - s))
                 _set(t.Substring(0, s) & value & t.Substring(s + Math.Max(0, n)))
             End Set
-        End Property
-
-        Public Property Caption As String
-            Get
-                Return Text
-            End Get
-            Set(value As String)
-                Text = value
-            End Set
-        End Property
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return Text.Length
-            End Get
         End Property
 
         Public ReadOnly Property Font As Font

@@ -46,7 +46,7 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
     Public Class Range
-        Implements IEnumerable, IFmtTarget
+        Implements IFmtTarget
 
         Friend ReadOnly Sheet As Worksheet
         Friend ReadOnly R1, C1, R2, C2 As Integer
@@ -352,7 +352,7 @@ Namespace Microsoft.Office.Interop.Excel
 
         Public Property HorizontalAlignment As Object
             Get
-                Return If(GetFmt("HorizontalAlignment"), CObj(Constants.xlGeneral))
+                Return If(GetFmt("HorizontalAlignment"), CObj(1))   ' Excel's xlGeneral
             End Get
             Set(value As Object)
                 SetFmt("HorizontalAlignment", value)
@@ -361,7 +361,7 @@ Namespace Microsoft.Office.Interop.Excel
 
         Public Property VerticalAlignment As Object
             Get
-                Return If(GetFmt("VerticalAlignment"), CObj(Constants.xlBottom))
+                Return If(GetFmt("VerticalAlignment"), CObj(-4107))   ' Excel's xlBottom
             End Get
             Set(value As Object)
                 SetFmt("VerticalAlignment", value)
@@ -395,31 +395,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
-        Public Property Orientation As Object
-            Get
-                Return If(GetFmt("Orientation"), CObj(Constants.xlHorizontal))
-            End Get
-            Set(value As Object)
-                SetFmt("Orientation", value)
-            End Set
-        End Property
-
-        Public Property IndentLevel As Object
-            Get
-                Return If(GetFmt("IndentLevel"), CObj(0))
-            End Get
-            Set(value As Object)
-                SetFmt("IndentLevel", value)
-            End Set
-        End Property
-
-        Public Sub Merge(Optional Across As Object = Nothing)
-            MergeCells = True
-        End Sub
-
-        Public Sub UnMerge()
-            MergeCells = False
-        End Sub
 #End Region
 
 #Region "Values"
@@ -438,7 +413,7 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
-        Public ReadOnly Property Item(RowIndex As Object, Optional ColumnIndex As Object = Nothing) As Object
+        Friend ReadOnly Property Item(RowIndex As Object, Optional ColumnIndex As Object = Nothing) As Object
             Get
                 If XlArgs.IsMissing(RowIndex) AndAlso XlArgs.IsMissing(ColumnIndex) Then Return Me
                 If TypeOf RowIndex Is String AndAlso XlArgs.IsMissing(ColumnIndex) Then
@@ -512,33 +487,9 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
-        Public ReadOnly Property HasFormula As Object
-            Get
-                Dim x As XCell = Sheet.GetCell(R1, C1)
-                Return x IsNot Nothing AndAlso x.Formula IsNot Nothing
-            End Get
-        End Property
-
         Public Function Clear() As Object
             For Each x As XCell In ExistingCells()
                 Sheet.CellMap.Remove(_Worksheet.Key(x.Row, x.Col))
-            Next
-            Sheet.Changed()
-            Return True
-        End Function
-
-        Public Function ClearContents() As Object
-            For Each x As XCell In ExistingCells()
-                x.Value = Nothing
-                x.Formula = Nothing
-            Next
-            Sheet.Changed()
-            Return True
-        End Function
-
-        Public Function ClearFormats() As Object
-            For Each x As XCell In ExistingCells()
-                x.Fmt = Nothing
             Next
             Sheet.Changed()
             Return True
@@ -584,7 +535,7 @@ Namespace Microsoft.Office.Interop.Excel
                              Optional SearchFormat As Object = Nothing) As Range
             Dim pattern As String = If(What Is Nothing, String.Empty, What.ToString())
             Dim cells As List(Of XCell) = ExistingCells().Where(Function(x) x.Value IsNot Nothing OrElse x.Formula IsNot Nothing).ToList()
-            Dim byCols As Boolean = Not XlArgs.IsMissing(SearchOrder) AndAlso CInt(SearchOrder) = XlSearchOrder.xlByColumns
+            Dim byCols As Boolean = Not XlArgs.IsMissing(SearchOrder) AndAlso CInt(SearchOrder) = 2   ' Excel's xlByColumns
             If byCols Then
                 cells.Sort(Function(a, b) If(a.Col <> b.Col, a.Col.CompareTo(b.Col), a.Row.CompareTo(b.Row)))
             Else
@@ -659,22 +610,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public ReadOnly Property Offset(Optional RowOffset As Object = Nothing, Optional ColumnOffset As Object = Nothing) As Range
-            Get
-                Dim dr As Integer = If(XlArgs.IsMissing(RowOffset), 0, CInt(RowOffset))
-                Dim dc As Integer = If(XlArgs.IsMissing(ColumnOffset), 0, CInt(ColumnOffset))
-                Return New Range(Sheet, R1 + dr, C1 + dc, R2 + dr, C2 + dc)
-            End Get
-        End Property
-
-        Public ReadOnly Property Resize(Optional RowSize As Object = Nothing, Optional ColumnSize As Object = Nothing) As Range
-            Get
-                Dim nr As Integer = If(XlArgs.IsMissing(RowSize), R2 - R1 + 1, CInt(RowSize))
-                Dim nc As Integer = If(XlArgs.IsMissing(ColumnSize), C2 - C1 + 1, CInt(ColumnSize))
-                Return New Range(Sheet, R1, C1, R1 + nr - 1, C1 + nc - 1)
-            End Get
-        End Property
-
         Public ReadOnly Property Worksheet As Worksheet
             Get
                 Return Sheet
@@ -684,12 +619,6 @@ Namespace Microsoft.Office.Interop.Excel
         Public ReadOnly Property Parent As Object
             Get
                 Return Sheet
-            End Get
-        End Property
-
-        Public ReadOnly Property Application As Application
-            Get
-                Return Sheet.Application
             End Get
         End Property
 
@@ -727,29 +656,6 @@ Namespace Microsoft.Office.Interop.Excel
                     If Not Sheet.HiddenRows.Contains(r) Then h += v
                 Next
                 Return h
-            End Get
-        End Property
-
-        Public ReadOnly Property Width As Object
-            Get
-                Dim w As Double = 0
-                For c As Integer = C1 To Math.Min(C2, C1 + 100000)
-                    Dim v As Double = _Worksheet.SizeOf(Sheet.ColWidths, c, 8.43)
-                    If Not Sheet.HiddenCols.Contains(c) Then w += v * 6
-                Next
-                Return w
-            End Get
-        End Property
-
-        Public ReadOnly Property Left As Object
-            Get
-                Return CDbl(New Range(Sheet, 1, 1, 1, Math.Max(1, C1 - 1)).Width) * If(C1 > 1, 1, 0)
-            End Get
-        End Property
-
-        Public ReadOnly Property Top As Object
-            Get
-                Return CDbl(New Range(Sheet, 1, 1, Math.Max(1, R1 - 1), 1).Height) * If(R1 > 1, 1, 0)
             End Get
         End Property
 
@@ -811,30 +717,6 @@ Namespace Microsoft.Office.Interop.Excel
             Return True
         End Function
 
-        Public Function Activate() As Object
-            Return [Select]()
-        End Function
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Dim l As New List(Of Range)
-            Dim rEnd, cEnd As Integer
-            ReadExtent(rEnd, cEnd)
-            Select Case Mode
-                Case RangeMode.Rows
-                    For r As Integer = R1 To rEnd : l.Add(New Range(Sheet, r, C1, r, C2, RangeMode.Rows)) : Next
-                Case RangeMode.Columns
-                    For c As Integer = C1 To cEnd : l.Add(New Range(Sheet, R1, c, R2, c, RangeMode.Columns)) : Next
-                Case Else
-                    For r As Integer = R1 To rEnd
-                        For c As Integer = C1 To cEnd : l.Add(New Range(Sheet, r, c, r, c)) : Next
-                    Next
-            End Select
-            Return l.GetEnumerator()
-        End Function
-
-        Public Overrides Function ToString() As String
-            Return If(IsSingle, CellText(R1, C1), Address())
-        End Function
     End Class
 
     ''' <summary>Font settings of cells or of a chart element, kept as plain properties.</summary>
@@ -855,15 +737,6 @@ Namespace Microsoft.Office.Interop.Excel
         Private Sub S(n As String, v As Object)
             _t.SetFmt(_p & n, v)
         End Sub
-
-        Public Property Name As Object
-            Get
-                Return G("Name", "Calibri")
-            End Get
-            Set(value As Object)
-                S("Name", value)
-            End Set
-        End Property
 
         Public Property FontStyle As Object
             Get
@@ -901,15 +774,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
-        Public Property Underline As Object
-            Get
-                Return G("Underline", Constants.xlNone)
-            End Get
-            Set(value As Object)
-                S("Underline", value)
-            End Set
-        End Property
-
         Public Property Superscript As Object
             Get
                 Return G("Superscript", False)
@@ -928,23 +792,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
-        Public Property Color As Object
-            Get
-                Return G("Color", 0.0)
-            End Get
-            Set(value As Object)
-                S("Color", value)
-            End Set
-        End Property
-
-        Public Property ColorIndex As Object
-            Get
-                Return G("ColorIndex", Constants.xlAutomatic)
-            End Get
-            Set(value As Object)
-                S("ColorIndex", value)
-            End Set
-        End Property
     End Class
 
     Public Class Interior
@@ -965,23 +812,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
-        Public Property ColorIndex As Object
-            Get
-                Return If(_t.GetFmt(_p & "ColorIndex"), CObj(Constants.xlNone))
-            End Get
-            Set(value As Object)
-                _t.SetFmt(_p & "ColorIndex", value)
-            End Set
-        End Property
-
-        Public Property Pattern As Object
-            Get
-                Return If(_t.GetFmt(_p & "Pattern"), CObj(1))
-            End Get
-            Set(value As Object)
-                _t.SetFmt(_p & "Pattern", value)
-            End Set
-        End Property
     End Class
 
     Public Class Border
@@ -1020,21 +850,11 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
-        Public Property ColorIndex As Object
-            Get
-                Return If(_t.GetFmt(_p & "ColorIndex"), CObj(Constants.xlAutomatic))
-            End Get
-            Set(value As Object)
-                _t.SetFmt(_p & "ColorIndex", value)
-            End Set
-        End Property
     End Class
 
-    ''' <summary>The edges of the cells of a range: Borders(xlEdgeBottom), or all edges at once.</summary>
+    ''' <summary>The edges of the cells of a range: Borders(xlEdgeBottom).</summary>
     Public Class Borders
-        Implements IEnumerable
         Private ReadOnly _t As IFmtTarget
-        Private Shared ReadOnly Edges() As XlBordersIndex = {XlBordersIndex.xlEdgeLeft, XlBordersIndex.xlEdgeTop, XlBordersIndex.xlEdgeBottom, XlBordersIndex.xlEdgeRight}
 
         Friend Sub New(t As IFmtTarget)
             _t = t
@@ -1045,49 +865,6 @@ Namespace Microsoft.Office.Interop.Excel
                 Return New Border(_t, "Border" & CInt(Index) & ".")
             End Get
         End Property
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return Edges.Length
-            End Get
-        End Property
-
-        Private Sub SetAll(n As String, v As Object)
-            For Each e As XlBordersIndex In Edges
-                _t.SetFmt("Border" & CInt(e) & "." & n, v)
-            Next
-        End Sub
-
-        Public Property LineStyle As Object
-            Get
-                Return Item(XlBordersIndex.xlEdgeLeft).LineStyle
-            End Get
-            Set(value As Object)
-                SetAll("LineStyle", value)
-            End Set
-        End Property
-
-        Public Property Weight As Object
-            Get
-                Return Item(XlBordersIndex.xlEdgeLeft).Weight
-            End Get
-            Set(value As Object)
-                SetAll("Weight", value)
-            End Set
-        End Property
-
-        Public Property Color As Object
-            Get
-                Return Item(XlBordersIndex.xlEdgeLeft).Color
-            End Get
-            Set(value As Object)
-                SetAll("Color", value)
-            End Set
-        End Property
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return Edges.Select(Function(e) Item(e)).ToList().GetEnumerator()
-        End Function
     End Class
 
 End Namespace

@@ -100,12 +100,6 @@ Namespace Microsoft.Office.Interop.Excel
             If XlState.ScreenUpdating Then XlState.Touch()
         End Sub
 
-        Public ReadOnly Property Application As Application
-            Get
-                Return Book.Application
-            End Get
-        End Property
-
         Public ReadOnly Property Parent As Object
             Get
                 Return Book
@@ -124,12 +118,6 @@ Namespace Microsoft.Office.Interop.Excel
                 _name = value
                 Changed()
             End Set
-        End Property
-
-        Public ReadOnly Property Index As Integer
-            Get
-                Return Book.SheetList.IndexOf(Me_) + 1
-            End Get
         End Property
 
         Public Property Visible As XlSheetVisibility
@@ -197,10 +185,6 @@ Namespace Microsoft.Office.Interop.Excel
             XlState.RaiseSheetActivate(Me_)
         End Sub
 
-        Public Sub [Select](Optional Replace As Object = Nothing)
-            Activate()
-        End Sub
-
         Public Sub Delete()
             If Not Book.SheetList.Any(Function(s) s.Visible = XlSheetVisibility.xlSheetVisible AndAlso s IsNot Me) Then
                 Throw New COMException("A workbook must contain at least one visible worksheet.", &H800A03EC)
@@ -219,7 +203,7 @@ Namespace Microsoft.Office.Interop.Excel
             Dim target As Workbook
             If b Is Nothing AndAlso a Is Nothing Then
                 XlState.BookCounter += 1
-                target = New Workbook(Book.Application, "Book" & XlState.BookCounter, Nothing)
+                target = New Workbook(Book.App, "Book" & XlState.BookCounter, Nothing)
             Else
                 target = If(b IsNot Nothing, b.Book, a.Book)
             End If

@@ -869,6 +869,11 @@ Namespace FarPoint.Win.Spread
                     Case Keys.C, Keys.X, Keys.Z, Keys.Y
                         If e.Control Then e.Handled = True : e.SuppressKeyPress = True : Return
                 End Select
+                Select Case e.KeyCode
+                    Case Keys.Enter, Keys.Tab, Keys.Escape, Keys.Up, Keys.Down, Keys.PageUp, Keys.PageDown, Keys.F2, Keys.F3, Keys.F4
+                    Case Else
+                        Return
+                End Select
                 Dim act As Object = mAncestorMap.Get(ks)
                 If act Is Nothing Then
                     Select Case e.KeyCode

@@ -11,56 +11,37 @@ Imports System.Text
 Namespace Microsoft.Office.Interop.Word
 
 #Region "Enums"
+    ' The enums the programs name, with the values they use (the numbers Word's object model gives them).
     Public Enum WdWindowState
-        wdWindowStateNormal = 0
-        wdWindowStateMaximize = 1
         wdWindowStateMinimize = 2
     End Enum
 
     Public Enum WdSpecialPane
         wdPaneNone = 0
-        wdPanePrimaryHeader = 4
-        wdPanePrimaryFooter = 5
     End Enum
 
     Public Enum WdViewType
-        wdNormalView = 1
-        wdOutlineView = 2
         wdPrintView = 3
-        wdPrintPreview = 4
-        wdWebView = 6
     End Enum
 
     Public Enum WdOrientation
         wdOrientPortrait = 0
-        wdOrientLandscape = 1
     End Enum
 
     Public Enum WdPaperTray
         wdPrinterDefaultBin = 0
-        wdPrinterUpperBin = 1
-        wdPrinterLowerBin = 2
     End Enum
 
     Public Enum WdSectionStart
-        wdSectionContinuous = 0
-        wdSectionNewColumn = 1
         wdSectionNewPage = 2
-        wdSectionEvenPage = 3
-        wdSectionOddPage = 4
     End Enum
 
     Public Enum WdVerticalAlignment
         wdAlignVerticalTop = 0
-        wdAlignVerticalCenter = 1
-        wdAlignVerticalJustify = 2
-        wdAlignVerticalBottom = 3
     End Enum
 
     Public Enum WdSeekView
         wdSeekMainDocument = 0
-        wdSeekPrimaryHeader = 1
-        wdSeekPrimaryFooter = 4
         wdSeekCurrentPageHeader = 9
         wdSeekCurrentPageFooter = 10
     End Enum
@@ -68,33 +49,20 @@ Namespace Microsoft.Office.Interop.Word
     Public Enum WdParagraphAlignment
         wdAlignParagraphLeft = 0
         wdAlignParagraphCenter = 1
-        wdAlignParagraphRight = 2
-        wdAlignParagraphJustify = 3
     End Enum
 
     Public Enum WdFieldType
-        wdFieldEmpty = -1
-        wdFieldDate = 31
         wdFieldNumPages = 26
         wdFieldPage = 33
     End Enum
 
     Public Enum WdTabAlignment
-        wdAlignTabLeft = 0
         wdAlignTabCenter = 1
         wdAlignTabRight = 2
-        wdAlignTabDecimal = 3
-    End Enum
-
-    Public Enum WdTabLeader
-        wdTabLeaderSpaces = 0
-        wdTabLeaderDots = 1
     End Enum
 
     Public Enum WdUnderline
-        wdUnderlineNone = 0
         wdUnderlineSingle = 1
-        wdUnderlineDouble = 3
     End Enum
 #End Region
 
@@ -103,25 +71,13 @@ Namespace Microsoft.Office.Interop.Word
         Friend Shared ReadOnly Docs As New List(Of Document)
         Friend Shared ActiveDoc As Document
         Friend Shared Visible As Boolean
-        Friend Shared WindowState As WdWindowState = WdWindowState.wdWindowStateNormal
+        Friend Shared WindowState As WdWindowState = CType(0, WdWindowState)   ' Word's wdWindowStateNormal
         Friend Shared DocCounter As Integer
         Friend Shared Viewer As WordViewer
     End Class
 
     <ComVisible(True), ProgId("Word.Application")>
     Public Class Application
-
-        Public ReadOnly Property Application As Application
-            Get
-                Return Me
-            End Get
-        End Property
-
-        Public ReadOnly Property Name As String
-            Get
-                Return "Microsoft Word"
-            End Get
-        End Property
 
         Public ReadOnly Property Documents As Documents
             Get
@@ -168,9 +124,6 @@ Namespace Microsoft.Office.Interop.Word
             End Set
         End Property
 
-        Public Property ScreenUpdating As Boolean = True
-        Public Property DisplayAlerts As Object = 0
-
         ''' <summary>Ends "Word": every document is closed and the window goes away.</summary>
         Public Sub Quit(Optional SaveChanges As Object = Nothing, Optional OriginalFormat As Object = Nothing, Optional RouteDocument As Object = Nothing)
             For Each d As Document In WdState.Docs.ToArray()
@@ -192,20 +145,6 @@ Namespace Microsoft.Office.Interop.Word
         Public ReadOnly Property Count As Integer
             Get
                 Return WdState.Docs.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(Index As Object) As Document
-            Get
-                If TypeOf Index Is String Then
-                    For Each d As Document In WdState.Docs
-                        If String.Equals(d.Name, CStr(Index), StringComparison.OrdinalIgnoreCase) Then Return d
-                    Next
-                    Throw New COMException("The requested member of the collection does not exist.")
-                End If
-                Dim i As Integer = CInt(Index)
-                If i < 1 OrElse i > WdState.Docs.Count Then Throw New COMException("The requested member of the collection does not exist.")
-                Return WdState.Docs(i - 1)
             End Get
         End Property
 
@@ -241,7 +180,6 @@ Namespace Microsoft.Office.Interop.Word
         Friend FontName As String
         Friend Size As Single
         Friend Bold As Integer
-        Friend Italic As Integer
         Friend Underline As WdUnderline
     End Class
 
@@ -266,17 +204,11 @@ Namespace Microsoft.Office.Interop.Word
 
         Friend Function CurrentStory() As Story
             Select Case Win.ActivePane.View.SeekView
-                Case WdSeekView.wdSeekCurrentPageHeader, WdSeekView.wdSeekPrimaryHeader : Return Header
-                Case WdSeekView.wdSeekCurrentPageFooter, WdSeekView.wdSeekPrimaryFooter : Return Footer
+                Case WdSeekView.wdSeekCurrentPageHeader : Return Header
+                Case WdSeekView.wdSeekCurrentPageFooter : Return Footer
             End Select
             Return Main
         End Function
-
-        Public ReadOnly Property Application As Application
-            Get
-                Return _app
-            End Get
-        End Property
 
         Public ReadOnly Property Name As String
             Get
@@ -284,7 +216,7 @@ Namespace Microsoft.Office.Interop.Word
             End Get
         End Property
 
-        Public ReadOnly Property FullName As String
+        Friend ReadOnly Property FullName As String
             Get
                 Return If(_full, _name)
             End Get
@@ -304,22 +236,11 @@ Namespace Microsoft.Office.Interop.Word
             End Get
         End Property
 
-        Public ReadOnly Property Content As Range
-            Get
-                Return New Range(Main, 0, Main.Text.Length)
-            End Get
-        End Property
-
         Public Function Range(Optional Start As Object = Nothing, Optional [End] As Object = Nothing) As Range
             Dim s As Integer = If(Start Is Nothing OrElse TypeOf Start Is System.Reflection.Missing, 0, CInt(Start))
             Dim e As Integer = If([End] Is Nothing OrElse TypeOf [End] Is System.Reflection.Missing, Main.Text.Length, CInt([End]))
             Return New Range(Main, s, e)
         End Function
-
-        Public Sub Activate()
-            WdState.ActiveDoc = Me
-            WordViewer.Touch()
-        End Sub
 
         ''' <summary>The document as plain text: the header, the body and the footer, fields shown by their codes.</summary>
         Friend Function PlainText() As String
@@ -348,7 +269,7 @@ Namespace Microsoft.Office.Interop.Word
             WordViewer.Touch()
         End Sub
 
-        Public Sub Save()
+        Friend Sub Save()
             SaveAs(If(_full, CObj(Nothing)))
         End Sub
 
@@ -459,16 +380,10 @@ Namespace Microsoft.Office.Interop.Word
             End Get
         End Property
 
-        Public ReadOnly Property Start As Integer
-            Get
-                Return _doc.CurrentStory().Text.Length
-            End Get
-        End Property
-
         Friend Sub Insert(text As String)
             Dim s As Story = _doc.CurrentStory()
             s.Runs.Add(New Run With {.Start = s.Text.Length, .Length = text.Length, .FontName = _font.Name, .Size = _font.Size,
-                                     .Bold = _font.Bold, .Italic = _font.Italic, .Underline = _font.Underline})
+                                     .Bold = _font.Bold})
             s.Text.Append(text)
             _doc.Saved = False
         End Sub
@@ -491,8 +406,6 @@ Namespace Microsoft.Office.Interop.Word
         Public Property Name As String = "Times New Roman"
         Public Property Size As Single = 12
         Public Property Bold As Integer
-        Public Property Italic As Integer
-        Public Property Underline As WdUnderline
     End Class
 
     Public Class ParagraphFormat
@@ -500,10 +413,6 @@ Namespace Microsoft.Office.Interop.Word
 
         Public Property Alignment As WdParagraphAlignment
         Public Property LeftIndent As Single
-        Public Property RightIndent As Single
-        Public Property FirstLineIndent As Single
-        Public Property SpaceBefore As Single
-        Public Property SpaceAfter As Single
 
         Public ReadOnly Property TabStops As TabStops
             Get
@@ -519,20 +428,13 @@ Namespace Microsoft.Office.Interop.Word
     End Class
 
     Public Class TabStop
-        Public Property Position As Single
-        Public Property Alignment As WdTabAlignment
-        Public Property Leader As Integer
+        Friend Position As Single
+        Friend Alignment As WdTabAlignment
+        Friend Leader As Integer
     End Class
 
     Public Class TabStops
-        Implements IEnumerable
         Private ReadOnly _list As New List(Of TabStop)
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _list.Count
-            End Get
-        End Property
 
         Public Sub ClearAll()
             _list.Clear()
@@ -556,9 +458,6 @@ Namespace Microsoft.Office.Interop.Word
             Return t
         End Function
 
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return _list.GetEnumerator()
-        End Function
     End Class
 
     Public Class Range
@@ -589,17 +488,11 @@ Namespace Microsoft.Office.Interop.Word
             End Set
         End Property
 
-        Public ReadOnly Property Text As String
-            Get
-                Return St.Text.ToString(_start, _end - _start)
-            End Get
-        End Property
-
         ''' <summary>Underlines the typed text in the range (kept on the runs it covers).</summary>
         Public Property Underline As WdUnderline
             Get
                 Dim r As Run = St.Runs.FirstOrDefault(Function(x) x.Start + x.Length > _start AndAlso x.Start < _end)
-                Return If(r Is Nothing, WdUnderline.wdUnderlineNone, r.Underline)
+                Return If(r Is Nothing, CType(0, WdUnderline), r.Underline)
             End Get
             Set(value As WdUnderline)
                 Dim split As New List(Of Run)
@@ -619,7 +512,7 @@ Namespace Microsoft.Office.Interop.Word
         End Property
 
         Private Shared Function Piece(r As Run, a As Integer, b As Integer, u As WdUnderline) As Run
-            Return New Run With {.Start = a, .Length = b - a, .FontName = r.FontName, .Size = r.Size, .Bold = r.Bold, .Italic = r.Italic, .Underline = u}
+            Return New Run With {.Start = a, .Length = b - a, .FontName = r.FontName, .Size = r.Size, .Bold = r.Bold, .Underline = u}
         End Function
     End Class
 
@@ -638,16 +531,10 @@ Namespace Microsoft.Office.Interop.Word
             End Get
         End Property
 
-        Public ReadOnly Property Format As ParagraphFormat
-            Get
-                Return _f
-            End Get
-        End Property
     End Class
 
     ''' <summary>The paragraphs of a story; each ends with its paragraph mark (the last one may still be open).</summary>
     Public Class Paragraphs
-        Implements IEnumerable
         Private ReadOnly _s As Story
 
         Friend Sub New(s As Story)
@@ -669,12 +556,6 @@ Namespace Microsoft.Office.Interop.Word
             Return l
         End Function
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return All().Count
-            End Get
-        End Property
-
         Default Public ReadOnly Property Item(Index As Integer) As Paragraph
             Get
                 Dim l As List(Of Paragraph) = All()
@@ -683,21 +564,17 @@ Namespace Microsoft.Office.Interop.Word
             End Get
         End Property
 
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return All().GetEnumerator()
-        End Function
     End Class
 
     Public Class Field
-        Public Property Type As WdFieldType
+        Friend Type As WdFieldType
         Friend Position As Integer
 
-        Public ReadOnly Property Code As String
+        Friend ReadOnly Property Code As String
             Get
                 Select Case Type
                     Case WdFieldType.wdFieldPage : Return "PAGE"
                     Case WdFieldType.wdFieldNumPages : Return "NUMPAGES"
-                    Case WdFieldType.wdFieldDate : Return "DATE"
                 End Select
                 Return String.Empty
             End Get
@@ -705,7 +582,6 @@ Namespace Microsoft.Office.Interop.Word
     End Class
 
     Public Class Fields
-        Implements IEnumerable
         Private ReadOnly _doc As Document
         Private ReadOnly _s As Story
 
@@ -714,15 +590,9 @@ Namespace Microsoft.Office.Interop.Word
             _s = s
         End Sub
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _s.FieldList.Count
-            End Get
-        End Property
-
         ''' <summary>Inserts a field at the range: it is kept with its type, and its code stands in the text.</summary>
         Public Function Add(Range As Range, Optional Type As Object = Nothing, Optional Text As Object = Nothing, Optional PreserveFormatting As Object = Nothing) As Field
-            Dim f As New Field With {.Type = If(Type Is Nothing OrElse TypeOf Type Is System.Reflection.Missing, WdFieldType.wdFieldEmpty, CType(CInt(Type), WdFieldType)),
+            Dim f As New Field With {.Type = If(Type Is Nothing OrElse TypeOf Type Is System.Reflection.Missing, CType(-1, WdFieldType), CType(CInt(Type), WdFieldType)),
                                      .Position = _s.Text.Length}
             _s.FieldList.Add(f)
             _doc.Sel.Insert("{ " & f.Code & " }")
@@ -730,9 +600,6 @@ Namespace Microsoft.Office.Interop.Word
             Return f
         End Function
 
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return _s.FieldList.GetEnumerator()
-        End Function
     End Class
 
     Public Class HeaderFooter
@@ -748,36 +615,21 @@ Namespace Microsoft.Office.Interop.Word
             End Get
         End Property
 
-        Public ReadOnly Property Range As Range
-            Get
-                Return New Range(_s, 0, _s.Text.Length)
-            End Get
-        End Property
     End Class
 
     Public Class Shape
-        Public Property BeginX As Single
-        Public Property BeginY As Single
-        Public Property EndX As Single
-        Public Property EndY As Single
+        Friend BeginX, BeginY, EndX, EndY As Single
 
         Public Sub [Select](Optional Replace As Object = Nothing)
         End Sub
     End Class
 
     Public Class Shapes
-        Implements IEnumerable
         Private ReadOnly _s As Story
 
         Friend Sub New(s As Story)
             _s = s
         End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _s.ShapeList.Count
-            End Get
-        End Property
 
         Public Function AddLine(BeginX As Single, BeginY As Single, EndX As Single, EndY As Single, Optional Anchor As Object = Nothing) As Shape
             Dim sh As New Shape With {.BeginX = BeginX, .BeginY = BeginY, .EndX = EndX, .EndY = EndY}
@@ -785,9 +637,6 @@ Namespace Microsoft.Office.Interop.Word
             Return sh
         End Function
 
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return _s.ShapeList.GetEnumerator()
-        End Function
     End Class
 
     Public Class PageSetup
@@ -864,20 +713,6 @@ Namespace Microsoft.Office.Interop.Word
             End Get
         End Property
 
-        Public ReadOnly Property Document As Document
-            Get
-                Return _doc
-            End Get
-        End Property
-
-        Public Property WindowState As WdWindowState
-            Get
-                Return WdState.WindowState
-            End Get
-            Set(value As WdWindowState)
-                WdState.WindowState = value
-            End Set
-        End Property
     End Class
 
     ''' <summary>The window shown while Visible is True: the active document's text, plainly.</summary>

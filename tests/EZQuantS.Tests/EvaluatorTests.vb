@@ -27,12 +27,6 @@ Public Class EvaluatorTests
         Return StartTests.WriteEzq("Dollar Unit Sampling", New Double(-1, 1) {}, {New Object() {"D/U", 4, 4000, 100000}}, DusItems)
     End Function
 
-    ''' <summary>File > Open's handler, as it is called with the chosen file in sEZQFile(0).</summary>
-    Friend Shared Sub OpenFile(sFile As String)
-        sEZQFile(0) = sFile
-        OpenFile(sEZQFile(0))
-    End Sub
-
     ''' <summary>Strata tab to detail tab to evaluation, as the user presses Next twice.</summary>
     Private Shared Function Evaluate() As SampleEvaluator_Amounts_form
         Dim frm As SampleEvaluator_Amounts_form = EZQforms.Evaluation_Amounts
@@ -45,7 +39,7 @@ Public Class EvaluatorTests
     Private Shared Function Projection(frm As SampleEvaluator_Amounts_form, sConf As String) As FarPoint.Win.Spread.SheetView
         frm.txt_Conf.Text = sConf
         frm.btnShowProjection.PerformClick()
-        Assert.Equal("var.eval.project", CurrentAction_ID())
+        Assert.True("var.eval.project" = CurrentAction_ID(), String.Join(" | ", StartTests.Messages))
         Return frm.spdShow_Sheet1
     End Function
 
@@ -59,7 +53,7 @@ Public Class EvaluatorTests
     Public Sub PhysicalUnitFile_SummaryProjectionContributions()
         StartTests.StartMain()
         Dim sFile As String = PusFile()
-        OpenFile(sFile)
+        StartTests.OpenFile(sFile)
         Dim frm = Evaluate()
 
         frm.btnShowSampleSummary.PerformClick()
@@ -90,7 +84,7 @@ Public Class EvaluatorTests
     Public Sub DollarUnitFile_ProjectionLimits_AndCombinedWithPhysicalUnitFile()
         StartTests.StartMain()
         Dim sDus As String = DusFile(), sPus As String = PusFile()
-        OpenFile(sDus)
+        StartTests.OpenFile(sDus)
         Assert.Equal(5, Samp_Inf.AppId)
         Dim sheet = Projection(Evaluate(), "95")
         Assert.Equal(3, sheet.ColumnCount)
@@ -150,7 +144,7 @@ Public Class EvaluatorTests
         sEZQFile(0) = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".ezq")
         frm.Save_EZQ_Sampling_File(False)
         frm.Close()
-        OpenFile(sEZQFile(0))
+        StartTests.OpenFile(sEZQFile(0))
         Evaluate()
         Assert.Equal(Typed, {Prj(1).QDiff, Prj(1).SE_QDiff, Prj(1).QRatio, Prj(1).SE_QRatio})
         Assert.Empty(StartTests.Messages)

@@ -53,7 +53,7 @@ Public Class SamplePlanTests
         frm.Close()
 
         StartTests.Answer = DialogResult.Yes                      ' "only data for a plan: continue?"
-        EZQforms.Main.mnuFileOpen_Click_Handler(sFile)
+        StartTests.OpenFile(sFile)
         frm = EZQforms.SamplePlan
         Assert.Equal(20, Samp_Inf.AppId)
         Assert.Equal({"A-17", sDesc, "1200", "345678.5", "closed accounts", "tool X", "12345", "90", "60"},

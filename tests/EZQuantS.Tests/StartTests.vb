@@ -9,7 +9,7 @@ Imports Xunit
 ''' </summary>
 Public Class StartTests
 
-    Friend Shared Messages As New List(Of String)
+    Friend Shared Messages As New List(Of String), WindowErrors As New List(Of String)
     ''' <summary>The answer given to the next messages (Cancel when a test sets none).</summary>
     Friend Shared Answer As DialogResult = DialogResult.Cancel
     Private Shared WithEvents DialogCloser As Timer
@@ -18,7 +18,12 @@ Public Class StartTests
     ''' Closes what earlier tests left open and starts recording messages.
     ''' </summary>
     Friend Shared Sub Reset()
-        If DialogCloser Is Nothing Then DialogCloser = New Timer With {.Interval = 100, .Enabled = True}
+        If DialogCloser Is Nothing Then
+            DialogCloser = New Timer With {.Interval = 100, .Enabled = True}
+            ' Mono raises ObjectDisposedException for late messages to a closed progress form
+            ' (ProcessMsg_form); kept here instead of ending the message loop.
+            AddHandler Application.ThreadException, Sub(sender, e) WindowErrors.Add(e.Exception.Message)
+        End If
         For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
             frm.Dispose()
         Next
@@ -48,6 +53,12 @@ Public Class StartTests
             Messages.Add(EZQforms.DialogMsg.RichTextBox1.Text)
             EZQforms.DialogMsg.DialogResult = Answer
         End If
+    End Sub
+
+    ''' <summary>File > Open's handler, as it is called with the chosen file in sEZQFile(0).</summary>
+    Friend Shared Sub OpenFile(sFile As String)
+        sEZQFile(0) = sFile
+        EZQforms.Main.mnuFileOpen_Click_Handler(sEZQFile(0))
     End Sub
 
     ''' <summary>

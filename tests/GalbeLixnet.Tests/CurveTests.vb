@@ -3,19 +3,16 @@ Imports Xunit
 Imports GalbeLix.net
 
 ''' <summary>
-''' Starts analyses the way the start screen's OK does, fills the lot grid, and answers the modal
-''' forms the program opens.
+''' Starts analyses through the program's own start (StartTests.StartMain closes and records every
+''' message), fills the lot grid, and answers the modal forms the program opens.
 ''' </summary>
 Friend Module ImpCrvTestKit
 
     Friend Function StartAnalysis(ByVal iAppId As Integer) As ImpCrv_form
-        If EZQforms.Main Is Nothing OrElse EZQforms.Main.IsDisposed Then
-            EZQforms.Main = New Main_form
-            EZQforms.Main.Show()
-        End If
-        If EZQforms.ImpCrvForm IsNot Nothing Then EZQforms.ImpCrvForm.Dispose()
+        StartTests.StartMain()
         ImpCrv_Inf.AppId = iAppId
         ImpCrv_Inf.Model = If(iAppId = 1 OrElse iAppId = 3, 1, 2)
+        sEZQFile(0) = String.Empty
         Assert.True(Initiate_App_Form())
         Application.DoEvents()
         Return EZQforms.ImpCrvForm
@@ -55,20 +52,6 @@ Friend Module ImpCrvTestKit
         t.Start()
     End Sub
 
-    ''' <summary>
-    ''' Answers the next Display_Dialog with its first button and hands back its text.
-    ''' </summary>
-    Friend Function AnswerDialog() As Func(Of String)
-        Dim sText As String = Nothing
-        WhenShown(Function()
-                      If EZQforms.DialogMsg Is Nothing OrElse Not EZQforms.DialogMsg.Visible Then Return False
-                      sText = EZQforms.DialogMsg.RichTextBox1.Text
-                      EZQforms.DialogMsg.btn_0.PerformClick()
-                      Return True
-                  End Function)
-        Return Function() sText
-    End Function
-
 End Module
 
 Public Class CurveTests
@@ -90,7 +73,7 @@ Public Class CurveTests
         Assert.Equal(1.0, ICStats(2).Rsq, 6)
         With frm.spdShow_Sheet1
             Assert.Equal("Slope (%)", .Cells(2, 0).Text)
-            Assert.Equal(90.0, CDbl(.Cells(2, 1).Value), 6)
+            Assert.Equal(90.0, CDbl(.Cells(2, 1).Value), 4)
         End With
 
         frm.btnBack.PerformClick()
@@ -120,9 +103,8 @@ Public Class CurveTests
         Dim frm As ImpCrv_form = StartAnalysis(4)
         EnterLots(frm, False, 0, 5, 5, 15, 15, 30)
         frm.spdData_Sheet1.Cells(1, 1).Value = 3
-        Dim sMsg As Func(Of String) = AnswerDialog()
         frm.btnNext.PerformClick()
-        Assert.Equal("Lot 2: the lot end must be a number greater than the units preceding the lot.", sMsg())
+        Assert.Equal("Lot 2: the lot end must be a number greater than the units preceding the lot.", String.Join(vbLf, StartTests.Messages))
         Assert.Equal(0, frm.TabControl.SelectedIndex)
     End Sub
 

@@ -62,4 +62,29 @@ Public Class StartTests
         EZQforms.ImpCrvForm.Close()
     End Sub
 
+    ''' <summary>
+    ''' The lot-data graph is drawn by the Excel chart and its picture reaches Image1.
+    ''' </summary>
+    <Fact>
+    Public Sub GraphLotData_ShowsChartPicture()
+        StartMain()
+        ImpCrv_Inf.AppId = 4
+        sEZQFile(0) = String.Empty
+        Assert.True(Initiate_App_Form())
+        With EZQforms.ImpCrvForm
+            .spdData_Sheet1.RowCount = 3
+            For r As Integer = 0 To 2
+                .spdData_Sheet1.Cells(r, 0).Value = r * 10
+                .spdData_Sheet1.Cells(r, 1).Value = r * 10 + 10
+                .spdData_Sheet1.Cells(r, 3).Value = 100 - r * 10
+            Next
+            .btnNext.PerformClick()
+            .btnGraphData_0.PerformClick()
+            Assert.True(Messages.Count = 0, String.Join(vbLf, Messages))
+            Assert.Equal(5, .TabControl.SelectedIndex)
+            Assert.NotNull(.Image1.Image)
+            .Close()
+        End With
+    End Sub
+
 End Class
