@@ -229,8 +229,8 @@ Partial Friend Class Main_form
                 mnuFileHistory(False)
 
                 ' Save needs unsaved changes and lot data that passed its check; Save As the check.
-                mnuFileSave.Enabled = ProcFlags.NeedToSave And ProcFlags.OKToSave
-                mnuFileSaveAs.Enabled = ProcFlags.OKToSave
+                mnuFileSaveAs.Enabled = ProcFlags.OKToSave And FormExists(EZQforms.ImpCrvForm)
+                mnuFileSave.Enabled = ProcFlags.NeedToSave And mnuFileSaveAs.Enabled
 
                 If IsNothing(ContextMenuDataSpread) Then
                     mnuEditInsertRows.Enabled = False

@@ -345,7 +345,8 @@ Module Module1
 
     Friend Function sAppDesc() As String
         If Samp_Inf.bPusOnly Then
-            If Strata.Length > -1 Then
+            ' Strata holds the high dollar stratum, the sampling strata and the total.
+            If Strata.Length > 3 Then
                 Return "Stratified Physical Unit Sample"
             Else
                 Return "Physical Unit Sample"

@@ -141,13 +141,14 @@ Public Class EvaluatorTests
         Dim Typed = {Prj(1).QDiff, Prj(1).SE_QDiff, Prj(1).QRatio, Prj(1).SE_QRatio}
         Assert.Equal(250, Typed(0), 3)
 
-        sEZQFile(0) = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".ezq")
+        Dim sFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".ezq")
+        sEZQFile(0) = sFile
         frm.Save_EZQ_Sampling_File(False)
         frm.Close()
-        StartTests.OpenFile(sEZQFile(0))
+        StartTests.OpenFile(sFile)
         Evaluate()
         Assert.Equal(Typed, {Prj(1).QDiff, Prj(1).SE_QDiff, Prj(1).QRatio, Prj(1).SE_QRatio})
-        Assert.Empty(StartTests.Messages)
+        Assert.Single(StartTests.Messages)                        ' only the new-file question
         EZQforms.Evaluation_Amounts.Close()
     End Sub
 

@@ -174,83 +174,48 @@ Public Class SelectorTests
     <Fact>
     Public Sub DollarUnitSelection_SavedFileOpensInEvaluator()
         Dim frm = ImportFixed(3)
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "1\n")
         frm.btnNext.PerformClick()
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "2\n")
         SelectSample(frm, frm.rbtn_Auto_ReviewItems, frm.txtSmpParms_Hi_ReviewItems, "10", Nothing, "1", "12345")
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "3\n")
 
         Dim H As Integer = CInt(Strata(0).Items)
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "4\n")
         Dim Interval As Double = Samp_Inf.SamplingUniverseAmt / 8
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "5\n")
         Assert.Equal(2, H)
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "6\n")
         Assert.Equal(8, Samp_Inf.SampleSize)
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "7\n")
         Assert.Equal(Interval, Samp_Inf.SamplingThresholdAmt, 6)
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "8\n")
         Assert.InRange(Samp_Inf.FirstDollarHit, 0, Interval)
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "9\n")
         Dim Hits As New List(Of Long), Cum As Double = 0, NextHit As Double = Samp_Inf.FirstDollarHit
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "10\n")
         For j As Integer = H To frm.Rand_Index.Length - 1
             Cum += Math.Abs(frm.InRecord(frm.Rand_Index(j)).Amt)
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "11\n")
             If Cum >= NextHit Then Hits.Add(frm.Rand_Index(j)) : NextHit += Interval
         Next
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "12\n")
         Assert.Equal(8, Hits.Count)
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "13\n")
         Assert.Equal(Hits.OrderBy(Function(x) x), frm.Spl.Skip(H))
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "14\n")
 
         Dim First() As Long = CType(frm.Spl.Clone, Long())
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "15\n")
         frm.txtSmpParms_RanStart.Text = String.Empty
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "16\n")
         frm.txtSmpParms_RanStart.Text = "12345"
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "17\n")
         frm.btnOK_SampParms.PerformClick()
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "18\n")
         Assert.Equal(First, frm.Spl)
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "19\n")
 
-        Dim sFile As String = "/tmp/h8/probe/dus.ezq"
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "20\n")
+        Dim sFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".ezq")
         sEZQFile(0) = sFile
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "21\n")
         SampleFileSave(False)
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "22\n")
         Dim RecIDs = frm.Spl.Select(Function(x) frm.InRecord(x).RecID).ToList
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "23\n")
         Dim Amts = frm.Spl.Select(Function(x) frm.InRecord(x).Amt).ToList
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "24\n")
         frm.Close()
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "25\n")
 
         EZQforms.Main.mnuFileOpen_Click_Handler(sFile)
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "26\n")
         Assert.Equal(5, Samp_Inf.AppId)
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "27\n")
         With EZQforms.Evaluation_Amounts.spdReviewItemsDetail_Sheet1
             Assert.Equal(10, .RowCount)
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "28\n")
             For r As Integer = 0 To 9
                 Assert.Equal(RecIDs(r), CLng(.Cells(r, .ColumnCount - 1).Value))
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "29\n")
                 Assert.Equal(Amts(r), CDbl(.Cells(r, .ColumnCount - 4).Value), 2)
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "30\n")
                 Assert.Equal(RecIDs(r), CLng(.Cells(r, 5).Text))
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "31\n")
             Next
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "32\n")
         End With
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "33\n")
         EZQforms.Evaluation_Amounts.Close()
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "34\n")
         Assert.Empty(StartTests.Messages)
-        IO.File.AppendAllText("/tmp/h8/probe/mark.txt", "35\n")
     End Sub
 
     ''' <summary>
