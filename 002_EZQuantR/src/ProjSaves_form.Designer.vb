@@ -53,7 +53,6 @@ Partial Class ProjSaves_form
         '
         'Panel1
         '
-        Me.Panel1.AutoSize = True
         Me.Panel1.Controls.Add(Me.btnCancel)
         Me.Panel1.Controls.Add(Me.btnOk)
         Me.Panel1.Controls.Add(Me.btnSel)

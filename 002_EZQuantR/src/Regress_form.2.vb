@@ -39,6 +39,8 @@ Partial Public Class Regress_form
             ' exception is caught, and the caller can check it.
             EZQforms.FormLoadedOK = True
             ReDim Vbl(-1)
+            ' The tab return stack is shared; a form closed away from its first tabs leaves entries.
+            ReturnTab(0).Indx = 0
             ' Start with every stage flagged for recalculation. The save flags start False so
             ' closing an untouched form asks nothing.
             With ProcFlags

@@ -322,7 +322,7 @@ Module EZQ_Common
             .mnuFileHistory_0.Enabled = bOnOff
             .mnuFileHistory_1.Enabled = bOnOff
             .mnuFileHistory_2.Enabled = bOnOff
-            .mnuFileHistory_3.Enabled = bOnOff
+            .mnuFileHistory_3.Enabled = bOnOff : .mnuFileHistory_4.Enabled = bOnOff : .mnuFileHistory_5.Enabled = bOnOff : .mnuFileHistory_6.Enabled = bOnOff : .mnuFileHistory_7.Enabled = bOnOff : .mnuFileHistory_8.Enabled = bOnOff : .mnuFileHistory_9.Enabled = bOnOff
         End With
 
     End Sub

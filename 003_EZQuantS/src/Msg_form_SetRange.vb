@@ -102,10 +102,8 @@ Public Class Msg_form_SetRange
         Try
             Event_Delegate_RangeChanged = New Excel.DocEvents_SelectionChangeEventHandler(AddressOf XL_RangeChanged)
             Event_Delegate_AnySheetActivated = New Excel.AppEvents_SheetActivateEventHandler(AddressOf XL_AnySheetActivated)
-            Dim DocEvent_SelectionChange As New Runtime.InteropServices.ComAwareEventInfo(GetType(Microsoft.Office.Interop.Excel.DocEvents_Event), "SelectionChange")
-            DocEvent_SelectionChange.AddEventHandler(MyExcel.ActiveSheet, Event_Delegate_RangeChanged)
-            Dim AppEvents_SheetActivate As New Runtime.InteropServices.ComAwareEventInfo(GetType(Microsoft.Office.Interop.Excel.AppEvents_Event), "SheetActivate")
-            AppEvents_SheetActivate.AddEventHandler(MyExcel, Event_Delegate_AnySheetActivated)
+            AddHandler CType(MyExcel.ActiveSheet, Excel.DocEvents_Event).SelectionChange, Event_Delegate_RangeChanged
+            AddHandler CType(MyExcel, Excel.AppEvents_Event).SheetActivate, Event_Delegate_AnySheetActivated
             Dim Sht As Excel.Worksheet = CType(MyExcel.ActiveSheet, Excel.Worksheet)
             Me.lblWorkBook_Name.Text = CType(Sht.Parent, Excel.Workbook).Name
             Me.lblWorkSheet_Name.Text = Sht.Name
@@ -138,13 +136,12 @@ Public Class Msg_form_SetRange
     ''' </summary>
     Private Sub XL_AnySheetActivated(ByVal Sh As Object)
         Try
-            Dim DocEvent_SelectionChange As New Runtime.InteropServices.ComAwareEventInfo(GetType(Microsoft.Office.Interop.Excel.DocEvents_Event), "SelectionChange")
             For Each WB As Excel.Workbook In MyExcel.Workbooks
                 For Each Sht As Excel.Worksheet In WB.Worksheets
-                    DocEvent_SelectionChange.RemoveEventHandler(Sht, Event_Delegate_RangeChanged)
+                    RemoveHandler CType(Sht, Excel.DocEvents_Event).SelectionChange, Event_Delegate_RangeChanged
                 Next
             Next
-            DocEvent_SelectionChange.AddEventHandler(Sh, Event_Delegate_RangeChanged)
+            AddHandler CType(Sh, Excel.DocEvents_Event).SelectionChange, Event_Delegate_RangeChanged
             Me.lblWorkBook_Name.Text = CType(CType(Sh, Excel.Worksheet).Parent, Excel.Workbook).Name
             Me.lblWorkSheet_Name.Text = CType(Sh, Excel.Worksheet).Name
         Catch ex As Exception
@@ -157,12 +154,11 @@ Public Class Msg_form_SetRange
         If EZQforms.Selection_Amounts IsNot Nothing Then EZQforms.Selection_Amounts.spdExcelFileFields.Enabled = True
         'Event_Delegate_RangeChanged.
         Dim DocumentEvents_Class As Type = GetType(Microsoft.Office.Interop.Excel.DocEvents_Event)
-        Dim DocEvent_SelectionChange As Runtime.InteropServices.ComAwareEventInfo = New System.Runtime.InteropServices.ComAwareEventInfo(DocumentEvents_Class, "SelectionChange")
-        DocEvent_SelectionChange.RemoveEventHandler(MyExcel.ActiveSheet, Event_Delegate_RangeChanged)
+        ' Mono has no ComAwareEventInfo; the interop event interfaces are used directly.
+        RemoveHandler CType(MyExcel.ActiveSheet, Microsoft.Office.Interop.Excel.DocEvents_Event).SelectionChange, Event_Delegate_RangeChanged
         'Event_Delegate_AnySheetActivated
         Dim AppEvents_Class As Type = GetType(Microsoft.Office.Interop.Excel.AppEvents_Event)
-        Dim AppEvents_SheetActivate As Runtime.InteropServices.ComAwareEventInfo = New System.Runtime.InteropServices.ComAwareEventInfo(AppEvents_Class, "SheetActivate")
-        AppEvents_SheetActivate.RemoveEventHandler(MyExcel, Event_Delegate_AnySheetActivated)
+        RemoveHandler CType(MyExcel, Microsoft.Office.Interop.Excel.AppEvents_Event).SheetActivate, Event_Delegate_AnySheetActivated
     End Sub
 
 End Class

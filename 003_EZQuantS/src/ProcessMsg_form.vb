@@ -6,6 +6,15 @@ Public Class ProcessMsg_form
     Friend Cancelled As Boolean = False
     Private PredForm_Name As String = String.Empty
 
+    ''' <summary>
+    ''' Load's work runs here, before the window exists: under Mono, setting MdiParent from the Load
+    ''' raised while the window is created leaves that first window on screen after the form closes.
+    ''' </summary>
+    Public Sub New()
+        InitializeComponent()
+        Msg_form_Load(Me, EventArgs.Empty)
+    End Sub
+
     ' Disposed as well: under Mono the window set up again in Load is lost, and Close then
     ' disposes the form without FormClosed.
     Private Sub Msg_form_FormClosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.FormClosed, MyBase.Disposed

@@ -187,7 +187,7 @@ Partial Public Class SamplePlan_form
     ''' <summary>
     ''' Shows SPlan in the controls of every page and marks the pages that hold plan entries.
     ''' </summary>
-    Friend Sub SPlanToControls()
+    Private Sub SPlanToControls()
         bLoading = True
         Try
             With SPlan

@@ -211,6 +211,8 @@ Partial Public Class SampleSelector_Amounts_form
     Private Sub TabControl_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl.SelectedIndexChanged
         ' The report pages set it themselves once filled.
         If TabControl.SelectedIndex < 6 Then EnablePrintToXL = False
+        ' Mono sizes the listing's columns to their cells only once the grid is shown.
+        If TabControl.SelectedIndex = 6 Then DataGridView_Univ.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.DisplayedCells)
     End Sub
 
     Private Sub Tool_Show_Close_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tool_Show_Close.Click
@@ -677,6 +679,7 @@ Partial Public Class SampleSelector_Amounts_form
             MyExcel.Visible = True
             spdExcelFileFields.Enabled = False
             EZQforms.XL_RangeMsg.Show(EZQforms.Main)
+            CenterInMDI(EZQforms.XL_RangeMsg)
         Catch ex As Exception
             spdExcelFileFields.Enabled = True
             Display_Error(ex.Message, Err.Number, "spdExcelFileFields_CellClick")

@@ -1189,7 +1189,7 @@ Partial Class SampleSelector_Amounts_form
         Me.lblHiDlrOptions.AutoSize = True
         Me.lblHiDlrOptions.Location = New System.Drawing.Point(10, 22)
         Me.lblHiDlrOptions.MaximumSize = New System.Drawing.Size(320, 0)
-        Me.lblHiDlrOptions.Text = "Items with the largest absolute amounts are reviewed in full. Set them by:"
+        Me.lblHiDlrOptions.Text = "Largest amounts, reviewed in full:"
         Me.lblHiDlrOptions.Name = "lblHiDlrOptions"
         '
         'pnl_Auto_ReviewItems

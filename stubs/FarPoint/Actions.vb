@@ -25,7 +25,7 @@ Namespace FarPoint.Win.Spread
 
     ''' <summary>A named grid action (see SpreadActions).</summary>
     Public Class SpreadAction
-        Public ReadOnly Property Name As String
+        Friend ReadOnly Name As String
         Friend Sub New(name As String)
             Me.Name = name
         End Sub
@@ -96,7 +96,7 @@ Namespace FarPoint.Win.Spread
             If actionKey Is Nothing Then mMap.Remove(k.KeyText) Else mMap(k.KeyText) = actionKey
         End Sub
 
-        Public Function [Get](k As Keystroke) As Object
+        Friend Function [Get](k As Keystroke) As Object
             Dim a As Object = Nothing
             If mMap.TryGetValue(k.KeyText, a) Then Return a
             If Parent IsNot Nothing Then Return Parent.Get(k)
@@ -118,65 +118,49 @@ Namespace FarPoint.Win.Spread
     ' ---------------- event arguments ----------------
     Public Class ChangeEventArgs
         Inherits EventArgs
-        Public ReadOnly Property View As SpreadView
         Public ReadOnly Property Row As Integer
         Public ReadOnly Property Column As Integer
-        Friend Sub New(view As SpreadView, row As Integer, column As Integer)
-            Me.View = view : Me.Row = row : Me.Column = column
+        Friend Sub New(row As Integer, column As Integer)
+            Me.Row = row : Me.Column = column
         End Sub
     End Class
 
+    ''' <summary>A click on a cell; ColumnHeader/RowHeader tell a click on a header cell.</summary>
     Public Class CellClickEventArgs
         Inherits EventArgs
-        Public ReadOnly Property View As SpreadView
         Public ReadOnly Property Row As Integer
         Public ReadOnly Property Column As Integer
-        Public ReadOnly Property Button As MouseButtons
         Public ReadOnly Property ColumnHeader As Boolean
         Public ReadOnly Property RowHeader As Boolean
-        Public Property Cancel As Boolean
-        Friend Sub New(view As SpreadView, row As Integer, column As Integer, button As MouseButtons, colHeader As Boolean, rowHeader As Boolean)
-            Me.View = view : Me.Row = row : Me.Column = column : Me.Button = button : ColumnHeader = colHeader : Me.RowHeader = rowHeader
+        Friend Sub New(row As Integer, column As Integer, Optional colHeader As Boolean = False, Optional rowHeader As Boolean = False)
+            Me.Row = row : Me.Column = column : ColumnHeader = colHeader : Me.RowHeader = rowHeader
         End Sub
     End Class
 
+    ''' <summary>The active cell is leaving Row/Column for NewRow/NewColumn; a handler may change the target.</summary>
     Public Class LeaveCellEventArgs
         Inherits EventArgs
-        Public ReadOnly Property View As SpreadView
-        Public ReadOnly Property Row As Integer
-        Public ReadOnly Property Column As Integer
+        Friend ReadOnly Row As Integer
+        Friend ReadOnly Column As Integer
         Public Property NewRow As Integer
         Public Property NewColumn As Integer
-        Public Property Cancel As Boolean
-        Friend Sub New(view As SpreadView, row As Integer, column As Integer, newRow As Integer, newColumn As Integer)
-            Me.View = view : Me.Row = row : Me.Column = column : Me.NewRow = newRow : Me.NewColumn = newColumn
+        Friend Sub New(row As Integer, column As Integer, newRow As Integer, newColumn As Integer)
+            Me.Row = row : Me.Column = column : Me.NewRow = newRow : Me.NewColumn = newColumn
         End Sub
     End Class
 
     Public Class SelectionChangedEventArgs
         Inherits EventArgs
-        Public ReadOnly Property View As SpreadView
-        Public ReadOnly Property Range As CellRange
-        Friend Sub New(view As SpreadView, range As CellRange)
-            Me.View = view : Me.Range = range
-        End Sub
     End Class
 
     Public Class SubEditorOpeningEventArgs
         Inherits EventArgs
-        Public ReadOnly Property View As SpreadView
-        Public ReadOnly Property Row As Integer
-        Public ReadOnly Property Column As Integer
         Public Property Cancel As Boolean
-        Friend Sub New(view As SpreadView, row As Integer, column As Integer)
-            Me.View = view : Me.Row = row : Me.Column = column
-        End Sub
     End Class
 
     Public Class PrintPreviewShowingEventArgs
         Inherits EventArgs
         Public ReadOnly Property PreviewDialog As PrintPreviewDialog
-        Public Property Cancel As Boolean
         Friend Sub New(dlg As PrintPreviewDialog)
             PreviewDialog = dlg
         End Sub
@@ -302,10 +286,6 @@ Namespace FarPoint.Win.Spread.UndoRedo
             mView.Owner.Invalidate()
         End Sub
 
-        Public Sub Clear()
-            mUndo.Clear()
-            mRedo.Clear()
-        End Sub
     End Class
 
 End Namespace

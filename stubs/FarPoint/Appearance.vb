@@ -16,15 +16,15 @@ Namespace FarPoint.Win
     End Enum
 
     Public Class BevelBorder
-        Public Property Type As BevelBorderType
+        Friend ReadOnly Type As BevelBorderType
         Public Sub New(type As BevelBorderType)
             Me.Type = type
         End Sub
     End Class
 
     Public Class CompoundBorder
-        Public Property Border1 As Object
-        Public Property Border2 As Object
+        Friend ReadOnly Border1 As Object
+        Friend ReadOnly Border2 As Object
         Public Sub New(b1 As Object, b2 As Object)
             Border1 = b1
             Border2 = b2
@@ -53,8 +53,8 @@ Namespace FarPoint.Win.Spread
     End Enum
 
     Public Class GridLine
-        Public Property Type As GridLineType
-        Public Property Color As Color
+        Friend ReadOnly Type As GridLineType
+        Friend ReadOnly Color As Color
         Public Sub New(type As GridLineType, color As Color)
             Me.Type = type
             Me.Color = color
@@ -98,8 +98,8 @@ Namespace FarPoint.Win.Spread
     End Class
 
     Public Class SolidFocusIndicatorRenderer
-        Public Property Color As Color
-        Public Property Thickness As Integer
+        Friend ReadOnly Color As Color
+        Friend ReadOnly Thickness As Integer
         Public Sub New(color As Color, thickness As Integer)
             Me.Color = color
             Me.Thickness = thickness
@@ -110,7 +110,7 @@ Namespace FarPoint.Win.Spread
     End Class
 
     Public Class FpScrollBarButtonCollection
-        Public Property Buttons As String
+        Friend ReadOnly Buttons As String
         Public Sub New(buttons As String)
             Me.Buttons = buttons
         End Sub

@@ -36,30 +36,25 @@ Namespace FarPoint.Win.Spread.CellType
         CurrencySymbolFront
     End Enum
 
-    ''' <summary>What every cell type does: format a value for display, parse typed text into a value.</summary>
+    ''' <summary>A cell type (see BaseCellType for what each does).</summary>
     Public Interface ICellType
-        Function Format(value As Object) As String
-        Function Parse(text As String, ByRef value As Object) As Boolean
     End Interface
 
+    ''' <summary>What every cell type does: format a value for display, parse typed text into a value.</summary>
     Public MustInherit Class BaseCellType
         Implements ICellType
 
-        Public Overridable Function Format(value As Object) As String Implements ICellType.Format
+        Friend Overridable Function Format(value As Object) As String
             If value Is Nothing OrElse TypeOf value Is DBNull Then Return ""
             If TypeOf value Is Double OrElse TypeOf value Is Single Then Return CDbl(value).ToString("G15", CultureInfo.CurrentCulture)
             Return Convert.ToString(value, CultureInfo.CurrentCulture)
         End Function
 
-        Public Overridable Function Parse(text As String, ByRef value As Object) As Boolean Implements ICellType.Parse
+        Friend Overridable Function Parse(text As String, ByRef value As Object) As Boolean
             If String.IsNullOrEmpty(text) Then value = Nothing : Return True
             Dim d As Double
             If Double.TryParse(text, NumberStyles.Any, CultureInfo.CurrentCulture, d) Then value = d Else value = text
             Return True
-        End Function
-
-        Public Overridable Function Clone() As BaseCellType
-            Return DirectCast(MemberwiseClone(), BaseCellType)
         End Function
     End Class
 
@@ -81,12 +76,12 @@ Namespace FarPoint.Win.Spread.CellType
         Inherits EditBaseCellType
         Public Property NullDisplay As String = ""
 
-        Public Overrides Function Format(value As Object) As String
+        Friend Overrides Function Format(value As Object) As String
             If value Is Nothing OrElse TypeOf value Is DBNull Then Return NullDisplay
             Return MyBase.Format(value)
         End Function
 
-        Public Overrides Function Parse(text As String, ByRef value As Object) As Boolean
+        Friend Overrides Function Parse(text As String, ByRef value As Object) As Boolean
             value = text
             Return True
         End Function
@@ -102,14 +97,14 @@ Namespace FarPoint.Win.Spread.CellType
         Public Property FixedPoint As Boolean = True
         Public Property LeadingZero As LeadingZero = LeadingZero.UseRegional
 
-        Protected Overridable ReadOnly Property Scale As Double
+        Friend Overridable ReadOnly Property Scale As Double
             Get
                 Return 1
             End Get
         End Property
 
-        Protected MustOverride Function Decorate(digits As String, negative As Boolean) As String
-        Protected MustOverride Function InRange(d As Double) As Boolean
+        Friend MustOverride Function Decorate(digits As String, negative As Boolean) As String
+        Friend MustOverride Function InRange(d As Double) As Boolean
 
         Friend Shared Function bToDouble(value As Object, ByRef d As Double) As Boolean
             If value Is Nothing OrElse TypeOf value Is DBNull OrElse TypeOf value Is Boolean Then Return False
@@ -122,7 +117,7 @@ Namespace FarPoint.Win.Spread.CellType
             End Try
         End Function
 
-        Public Overrides Function Format(value As Object) As String
+        Friend Overrides Function Format(value As Object) As String
             Dim d As Double
             If Not bToDouble(value, d) Then Return MyBase.Format(value)
             If Double.IsNaN(d) OrElse Double.IsInfinity(d) Then Return d.ToString(CultureInfo.InvariantCulture)
@@ -135,7 +130,7 @@ Namespace FarPoint.Win.Spread.CellType
             Return Decorate(s, negative)
         End Function
 
-        Public Overrides Function Parse(text As String, ByRef value As Object) As Boolean
+        Friend Overrides Function Parse(text As String, ByRef value As Object) As Boolean
             If String.IsNullOrEmpty(text) OrElse text.Trim.Length = 0 Then value = Nothing : Return True
             Dim t As String = text.Trim.Replace("$", "").Replace("%", "").Replace(" ", "")
             If Not String.IsNullOrEmpty(Separator) Then t = t.Replace(Separator, "")
@@ -158,13 +153,13 @@ Namespace FarPoint.Win.Spread.CellType
         Public Property MinimumValue As Double = -99999999999999.0
         Public Property NegativeFormat As NegativeFormat = NegativeFormat.UseRegional
 
-        Protected Overrides Function Decorate(digits As String, negative As Boolean) As String
+        Friend Overrides Function Decorate(digits As String, negative As Boolean) As String
             If Not negative Then Return digits
             If NegativeFormat = NegativeFormat.Parentheses Then Return "(" & digits & ")"
             Return "-" & digits
         End Function
 
-        Protected Overrides Function InRange(d As Double) As Boolean
+        Friend Overrides Function InRange(d As Double) As Boolean
             Return d >= MinimumValue AndAlso d <= MaximumValue
         End Function
     End Class
@@ -175,19 +170,19 @@ Namespace FarPoint.Win.Spread.CellType
         Public Property MinimumValue As Double = -99999999999999.0
         Public Property NegativeFormat As PercentNegativeFormat = PercentNegativeFormat.UseRegional
 
-        Protected Overrides ReadOnly Property Scale As Double
+        Friend Overrides ReadOnly Property Scale As Double
             Get
                 Return 100
             End Get
         End Property
 
-        Protected Overrides Function Decorate(digits As String, negative As Boolean) As String
+        Friend Overrides Function Decorate(digits As String, negative As Boolean) As String
             If Not negative Then Return digits & "%"
             If NegativeFormat = PercentNegativeFormat.Parentheses Then Return "(" & digits & "%)"
             Return "-" & digits & "%"
         End Function
 
-        Protected Overrides Function InRange(d As Double) As Boolean
+        Friend Overrides Function InRange(d As Double) As Boolean
             Return d >= MinimumValue AndAlso d <= MaximumValue
         End Function
     End Class
@@ -200,14 +195,14 @@ Namespace FarPoint.Win.Spread.CellType
         Public Property PositiveFormat As CurrencyPositiveFormat = CurrencyPositiveFormat.UseRegional
         Public Property ShowCurrencySymbol As Boolean = True
 
-        Protected Overrides Function Decorate(digits As String, negative As Boolean) As String
+        Friend Overrides Function Decorate(digits As String, negative As Boolean) As String
             Dim sym As String = If(ShowCurrencySymbol, "$", "")
             If Not negative Then Return sym & digits
             If NegativeFormat = CurrencyNegativeFormat.SymbolLeadingWithinParentheses Then Return "(" & sym & digits & ")"
             Return "-" & sym & digits
         End Function
 
-        Protected Overrides Function InRange(d As Double) As Boolean
+        Friend Overrides Function InRange(d As Double) As Boolean
             Return d >= CDbl(MinimumValue) AndAlso d <= CDbl(MaximumValue)
         End Function
     End Class

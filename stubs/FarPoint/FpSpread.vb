@@ -27,12 +27,12 @@ Namespace FarPoint.Win.Spread
                 Return mList(index)
             End Get
         End Property
-        Public ReadOnly Property Count As Integer
+        Friend ReadOnly Property Count As Integer
             Get
                 Return mList.Count
             End Get
         End Property
-        Public Sub Add(sheet As SheetView)
+        Friend Sub Add(sheet As SheetView)
             sheet.Owner = mOwner
             mList.Add(sheet)
             mOwner.Invalidate()
@@ -664,7 +664,7 @@ Namespace FarPoint.Win.Spread
             Select Case kind
                 Case 1
                     If Not sv.mData.GetCanFocus(r, c) Then
-                        RaiseEvent CellClick(Me, New CellClickEventArgs(mView, r, c, e.Button, False, False))
+                        RaiseEvent CellClick(Me, New CellClickEventArgs(r, c))
                         Return
                     End If
                     If shift Then
@@ -680,19 +680,21 @@ Namespace FarPoint.Win.Spread
                     sv.SetSelection(0, c, sv.RowCount - 1, c)
                     mDragKind = 2
                     RaiseSelectionChanged()
+                    RaiseEvent CellClick(Me, New CellClickEventArgs(0, c, True, False))
                 Case 3
                     If Not MoveTo(r, Math.Max(0, Math.Min(sv.ActiveColumnIndex, sv.ColumnCount - 1))) Then Return
                     mAnchorRow = r : mAnchorCol = 0
                     sv.SetSelection(r, 0, r, sv.ColumnCount - 1)
                     mDragKind = 1
                     RaiseSelectionChanged()
+                    RaiseEvent CellClick(Me, New CellClickEventArgs(r, 0, False, True))
                 Case 4
                     sv.SetSelection(0, 0, sv.RowCount - 1, sv.ColumnCount - 1)
                     RaiseSelectionChanged()
                     Return
             End Select
             mDragging = True
-            If kind = 1 Then RaiseEvent CellClick(Me, New CellClickEventArgs(mView, r, c, e.Button, False, False))
+            If kind = 1 Then RaiseEvent CellClick(Me, New CellClickEventArgs(r, c))
             Invalidate()
         End Sub
 
@@ -721,9 +723,8 @@ Namespace FarPoint.Win.Spread
             MyBase.OnMouseDoubleClick(e)
             Dim r, c As Integer
             If HitTest(e.Location, r, c) <> 1 Then Return
-            Dim a As New CellClickEventArgs(mView, r, c, e.Button, False, False)
-            RaiseEvent CellDoubleClick(Me, a)
-            If Not a.Cancel AndAlso e.Button = MouseButtons.Left AndAlso ActiveSheet IsNot Nothing AndAlso r = ActiveSheet.ActiveRowIndex AndAlso c = ActiveSheet.ActiveColumnIndex Then StartEdit(Nothing)
+            RaiseEvent CellDoubleClick(Me, New CellClickEventArgs(r, c))
+            If e.Button = MouseButtons.Left AndAlso ActiveSheet IsNot Nothing AndAlso r = ActiveSheet.ActiveRowIndex AndAlso c = ActiveSheet.ActiveColumnIndex Then StartEdit(Nothing)
         End Sub
 
         Protected Overrides Sub OnMouseWheel(e As MouseEventArgs)
@@ -756,9 +757,8 @@ Namespace FarPoint.Win.Spread
                 If Not EndEdit(False) Then Return False
             End If
             If row <> sv.ActiveRowIndex OrElse col <> sv.ActiveColumnIndex Then
-                Dim a As New LeaveCellEventArgs(mView, sv.ActiveRowIndex, sv.ActiveColumnIndex, row, col)
+                Dim a As New LeaveCellEventArgs(sv.ActiveRowIndex, sv.ActiveColumnIndex, row, col)
                 RaiseEvent LeaveCell(Me, a)
-                If a.Cancel Then Return False
                 row = Math.Max(0, Math.Min(a.NewRow, sv.RowCount - 1))
                 col = Math.Max(0, Math.Min(a.NewColumn, sv.ColumnCount - 1))
             End If
@@ -785,7 +785,7 @@ Namespace FarPoint.Win.Spread
 
         Private Sub RaiseSelectionChanged()
             Dim sv As SheetView = ActiveSheet
-            RaiseEvent SelectionChanged(Me, New SelectionChangedEventArgs(mView, sv.GetSelection(0)))
+            RaiseEvent SelectionChanged(Me, New SelectionChangedEventArgs())
             Invalidate()
         End Sub
 
@@ -1053,8 +1053,7 @@ Namespace FarPoint.Win.Spread
                 Case "StopEditing" : EndEdit(False)
                 Case "CancelEditing" : EndEdit(True)
                 Case "ShowSubEditor", "ComboShowList"
-                    Dim a As New SubEditorOpeningEventArgs(mView, r, c)
-                    RaiseEvent SubEditorOpening(Me, a)
+                    RaiseEvent SubEditorOpening(Me, New SubEditorOpeningEventArgs())
                 Case "DateTimeNow"
                     If Not sv.mData.GetLocked(r, c) Then UserEditText(sv, r, c, DateTime.Now.ToString())
             End Select
@@ -1168,7 +1167,7 @@ Namespace FarPoint.Win.Spread
 
         Private Sub RaiseChanges(edit As CellEditAction)
             For Each p In edit.Changed
-                RaiseEvent Change(Me, New ChangeEventArgs(mView, p.Y, p.X))
+                RaiseEvent Change(Me, New ChangeEventArgs(p.Y, p.X))
             Next
             Invalidate()
         End Sub
@@ -1186,7 +1185,6 @@ Namespace FarPoint.Win.Spread
                 Dim dlg As PrintPreviewDialog = If(mPreview, New PrintPreviewDialog())
                 Dim a As New PrintPreviewShowingEventArgs(dlg)
                 RaiseEvent PrintPreviewShowing(Me, a)
-                If a.Cancel Then Return
                 If doc.PrinterSettings.IsValid Then
                     dlg.Document = doc
                 Else

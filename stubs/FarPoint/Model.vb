@@ -99,7 +99,7 @@ Namespace FarPoint.Win.Spread
                 mBackColor = value
             End Set
         End Property
-        Public Property ForeColor As Color
+        Friend Property ForeColor As Color
             Get
                 Return If(mForeColor, Color.Empty)
             End Get
@@ -139,7 +139,7 @@ Namespace FarPoint.Win.Spread
                 mVAlign = value
             End Set
         End Property
-        Public Property Locked As Boolean
+        Friend Property Locked As Boolean
             Get
                 Return If(mLocked, False)
             End Get
@@ -167,7 +167,7 @@ Namespace FarPoint.Win.Spread
 
     Public Class NamedStyle
         Inherits StyleInfo
-        Public Property Name As String
+        Friend ReadOnly Name As String
         Public Sub New(name As String)
             Me.Name = name
         End Sub
@@ -178,17 +178,12 @@ Namespace FarPoint.Win.Spread
         Public Sub AddRange(styles As NamedStyle())
             mItems.AddRange(styles)
         End Sub
-        Public ReadOnly Property Count As Integer
-            Get
-                Return mItems.Count
-            End Get
-        End Property
     End Class
 
     ''' <summary>Sort key for SortRange: the column (or row) index and the direction.</summary>
     Public Class SortInfo
-        Public Property Index As Integer
-        Public Property Ascending As Boolean
+        Friend ReadOnly Index As Integer
+        Friend ReadOnly Ascending As Boolean
         Public Sub New(index As Integer, ascending As Boolean)
             Me.Index = index
             Me.Ascending = ascending
@@ -196,12 +191,7 @@ Namespace FarPoint.Win.Spread
     End Class
 
     Public Class PrintMargin
-        Public Property Top As Integer
-        Public Property Bottom As Integer
-        Public Property Left As Integer
-        Public Property Right As Integer
-        Public Property Header As Integer
-        Public Property Footer As Integer
+        Friend ReadOnly Top, Bottom, Left, Right, Header, Footer As Integer
         Public Sub New(top As Integer, bottom As Integer, left As Integer, right As Integer, header As Integer, footer As Integer)
             Me.Top = top : Me.Bottom = bottom : Me.Left = left : Me.Right = right : Me.Header = header : Me.Footer = footer
         End Sub
@@ -515,7 +505,7 @@ Namespace FarPoint.Win.Spread
         ''' <summary>The text a cell shows: its value formatted by its cell type.</summary>
         Friend Function GetText(r As Integer, c As Integer) As String
             Dim v As Object = GetValue(r, c)
-            Dim ct As ICellType = GetCellType(r, c)
+            Dim ct As BaseCellType = TryCast(GetCellType(r, c), BaseCellType)
             If ct Is Nothing Then
                 If v Is Nothing OrElse TypeOf v Is DBNull Then Return ""
                 If TypeOf v Is Double OrElse TypeOf v Is Single Then Return CDbl(v).ToString("G15", Globalization.CultureInfo.CurrentCulture)
@@ -534,7 +524,7 @@ Namespace FarPoint.Win.Spread
 
         ''' <summary>Typed or pasted text: parsed by the cell type. False when the cell type rejects it.</summary>
         Friend Function SetText(r As Integer, c As Integer, text As String) As Boolean
-            Dim ct As ICellType = GetCellType(r, c)
+            Dim ct As BaseCellType = TryCast(GetCellType(r, c), BaseCellType)
             Dim v As Object = Nothing
             If ct Is Nothing Then
                 Dim d As Double
@@ -567,17 +557,6 @@ Namespace FarPoint.Win.Spread
             Me.R1 = r1 : Me.C1 = c1 : Me.R2 = r2 : Me.C2 = c2
         End Sub
 
-        Public ReadOnly Property Row As Integer
-            Get
-                Return R1
-            End Get
-        End Property
-
-        Public ReadOnly Property Column As Integer
-            Get
-                Return C1
-            End Get
-        End Property
 
         Private Sub ForEachCell(a As Action(Of CellData))
             For r As Integer = Math.Max(0, R1) To R2
@@ -713,19 +692,7 @@ Namespace FarPoint.Win.Spread
             End Set
         End Property
 
-        Public Property CanFocus As Boolean
-            Get
-                Return mArea.GetCanFocus(R1, C1)
-            End Get
-            Set(v As Boolean)
-                ForEachStyle(Sub(s) s.mCanFocus = v)
-            End Set
-        End Property
 
-        ''' <summary>The cell's absolute R1C1 address, so that it can be written into a formula.</summary>
-        Public Overrides Function ToString() As String
-            Return "R" & (R1 + 1).ToString() & "C" & (C1 + 1).ToString()
-        End Function
     End Class
 
     Public Class Cells
@@ -997,7 +964,7 @@ Namespace FarPoint.Win.Spread
                 Return mAxis.DefaultItem
             End Get
         End Property
-        Public ReadOnly Property Count As Integer
+        Friend ReadOnly Property Count As Integer
             Get
                 Return mAxis.Count
             End Get
@@ -1269,11 +1236,8 @@ Namespace FarPoint.Win.Spread.Model
         End Sub
     End Class
 
+    ''' <summary>The cells' data of a sheet (the programs cast it to IRangeSupport).</summary>
     Public Interface ISheetDataModel
-        Property RowCount As Integer
-        Property ColumnCount As Integer
-        Function GetValue(row As Integer, column As Integer) As Object
-        Sub SetValue(row As Integer, column As Integer, value As Object)
     End Interface
 
     Public Interface IRangeSupport

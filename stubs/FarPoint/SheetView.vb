@@ -33,28 +33,6 @@ Namespace FarPoint.Win.Spread
         Friend Sub New(sheet As SheetView)
             mSheet = sheet
         End Sub
-        Public Property RowCount As Integer Implements ISheetDataModel.RowCount
-            Get
-                Return mSheet.RowCount
-            End Get
-            Set(value As Integer)
-                mSheet.RowCount = value
-            End Set
-        End Property
-        Public Property ColumnCount As Integer Implements ISheetDataModel.ColumnCount
-            Get
-                Return mSheet.ColumnCount
-            End Get
-            Set(value As Integer)
-                mSheet.ColumnCount = value
-            End Set
-        End Property
-        Public Function GetValue(row As Integer, column As Integer) As Object Implements ISheetDataModel.GetValue
-            Return mSheet.mData.GetValue(row, column)
-        End Function
-        Public Sub SetValue(row As Integer, column As Integer, value As Object) Implements ISheetDataModel.SetValue
-            mSheet.mData.SetValue(row, column, value)
-        End Sub
         Public Sub Clear(row As Integer, column As Integer, rowCount As Integer, columnCount As Integer) Implements IRangeSupport.Clear
             mSheet.ClearValues(row, column, rowCount, columnCount)
         End Sub

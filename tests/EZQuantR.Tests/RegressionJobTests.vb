@@ -33,26 +33,29 @@ Public Class RegressionJobTests
                       Sub()
                           If Not FormExists(EZQforms.InitOpen) OrElse Not EZQforms.InitOpen.Visible Then Return
                           script.Stop()
-                          With EZQforms.InitOpen
-                              If runNo = 1 Then
-                                  firstItem = CStr(.lstFiles.Items(0))
-                                  CType(.grpAction.Controls.Find("optStartNewApp", True)(0), RadioButton).Checked = True
-                                  Answers.Enqueue("&No")
-                                  .btnOK.PerformClick()
-                                  newTab = EZQforms.RegressForm.TabControl.SelectedIndex
-                                  EZQforms.Main.mnuHelpAbout.PerformClick()
-                                  EZQforms.RegressForm.Close()
-                                  ExistingFileSelectionHandler("Reg", sFile)
-                              Else
-                                  listed = .lstFiles.Items.Contains(sFile)
-                                  .lstFiles.SelectedItem = sFile
-                                  If listed Then .btnOK.PerformClick()
-                                  reopened = EZQforms.RegressForm.spdData_Sheet1.Cells(3, 1).Value
-                              End If
-                          End With
-                          ProcFlags.NeedToSave = False
-                          Answers.Enqueue("&Yes")     ' "Exit EZ-Quant?"
-                          EZQforms.Main.Close()
+                          Try
+                              With EZQforms.InitOpen
+                                  If runNo = 1 Then
+                                      firstItem = CStr(.lstFiles.Items(0))
+                                      CType(.grpAction.Controls.Find("optStartNewApp", True)(0), RadioButton).Checked = True
+                                      Answers.Enqueue("&No")
+                                      .btnOK.PerformClick()
+                                      newTab = EZQforms.RegressForm.TabControl.SelectedIndex
+                                      EZQforms.Main.mnuHelpAbout.PerformClick()
+                                      EZQforms.RegressForm.Close()
+                                      ExistingFileSelectionHandler("Reg", sFile)
+                                  Else
+                                      listed = .lstFiles.Items.Contains(sFile)
+                                      .lstFiles.SelectedItem = sFile
+                                      If listed Then .btnOK.PerformClick()
+                                      If listed Then reopened = EZQforms.RegressForm.spdData_Sheet1.Cells(3, 1).Value
+                                  End If
+                              End With
+                          Finally
+                              ProcFlags.NeedToSave = False
+                              Answers.Enqueue("&Yes")     ' "Exit EZ-Quant?"
+                              EZQforms.Main.Close()
+                          End Try
                       End Sub
                   For runNo = 1 To 2
                       script.Start()
@@ -118,7 +121,7 @@ Public Class RegressionJobTests
     End Sub
 
     <Fact>
-    Public Sub Summary_CorrelationOfLine()
+    Public Sub Summary_Correlation_DoubleClickScatterplot_NextFormStartsClean()
         RunUI(Sub()
                   Dim f As Regress_form = NewDataSet(Line4)
                   f.btnNext.PerformClick()
@@ -127,7 +130,16 @@ Public Class RegressionJobTests
                   Dim sh = f.spdShow_Sheet1
                   Assert.Equal(9.5 / Math.Sqrt(5 * 18.75), CDbl(sh.Cells(sh.RowCount - 2, 1).Value), 6)
                   Assert.Equal(5.75, CDbl(sh.Cells(RowOf(sh, 0, "Describe Y"), 1).Value), 9)
-                  Assert.Equal("CORR COEF", f.lblRptType.Text)
+                  Handle_spdShow_DblClick(sh, sh.RowCount - 2, 1)
+                  Assert.Empty(Said)
+                  Assert.Equal(4, f.TabControl.SelectedIndex)
+                  Assert.NotNull(f.Image1.Image)
+
+                  ' The next data set starts with an empty return stack: Next leads to the hub.
+                  f = NewDataSet(Line4)
+                  f.btnNext.PerformClick()
+                  Assert.Equal("Regression design and results", f.Text)
+                  Assert.True(f.btnBack.Enabled)
               End Sub)
     End Sub
 
@@ -230,9 +242,12 @@ Public Class RegressionJobTests
     End Sub
 
     <Fact>
-    Public Sub Graph_ChooseVariable_CancelThenPick_ImageOnCurrentForm()
+    Public Sub Graph_ChooseVariable_CancelThenPick_OnASecondForm()
         RunUI(Sub()
-                  Dim f As Regress_form = NewDataSet(Two)
+                  Dim f As Regress_form = NewDataSet(Line4)
+                  f.btnNext.PerformClick()
+                  f.btnShowGraph.PerformClick()
+                  f = NewDataSet(Two)
                   f.btnNext.PerformClick()
                   GraphPick = -1
                   f.btnShowGraph.PerformClick()
@@ -246,6 +261,7 @@ Public Class RegressionJobTests
                   Assert.Same(f.Image1, PicBox_Graph)
                   Assert.NotNull(f.Image1.Image)
                   Assert.True(f.Enabled)
+                  Assert.True(f.btnBack.Enabled)
               End Sub)
     End Sub
 

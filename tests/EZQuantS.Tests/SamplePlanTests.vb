@@ -5,7 +5,7 @@ Imports Xunit
 
 ''' <summary>
 ''' Sample plan: answers filled in, written with SPlan_WriteSettingsToFile after a plan header,
-''' cleared, and opened again as a stand-alone .spl through File > Open's handler.
+''' cleared, opened again as a stand-alone .spl through File > Open's handler, and sent to Word.
 ''' </summary>
 Public Class SamplePlanTests
 
@@ -13,6 +13,10 @@ Public Class SamplePlanTests
     Private Shared Sub ClickOn(ctrl As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctrl, {EventArgs.Empty})
     End Sub
+
+    Private Shared Function TextOf(ctrl As Control) As String
+        Return ctrl.Text & String.Concat(ctrl.Controls.Cast(Of Control).Select(AddressOf TextOf))
+    End Function
 
     <Fact>
     Public Sub PlanSavedClearedAndOpenedStandAlone_ShowsSameAnswers()
@@ -62,6 +66,10 @@ Public Class SamplePlanTests
                       frm.txtDesiredConfidence.Text, frm.txtSampleSize.Text})
         Assert.True(frm.rbtnTestingVar.Checked And frm.rbtnFrameIncludes.Checked And frm.rbtnStratified.Checked And
                     frm.rbtnSelection_automated.Checked And frm.rbtnSamplingTool_Other.Checked)
+
+        ' Send to Word: the plan's text shows in the Word stand-in's window.
+        frm.Tool_Show_ToWord.PerformClick()
+        Assert.Contains(Application.OpenForms.Cast(Of Form), Function(f) TextOf(f).Contains("closed accounts"))
         frm.Close()
     End Sub
 

@@ -204,7 +204,7 @@ Public Class SelectorTests
         Dim Amts = frm.Spl.Select(Function(x) frm.InRecord(x).Amt).ToList
         frm.Close()
 
-        EZQforms.Main.mnuFileOpen_Click_Handler(sFile)
+        StartTests.OpenFile(sFile)
         Assert.Equal(5, Samp_Inf.AppId)
         With EZQforms.Evaluation_Amounts.spdReviewItemsDetail_Sheet1
             Assert.Equal(10, .RowCount)
@@ -239,4 +239,9 @@ Public Class SelectorTests
         frm.Close()
     End Sub
 
+    <Fact>
+    Public Sub Probe()
+        Dim frm = OpenSelector(2, 2, WriteTextFile(False))
+        File.WriteAllText("/tmp/h8/probe/hdr.txt", frm.DataGridView_TextFile.Columns(9).HeaderText.Replace(vbCrLf, "|").Replace(vbLf, "|") & " ; " & frm.DataGridView_TextFile.Columns(11).HeaderText.Replace(vbCrLf, "|").Replace(vbLf, "|"))
+    End Sub
 End Class

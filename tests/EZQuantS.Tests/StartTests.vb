@@ -20,8 +20,8 @@ Public Class StartTests
     Friend Shared Sub Reset()
         If DialogCloser Is Nothing Then
             DialogCloser = New Timer With {.Interval = 100, .Enabled = True}
-            ' Mono raises ObjectDisposedException for late messages to a closed progress form
-            ' (ProcessMsg_form); kept here instead of ending the message loop.
+            ' Under Mono an exception in a window's message handler otherwise ends the message loop
+            ' (Application.Exit, which asks "Exit EZ-Quant?"); it is kept here instead.
             AddHandler Application.ThreadException, Sub(sender, e) WindowErrors.Add(e.Exception.Message)
         End If
         For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
