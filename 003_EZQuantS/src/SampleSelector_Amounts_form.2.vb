@@ -56,12 +56,12 @@ Partial Public Class SampleSelector_Amounts_form
                 For i As Integer = .ColumnCount To ImportFile.RecordLength - 1
 
                     'Create a column heading
-                    Dim sColHeading As String = CStr(DataGridCol(i).ColHeading.ToString(0))
+                    Dim sColHeading As String = CStr(DataGridCol(i).ColHeading.ToString()(0))
                     ' Stacks the heading one character per line, e.g. heading 123 becomes "1",
                     ' "2", "3" on three lines, which keeps byte columns narrow. An empty heading
                     ' makes the character index above throw, and the Catch ends the preparation.
                     For j As Integer = 1 To DataGridCol(i).ColHeading.ToString.Length - 1
-                        sColHeading &= Environment.NewLine & CStr(DataGridCol(i).ColHeading.ToString(j))
+                        sColHeading &= Environment.NewLine & CStr(DataGridCol(i).ColHeading.ToString()(j))
                     Next
                     .Columns.Add("", sColHeading)
 

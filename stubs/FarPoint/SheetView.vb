@@ -358,7 +358,6 @@ Namespace FarPoint.Win.Spread
             mRows.Insert(row, count)
             mData.InsertRows(row, count)
             mRowHeader.InsertRows(row, count)
-            If mActiveRow >= row AndAlso mActiveRow < RowCount - count AndAlso RowCount - count > 0 Then mActiveRow += 0
             DataChanged()
         End Sub
 

@@ -103,6 +103,8 @@ Public Class SelectorTests
     Public Sub FixedLengthText_UniverseSummaryAndListing()
         Dim frm = ImportFixed(2)
         Dim a() As Double = Amounts()
+        ' Column headings stack their digits: column 10 reads 1 over 0.
+        Assert.Equal("1" & Environment.NewLine & "0", frm.DataGridView_TextFile.Columns(9).HeaderText)
         Assert.Equal(40, Universe.Items_Number)
         Assert.Equal(a.Sum(Function(x) Math.Abs(x)), Universe.AbsoluteAmounts_Total, 6)
         Assert.Equal(a.Sum(), Universe.NetAmounts_Total, 6)
@@ -239,9 +241,4 @@ Public Class SelectorTests
         frm.Close()
     End Sub
 
-    <Fact>
-    Public Sub Probe()
-        Dim frm = OpenSelector(2, 2, WriteTextFile(False))
-        File.WriteAllText("/tmp/h8/probe/hdr.txt", frm.DataGridView_TextFile.Columns(9).HeaderText.Replace(vbCrLf, "|").Replace(vbLf, "|") & " ; " & frm.DataGridView_TextFile.Columns(11).HeaderText.Replace(vbCrLf, "|").Replace(vbLf, "|"))
-    End Sub
 End Class
