@@ -5,6 +5,14 @@ Public Class InitOpen_form
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
         ' Add any initialization after the InitializeComponent() call.
+        ' The layout is 001's start screen (linked); the texts and the application list are this program's.
+        optExistingApp.Text = "Open an Existing Sampling File" & vbCrLf & "(sample data or sample plan)"
+        optStartNewApp.Text = "Start a New Sampling Application"
+        GroupBox1.Text = "Select Sampling Application"
+        GroupBox1.Height = 225
+        ListBox1.Height = 184
+        ListBox1.Items.Clear()
+        ListBox1.Items.AddRange(New Object() {"1)  Attribute Sample Size", "2)  Attribute Sample Evaluation", "3)  Attribute Random Numbers", "4)  Variables Sample Size", "5)  Variables Random Numbers", "6)  Physical Unit Sample Selection", "7)  Dollar Unit Sample Selection", "8)  Physical Unit Sample Evaluation", "9)  Dollar Unit Sample Evaluation"})
         MdiParent = EZQforms.Main
         ' Shrinks the form by the tab header height less one pixel and shrinks the headers to 1x1,
         ' so the pages are switched only by code. With the designer's 20-pixel headers the form

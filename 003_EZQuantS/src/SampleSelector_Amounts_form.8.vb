@@ -425,6 +425,7 @@ Partial Public Class SampleSelector_Amounts_form
                     End If
                     .Columns(j).DefaultCellStyle.BackColor = If(bField, EZQ_Color.Input_Back_HiLite, FieldColor(j))
                 Next
+                .Invalidate()
             End With
         Catch ex As Exception
             Display_Error(ex.Message, Err.Number, "HiLite_OnOff_Text")
