@@ -4,6 +4,8 @@ Public Class FileImport_form
 
         ' This call is required by the designer.
         InitializeComponent()
+        ' Only OK sets a path, so closing the dialog any other way leaves none.
+        ImportFile.Path = String.Empty
 
         ' Add any initialization after the InitializeComponent() call.
         With cmbFileTypes.Items

@@ -326,7 +326,7 @@ Partial Public Class SampleSelector_Amounts_form
                             .Cells(r, 3).Text = If(String.IsNullOrEmpty(sTitle), .Cells(r, 8).Text, sTitle)
                         End If
                         If ImportFile.RecordCount > iData Then .Cells(r, 1).Text = sTextField(TS, iData, r)
-                        .Cells(r, 2).Value = Math.Max(0, CInt(Val(.Cells(r, 5).Text)) - CInt(Val(.Cells(r, 4).Text)) + 1)
+                        .Cells(r, 2).Value = If(Val(.Cells(r, 4).Text) > 0, Math.Max(0, CInt(Val(.Cells(r, 5).Text)) - CInt(Val(.Cells(r, 4).Text)) + 1), 0)
                     Next
                 End With
             End Using
@@ -537,7 +537,8 @@ Partial Public Class SampleSelector_Amounts_form
         btnNumFldsTextOK.Visible = False
         NeedToReadFile = True
         SetTextFieldRows(CInt(UpDown_TextFields.Value))
-        HiLite_OnOff_Text(Math.Min(spdFields_ActiveRow, CInt(UpDown_TextFields.Value) - 1), True)
+        spdFields_ActiveRow = Math.Min(spdFields_ActiveRow, CInt(UpDown_TextFields.Value) - 1)
+        HiLite_OnOff_Text(spdFields_ActiveRow, True)
     End Sub
 
 #End Region

@@ -1566,14 +1566,14 @@ Partial Class SampleSelector_Amounts_form
         '
         Me.rbtn_SortedOrder.AutoSize = True
         Me.rbtn_SortedOrder.Location = New System.Drawing.Point(170, 8)
-        Me.rbtn_SortedOrder.Text = "Sorted by absolute amount"
+        Me.rbtn_SortedOrder.Text = "Sorted (absolute)"
         Me.rbtn_SortedOrder.UseVisualStyleBackColor = True
         Me.rbtn_SortedOrder.Name = "rbtn_SortedOrder"
         '
         'rbtn_OrderAtSelection
         '
         Me.rbtn_OrderAtSelection.AutoSize = True
-        Me.rbtn_OrderAtSelection.Location = New System.Drawing.Point(390, 8)
+        Me.rbtn_OrderAtSelection.Location = New System.Drawing.Point(350, 8)
         Me.rbtn_OrderAtSelection.Text = "At selection"
         Me.rbtn_OrderAtSelection.UseVisualStyleBackColor = True
         Me.rbtn_OrderAtSelection.Name = "rbtn_OrderAtSelection"

@@ -192,6 +192,10 @@ Public Class SelectorTests
         Next
         Assert.Equal(8, Hits.Count)
         Assert.Equal(Hits.OrderBy(Function(x) x), frm.Spl.Skip(H))
+        ' The plan takes the method, sample size and start.
+        Assert.Equal(2, SPlan.iApp1)
+        Assert.Equal(10, SPlan.lSmpSize)
+        Assert.Equal("12345", SPlan.sSeed)
 
         Dim First() As Long = CType(frm.Spl.Clone, Long())
         frm.txtSmpParms_RanStart.Text = String.Empty
@@ -222,13 +226,12 @@ Public Class SelectorTests
 
     ''' <summary>
     ''' Access import of Debian's Monitor.mdb (mrtg-contrib): table, numeric amount field and a
-    ''' description field chosen, the one record read through the DAO stand-in. Without the file
-    ''' there is nothing to read and the test ends.
+    ''' description field chosen, the one record read through the DAO stand-in (.ci/run installs
+    ''' mrtg-contrib and mdbtools).
     ''' </summary>
     <Fact>
     Public Sub AccessImport_MonitorMdb()
         Const sMdb As String = "/usr/share/doc/mrtg-contrib/examples/contrib/monitor/Monitor.mdb"
-        If Not File.Exists(sMdb) Then Exit Sub
         Dim frm = OpenSelector(3, 0, sMdb)
         Assert.Equal("Monitor_Authenticate", frm.ComboBox_Tables_Queries.Text)
         frm.lstNumberFields.SelectedItem = "LineSpeed"
