@@ -15,9 +15,7 @@ Public Class ProcessMsg_form
         Msg_form_Load(Me, EventArgs.Empty)
     End Sub
 
-    ' Disposed as well: under Mono the window set up again in Load is lost, and Close then
-    ' disposes the form without FormClosed.
-    Private Sub Msg_form_FormClosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.FormClosed, MyBase.Disposed
+    Private Sub Msg_form_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         Try
 
             Dim F As Form
@@ -42,7 +40,7 @@ Public Class ProcessMsg_form
     End Sub
 
     Private Sub Msg_form_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
-        ' Under Mono, setting MdiParent below recreates the window and raises Load again.
+        ' Load's work has already run in New; under Mono, Load is raised again once the window exists.
         If Me.MdiParent IsNot Nothing Then Exit Sub
         Dim F As Form = Nothing
         Dim bSetBack_PredForm As Boolean = False
