@@ -2859,9 +2859,9 @@ Module EZQ_Common
                 Case "delete"
                     SendKeys.SendWait("{del}")
                 Case "cut"
-                    SendKeys.SendWait("^{x}")
+                    SendKeys.SendWait("^x")
                 Case "copy"
-                    SendKeys.SendWait("^{c}")
+                    SendKeys.SendWait("^c")
                 Case "paste"
                     If .AllowAddDeleteRows Then
                         ' Counts the rows needed from the active row down for all clipboard lines
@@ -2873,7 +2873,7 @@ Module EZQ_Common
                             .UnDoMgr.PerformUndoAction(action1)
                         End If
                     End If
-                    SendKeys.SendWait("^{v}")
+                    SendKeys.SendWait("^v")
                 Case "undo"
                     .UnDoMgr.Undo()
                 Case "redo"
