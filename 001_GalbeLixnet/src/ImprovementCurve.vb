@@ -563,7 +563,7 @@ Module ImprovementCurve
     End Function
 
     ''' <summary>
-    ''' Keeps the text of each input cell of the projection sheet last built.
+    ''' Keeps the value of each input cell of the projection sheet last built, as text.
     ''' </summary>
     Friend Sub GetProjText(ByVal FPSheet As SheetView)
         Try
@@ -571,7 +571,7 @@ Module ImprovementCurve
             For i As Integer = 0 To Math.Min(PrjScrn.Length, sProjInput.Length) - 1
                 With PrjScrn(i)
                     If (.Row > 0 Or .Col > 0) AndAlso .Row < FPSheet.RowCount AndAlso .Col < FPSheet.ColumnCount Then
-                        sProjInput(i) = FPSheet.Cells(.Row, .Col).Text
+                        sProjInput(i) = CStr(FPSheet.Cells(.Row, .Col).Value)
                     End If
                 End With
             Next

@@ -2846,7 +2846,7 @@ Module EZQ_Common
     End Sub
 
     ''' <summary>
-    ''' Delete, cut, copy and paste reach the focused control as keystrokes through SendWait. Row
+    ''' Delete, cut, copy and paste act on the sheet's selection, as the Edit menu does for other grids. Row
     ''' edits, undo and redo go through UnDoMgr so they can be undone. An unknown action skips the
     ''' refresh of the Can flags.
     ''' </summary>
@@ -2857,11 +2857,11 @@ Module EZQ_Common
         With ContextMenuDataSpread
             Select Case Action.ToLower
                 Case "delete"
-                    SendKeys.SendWait("{del}")
+                    CType(.Sheet.Models.Data, FarPoint.Win.Spread.Model.IRangeSupport).Clear(.Sheet.GetSelection(0).Row, .Sheet.GetSelection(0).Column, .Sheet.GetSelection(0).RowCount, .Sheet.GetSelection(0).ColumnCount)
                 Case "cut"
-                    SendKeys.SendWait("^x")
+                    .Sheet.ClipboardCut()
                 Case "copy"
-                    SendKeys.SendWait("^c")
+                    .Sheet.ClipboardCopy(.Sheet.GetSelection(0))
                 Case "paste"
                     If .AllowAddDeleteRows Then
                         ' Counts the rows needed from the active row down for all clipboard lines
@@ -2873,7 +2873,7 @@ Module EZQ_Common
                             .UnDoMgr.PerformUndoAction(action1)
                         End If
                     End If
-                    SendKeys.SendWait("^v")
+                    .Sheet.ClipboardPaste(FarPoint.Win.Spread.ClipboardPasteOptions.Values)
                 Case "undo"
                     .UnDoMgr.Undo()
                 Case "redo"

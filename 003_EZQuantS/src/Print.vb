@@ -872,7 +872,7 @@ Module Print
                     .TypeParagraph() : .Font.Bold = True : .TypeText("Desired Confidence:  ") : .Font.Bold = False
                     .TypeText(EZQforms.SamplePlan.txtDesiredConfidence.Text & "%") : .TypeParagraph()
                     .Font.Bold = True : .TypeText("Sample Size: ") : .Font.Bold = False : .TypeText(EZQforms.SamplePlan.txtSampleSize.Text & " Items")
-                ElseIf EZQforms.SamplePlan.rbtnAttEst.Checked Then
+                ElseIf EZQforms.SamplePlan.rbtnSampling_Att.Checked Then
                     If EZQforms.SamplePlan.rbtnAttDisc.Checked Or EZQforms.SamplePlan.rbtnAttOneStep.Checked Or
                              EZQforms.SamplePlan.rbtnAttTwoStep.Checked Or EZQforms.SamplePlan.rbtnAttOther.Checked Then
                         .Font.Bold = True : .TypeText("Critical Error Rate(s) and Desired Gov't Risk:") : .Font.Bold = False

@@ -546,6 +546,8 @@ Partial Public Class SamplePlan_form
 
     Private Sub SamplePlan_form_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         EZQforms.SamplePlan = Nothing
+        ' A stand-alone plan's path is not left as the data file that the next application saves to.
+        If Samp_Inf.AppId = 20 Then ReDim sEZQFile(0)
         EnablePredecessorForm()
     End Sub
 

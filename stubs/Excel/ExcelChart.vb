@@ -2,8 +2,8 @@
 ' the programs' own calls; it is not Excel. A chart keeps its type, series (values, x values, names, markers,
 ' lines), axes (scales read back as written; automatic scales worked out from the data), titles, legend,
 ' gridlines and shapes (text boxes) as plain properties. Its picture (ChartArea.Copy, CopyPicture, Export) is a
-' plain bitmap of the chart's size: white, the two axes, and each visible series' points drawn as dots on the
-' axes' scales. Nothing else is drawn.
+' plain bitmap of the chart's size: white, the two axes, each visible series' points drawn as dots on the axes'
+' scales, and the text of its text boxes at their places. Nothing else is drawn.
 Imports System.Collections.Generic
 Imports System.Drawing
 Imports System.Linq
@@ -1022,7 +1022,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Property
     End Class
 
-    ''' <summary>Draws a chart's picture: white, the two axes, and the visible series' points as dots.</summary>
+    ''' <summary>Draws a chart's picture: white, the two axes, the visible series' points as dots, the text boxes' text.</summary>
     Friend Module ChartPicture
         Friend Function Draw(c As Chart) As Bitmap
             Dim w As Integer = Math.Max(1, CInt(Math.Round(c.Owner.Width)))
@@ -1060,6 +1060,13 @@ Namespace Microsoft.Office.Interop.Excel
                     End Using
                     k += 1
                 Next
+                ' Text boxes: their text, plainly, at the box's place.
+                Using f As New System.Drawing.Font(FontFamily.GenericSansSerif, 9)
+                    For Each sh As Shape In c.ShapeList
+                        If sh.Visible = Microsoft.Office.Core.MsoTriState.msoFalse Then Continue For
+                        g.DrawString(sh.TextFrame.Text, f, Brushes.Black, sh.Left, sh.Top)
+                    Next
+                End Using
             End Using
             Return bmp
         End Function

@@ -190,6 +190,21 @@ Public Class RegressionJobTests
     End Sub
 
     <Fact>
+    Public Sub DataGrid_ContextMenuCutPasteUndo()
+        RunUI(Sub()
+                  Dim f As Regress_form = NewDataSet(Line4)
+                  f.spdData.Focus() : Pump(100)
+                  f.spdData_Sheet1.SetActiveCell(4, 0)
+                  f.Cut_ToolStripMenuItem.PerformClick()
+                  f.spdData_Sheet1.SetActiveCell(4, 1)
+                  f.Paste_ToolStripMenuItem.PerformClick()
+                  Assert.Equal({"", "9"}, {f.spdData_Sheet1.Cells(4, 0).Text, f.spdData_Sheet1.Cells(4, 1).Text})
+                  f.Undo_ToolStripMenuItem.PerformClick()
+                  Assert.Equal("4", f.spdData_Sheet1.Cells(4, 1).Text)
+              End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Residuals_ShownAndSortedByDoubleClickedColumn()
         RunUI(Sub()
                   Dim f As Regress_form = NewDataSet(Line4)

@@ -69,8 +69,16 @@ Public Class SamplePlanTests
 
         ' Send to Word: the plan's text shows in the Word stand-in's window.
         frm.Tool_Show_ToWord.PerformClick()
-        Assert.Contains(Application.OpenForms.Cast(Of Form), Function(f) TextOf(f).Contains("closed accounts"))
+        Assert.Contains(Application.OpenForms.Cast(Of Form), Function(f) f.Text.EndsWith("Word") AndAlso TextOf(f).Contains("closed accounts"))
+        ' An attribute discovery plan sends its page 7 entries too.
+        frm.rbtnSampling_Att.Checked = True
+        frm.rbtnAttDisc.Checked = True
+        frm.txtPrecGoals_Att_CERs.Text = "CER 5%, risk 10%"
+        frm.Tool_Show_ToWord.PerformClick()
+        Assert.Contains(Application.OpenForms.Cast(Of Form), Function(f) f.Text.EndsWith("Word") AndAlso TextOf(f).Contains("CER 5%, risk 10%"))
         frm.Close()
+        ' Closed, the stand-alone plan leaves no data file for the next application's Save.
+        Assert.True(String.IsNullOrEmpty(sEZQFile(0)))
     End Sub
 
 End Class

@@ -35,6 +35,15 @@ Public Class ProjectionTests
     End Sub
 
     <Fact>
+    Public Sub ReferenceLot_TypedHoursKeptWhenProposalRowAdded()
+        Dim frm As ImpCrv_form = RefLotProjection()
+        frm.spdShow_Proj_Sheet1.Cells(PrjScrn(8).Row, 1).Value = 10
+        frm.spdShow_Proj_Sheet1.Cells(PrjScrn(9).Row, 1).Value = 79.9448
+        frm.chkKtrProj.Checked = True
+        Assert.Equal(79.9448, CDbl(frm.spdShow_Proj_Sheet1.Cells(PrjScrn(9).Row, 1).Value), 6)
+    End Sub
+
+    <Fact>
     Public Sub SavedProjection_DeletedInProjSavesForm()
         Dim frm As ImpCrv_form = RefLotProjection()
         SaveProjForGraph(frm.spdShow_Proj_Sheet1)
