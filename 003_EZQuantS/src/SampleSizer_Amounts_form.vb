@@ -175,7 +175,6 @@ Partial Public Class SampleSizer_Amounts_form
             .UnvAmtPerSampleItem = As_ / .SmpSize
             .HiDlrThresh = As_ / SmpSize_DUS
         End With
-        Samp_Inf.SampleSize_Recommended = VarSSz.SmpSize
         Return True
     End Function
 

@@ -1265,14 +1265,8 @@ Namespace FarPoint.Win.Spread
             Dim pages As New List(Of Bitmap)
             Start()
             Do
-                Dim bmp As New Bitmap(850, 1100)
-                bmp.SetResolution(100, 100)
                 Dim more As Boolean
-                Using g As Graphics = Graphics.FromImage(bmp)
-                    g.Clear(Color.White)
-                    more = RenderPage(g, New Rectangle(0, 0, 850, 1100))
-                End Using
-                pages.Add(bmp)
+                pages.Add(PagePicture(New Size(850, 1100), 1, more))
                 If Not more OrElse pages.Count > 500 Then Exit Do
             Loop
             Return pages
@@ -1324,10 +1318,27 @@ Namespace FarPoint.Win.Spread
             Return h
         End Function
 
+        ''' <summary>A page is drawn as a picture (two pixels per hundredth of an inch) and the picture printed: text drawn
+        ''' straight onto a printer's Graphics does not keep the page unit under Mono.</summary>
         Private Sub OnPage(sender As Object, e As PrintPageEventArgs)
-            e.HasMorePages = RenderPage(e.Graphics, e.PageBounds)
+            Dim more As Boolean
+            Using bmp As Bitmap = PagePicture(e.PageBounds.Size, 2, more)
+                e.Graphics.DrawImage(bmp, e.PageBounds)
+            End Using
+            e.HasMorePages = more
             If Not e.HasMorePages Then mNextRow = mR1 : mPage = 0
         End Sub
+
+        Private Function PagePicture(page As Size, scale As Integer, ByRef more As Boolean) As Bitmap
+            Dim bmp As New Bitmap(page.Width * scale, page.Height * scale)
+            bmp.SetResolution(100, 100)
+            Using g As Graphics = Graphics.FromImage(bmp)
+                g.Clear(Color.White)
+                g.ScaleTransform(scale, scale)
+                more = RenderPage(g, New Rectangle(Point.Empty, page))
+            End Using
+            Return bmp
+        End Function
 
         ''' <summary>Draws the next page; True while more pages follow.</summary>
         Private Function RenderPage(g As Graphics, page As Rectangle) As Boolean
@@ -1401,12 +1412,21 @@ Namespace FarPoint.Win.Spread
             g.DrawRectangle(Pens.Gray, rc.X, rc.Y, rc.Width, rc.Height)
             If text.Length = 0 Then Return
             Dim f As Font = a.GetFont(r, c)
-            Using zf As New Font(f.FontFamily, Math.Max(1.0F, f.SizeInPoints * Zoom), f.Style, GraphicsUnit.Point)
-                Dim flags As TextFormatFlags = FpSpread.TextFlags(a, r, c, text)
-                Dim inner As New Rectangle(CInt(rc.X) + 2, CInt(rc.Y) + 1, Math.Max(0, CInt(rc.Width) - 4), Math.Max(0, CInt(rc.Height) - 2))
-                TextRenderer.DrawText(g, text, zf, inner, If(mInfo.ShowColor, a.GetForeColor(r, c), Color.Black), flags)
+            ' printing draws with Graphics.DrawString: it keeps the printer's page unit (TextRenderer does not under Mono)
+            Using zf As New Font(f.FontFamily, Math.Max(1.0F, f.SizeInPoints * Zoom), f.Style, GraphicsUnit.Point),
+                  sf As StringFormat = PrintFormat(FpSpread.TextFlags(a, r, c, text)),
+                  br As New SolidBrush(If(mInfo.ShowColor, a.GetForeColor(r, c), Color.Black))
+                g.DrawString(text, zf, br, New RectangleF(rc.X + 2, rc.Y + 1, Math.Max(0, rc.Width - 4), Math.Max(0, rc.Height - 2)), sf)
             End Using
         End Sub
+
+        Private Shared Function PrintFormat(flags As TextFormatFlags) As StringFormat
+            Dim sf As New StringFormat()
+            sf.Alignment = If((flags And TextFormatFlags.HorizontalCenter) <> 0, StringAlignment.Center, If((flags And TextFormatFlags.Right) <> 0, StringAlignment.Far, StringAlignment.Near))
+            sf.LineAlignment = If((flags And TextFormatFlags.VerticalCenter) <> 0, StringAlignment.Center, If((flags And TextFormatFlags.Bottom) <> 0, StringAlignment.Far, StringAlignment.Near))
+            If (flags And TextFormatFlags.SingleLine) <> 0 Then sf.FormatFlags = StringFormatFlags.NoWrap
+            Return sf
+        End Function
 
         ' ---- header/footer text: the print codes are read for alignment, bold, size, new line and page numbers ----
         Private Class Segment
@@ -1498,10 +1518,10 @@ Namespace FarPoint.Win.Spread
                 For Each sgm In l
                     Dim t As String = sgm.Text.Trim()
                     If t.Length = 0 Then Continue For
-                    Using f As New Font(FontFamily.GenericSansSerif, sgm.Size, If(sgm.Bold, FontStyle.Bold, FontStyle.Regular), GraphicsUnit.Point)
-                        Dim flags As TextFormatFlags = TextFormatFlags.NoPrefix Or TextFormatFlags.SingleLine Or
-                            If(sgm.Align = 1, TextFormatFlags.HorizontalCenter, If(sgm.Align = 2, TextFormatFlags.Right, TextFormatFlags.Left))
-                        TextRenderer.DrawText(g, t, f, New Rectangle(b.Left, CInt(y), b.Width, CInt(lh * 1.6F)), Color.Black, flags)
+                    Using f As New Font(mSheet.mData.GetFont(-1, -1).FontFamily, sgm.Size, If(sgm.Bold, FontStyle.Bold, FontStyle.Regular), GraphicsUnit.Point),
+                          sf As StringFormat = PrintFormat(TextFormatFlags.SingleLine Or TextFormatFlags.VerticalCenter Or
+                              If(sgm.Align = 1, TextFormatFlags.HorizontalCenter, If(sgm.Align = 2, TextFormatFlags.Right, TextFormatFlags.Left)))
+                        g.DrawString(t, f, Brushes.Black, New RectangleF(b.Left, y, b.Width, lh * 1.6F), sf)
                     End Using
                 Next
                 y += lh * 1.6F

@@ -144,6 +144,13 @@ Public Class SelectorTests
         Assert.Equal("var.sel.parms", CurrentAction_ID())
 
         SelectSample(frm, frm.rbtn_ThresholdAmt, frm.txtSmpParms_Hi_ThreshAmt, "10000", "12", "2", "4711")
+        ' The sizer opened beside the parameters leaves the selector's limit for the sample size.
+        Dim iLimit As Integer = Samp_Inf.SampleSize_Recommended
+        frm.btnSampSizer_2.PerformClick()
+        With EZQforms.SampleSizer_Amounts
+            .txtPrec.Text = "5000" : .txtConf.Text = "90" : .btnNext.PerformClick() : .Close()
+        End With
+        Assert.Equal(iLimit, Samp_Inf.SampleSize_Recommended)
         Assert.Equal(2, CInt(Strata(0).ReviewItems))
         Assert.Equal(2, Samp_Inf.NumberOfStrata)
         Dim iStart As Integer = CInt(Strata(0).Items), iSpl As Integer = CInt(Strata(0).ReviewItems)

@@ -31,7 +31,6 @@ Public Class SizerTests
         Next
         Assert.Equal("59", Report("Dollar unit sample size"))
         Assert.Equal("280", Report("Physical unit sample size"))
-        Assert.Equal(280, Samp_Inf.SampleSize_Recommended)
         Assert.Equal(280, SPlan.lSmpSize)
     End Sub
 
