@@ -32,6 +32,7 @@ Public Class StartTests
         ReturnTab(0).Indx = 0
         Samp_Inf = Nothing
         SPlan = Nothing
+        VarSSz = Nothing
         For i As Integer = 0 To sFileList.Length - 1
             sFileList(i) = String.Empty
         Next
