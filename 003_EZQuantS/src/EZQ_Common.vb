@@ -574,20 +574,6 @@ Module EZQ_Common
 
     End Sub
 
-    ''' <summary>
-    ''' Pushes the page being left, its title and its default worksheet name; ShowTab pops them.
-    ''' </summary>
-    Friend Sub ToTopOfTabStack(ByVal CurrentTab As Integer, ByRef TabTitle As String, ByVal WSDefaultName As String)
-        ' ReturnTab(0).Indx holds the stack depth and entries start at 1, so the depth is raised
-        ' before the new top is written.
-        ReturnTab(0).Indx += 1
-        With ReturnTab(ReturnTab(0).Indx)
-            .Indx = CurrentTab
-            .Title = TabTitle
-            .DefaultWSname = WSDefaultName
-        End With
-    End Sub
-
     Friend Sub SetNavButtons(Optional ByRef btnBack As Button = Nothing, Optional ByVal On_Back As Boolean = False,
                              Optional ByRef btnNext As Button = Nothing, Optional ByVal On_Next As Boolean = False,
                              Optional ByRef btnCancel As Button = Nothing, Optional ByVal On_Cancel As Boolean = False)

@@ -1392,6 +1392,21 @@ Module Module1
         End Try
     End Sub
 #End Region
+    ''' <summary>
+    ''' Pushes the page being left, its title and its default worksheet name; ShowTab pops them (the
+    ''' evaluator's and the selector's pages).
+    ''' </summary>
+    Friend Sub ToTopOfTabStack(ByVal CurrentTab As Integer, ByRef TabTitle As String, ByVal WSDefaultName As String)
+        ' ReturnTab(0).Indx holds the stack depth and entries start at 1, so the depth is raised
+        ' before the new top is written.
+        ReturnTab(0).Indx += 1
+        With ReturnTab(ReturnTab(0).Indx)
+            .Indx = CurrentTab
+            .Title = TabTitle
+            .DefaultWSname = WSDefaultName
+        End With
+    End Sub
+
     Friend Sub ClearSplan(Optional ClearFileName As Boolean = False)
         ' Assigning Nothing resets every field of the structure to its default.
         SPlan = Nothing
