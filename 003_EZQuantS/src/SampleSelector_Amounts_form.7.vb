@@ -87,7 +87,7 @@ Partial Public Class SampleSelector_Amounts_form
             ' loop pre-increments, so the index is stepped back once before it starts.
             Dim SchedIndex As Long = Samp_Inf.HiDollarStratumItems          'schedule counter.  NOTE that this is an index into InRecord and *not* an item number!
             'Setup for each stratum
-            If SchedIndex = 0 Or SchedIndex <= InRecord.Length Then
+            If SchedIndex = 0 Or SchedIndex < InRecord.Length Then
                 ' This stores the signed amount. The profile grid applies Abs when it shows the
                 ' limits.
                 Strata(StratNumber + 1).MaxValue = InRecord(Sort_Index(SchedIndex)).Amt

@@ -105,8 +105,6 @@ Partial Public Class SampleSizer_Amounts_form
         Dim sMsg As String = String.Empty
         Dim d As Double
         With VarSSz
-            .UnvItemsPrev = .UnvItems : .UnvAmtPrev = .UnvAmt : .SmpSizePrev = .SmpSize
-            .PrecPrev = .PrecThresh : .ConfPrev = .Conf
             .UnvItems = StringToInt(txtUnvItems.Text.Replace(",", ""))
             .UnvAmt = StringToDouble(txtUnvAmt.Text.Replace(",", ""))
             .PrecThresh = StringToDouble(txtPrec.Text.Replace(",", ""))
@@ -204,7 +202,7 @@ Partial Public Class SampleSizer_Amounts_form
             Rows.Add({"Expected error rate (%)", If(.GuessErr, .UnvErrRateGuess.ToString("0.00"), "none given"), ""})
             Rows.Add({"Physical unit sample size", FormatNumText(SmpSize_PUS.ToString, 0, True), ""})
             Rows.Add({"Dollar unit sample size", FormatNumText(SmpSize_DUS.ToString, 0, True), ""})
-            Rows.Add({"Dollar unit sampling interval", FormatNumText(.HiDlrThresh.ToString, dp, True), ""})
+            Rows.Add({"Dollar unit sampling interval", FormatNumText(Math.Round(.HiDlrThresh, dp).ToString, dp, True), ""})
             Rows.Add({"Recommended sample size", FormatNumText(.SmpSize.ToString, 0, True), FormatNumText(.SmpSizePrev.ToString, 0, True)})
         End With
         With spdShow_Sheet1
@@ -241,6 +239,10 @@ Partial Public Class SampleSizer_Amounts_form
         Try
             If TabControl.SelectedIndex = 0 AndAlso bReadInputs() AndAlso bComputeSampleSizes() Then
                 ShowSizerReport()
+                With VarSSz
+                    .UnvItemsPrev = .UnvItems : .UnvAmtPrev = .UnvAmt : .SmpSizePrev = .SmpSize
+                    .PrecPrev = .PrecThresh : .ConfPrev = .Conf
+                End With
                 UpdateSamplePlan_SampleSize()
                 ShowTab(Me, TabControl, Me.btnBack, Me.btnNext, Me.btnCancel, iTabOrder, 1)
                 EnablePrintMenus(True)

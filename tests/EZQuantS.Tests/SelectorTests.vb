@@ -234,7 +234,8 @@ Public Class SelectorTests
     ''' <summary>
     ''' Access import of Debian's Monitor.mdb (mrtg-contrib): table, numeric amount field and a
     ''' description field chosen, the one record read through the DAO stand-in (.ci/run installs
-    ''' mrtg-contrib and mdbtools).
+    ''' mrtg-contrib and mdbtools); one review item puts that record in the high dollar stratum,
+    ''' and the selection lists it.
     ''' </summary>
     <Fact>
     Public Sub AccessImport_MonitorMdb()
@@ -248,6 +249,16 @@ Public Class SelectorTests
         Assert.Equal(3, frm.TabControl.SelectedIndex)
         Assert.Equal(1, Universe.Items_Number)
         Assert.Equal(33600, Universe.AbsoluteAmounts_Total)
+        frm.btnNext.PerformClick()
+        SelectSample(frm, frm.rbtn_Auto_ReviewItems, frm.txtSmpParms_Hi_ReviewItems, "1", Nothing, "1", "12345")
+        Assert.Empty(StartTests.Messages)
+        frm.btnNext.PerformClick()
+        frm.btnReviewItems.PerformClick()
+        With frm.spdShow_Sheet1
+            Assert.Equal(1, .RowCount)
+            Assert.Equal("High $", .Cells(0, 0).Text)
+            Assert.Equal("33,600.00", .Cells(0, 3).Text)
+        End With
         frm.Close()
     End Sub
 
