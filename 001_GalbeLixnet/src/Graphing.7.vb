@@ -164,7 +164,7 @@ Partial Module Graphing
             ' The chart's picture goes through a file, which is read into memory so it stays free.
             Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "EZQ_ImpCrvGraph.png")
             CType(Osht.ChartObjects(1), Excel.ChartObject).Chart.Export(sFile)
-            PicBox_Graph.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(sFile)))
+            Using img As Image = Image.FromFile(sFile) : PicBox_Graph.Image = New Bitmap(img) : End Using
             Return True
         Catch ex As Exception
             Display_Error(ex.Message, Err.Number, "XferChartToImage")

@@ -497,6 +497,7 @@ Partial Public Class ImpCrv_form
             If optUnitTheory.Checked Then
                 ImpCrv_Inf.AppID = 2
                 ImpCrv_Inf.Model = 2
+                lbl_spdShow_Proj.Text = "Unit Theory Improvement Curve, Y = a X^b, " & vbNewLine & "Projection From a Reference Lot"
 
                 ' Switching theory discards saved projections, so viewing and graphing stay
                 ' disabled until a new projection is saved.
@@ -516,6 +517,7 @@ Partial Public Class ImpCrv_form
             If optCumAvgTheory.Checked Then
                 ImpCrv_Inf.AppID = 1
                 ImpCrv_Inf.Model = 1
+                lbl_spdShow_Proj.Text = "Cumulative Average Improvement Curve, Y = a X^b, " & vbNewLine & "Projection From a Reference Lot"
 
                 Call ClearProj_Graph(True, False)
                 GetProjText(spdShow_Proj_Sheet1)

@@ -76,12 +76,7 @@ Partial Friend Class Main_form
     End Sub
     Friend Sub mnuFileOpen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuFileOpen.Click
         Try
-            ' A name already in sEZQFile(0) comes from the history list and is opened directly.
-            If String.IsNullOrEmpty(sEZQFile(0)) Then
-                ExistingFileSelectionHandler("Imp", "")
-            Else
-                mnuFileOpen_Click_Handler(sEZQFile(0))
-            End If
+            ExistingFileSelectionHandler("Imp", "")
         Catch ex As Exception
             Display_Dialog(ex.Message, " ", "/O")
         End Try
@@ -120,7 +115,7 @@ Partial Friend Class Main_form
             ' The item text is "&n  path": the first four characters are the number and spaces.
             Dim txt As String = CType(sender, ToolStripMenuItem).Text
             sEZQFile(0) = txt.Substring(Math.Max(txt.Length - (txt.Trim.Length - 4), 0))
-            mnuFileOpen_Click(sender, New System.EventArgs())
+            mnuFileOpen_Click_Handler(sEZQFile(0))
         Catch
         End Try
     End Sub

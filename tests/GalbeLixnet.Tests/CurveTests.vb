@@ -52,6 +52,26 @@ Friend Module ImpCrvTestKit
         t.Start()
     End Sub
 
+    ''' <summary>
+    ''' True when the screen shows a picture inside pic: the chart's white face and its dark axes.
+    ''' </summary>
+    Friend Function bPictureOnScreen(ByVal pic As PictureBox) As Boolean
+        For i As Integer = 1 To 10 : Application.DoEvents() : Threading.Thread.Sleep(20) : Next
+        Dim r As Drawing.Rectangle = pic.RectangleToScreen(pic.ClientRectangle)
+        Using bmp As New Drawing.Bitmap(r.Width, r.Height), g As Drawing.Graphics = Drawing.Graphics.FromImage(bmp)
+            g.CopyFromScreen(r.Location, Drawing.Point.Empty, r.Size)
+            Dim bWhite As Boolean = False, bDark As Boolean = False
+            For x As Integer = 0 To r.Width - 1 Step 2
+                For y As Integer = 0 To r.Height - 1 Step 2
+                    Dim c As Drawing.Color = bmp.GetPixel(x, y)
+                    bWhite = bWhite OrElse c.GetBrightness > 0.99
+                    bDark = bDark OrElse c.GetBrightness < 0.2
+                Next
+            Next
+            Return bWhite AndAlso bDark
+        End Using
+    End Function
+
 End Module
 
 Public Class CurveTests
@@ -128,6 +148,19 @@ Public Class CurveTests
         Assert.Equal(4, ImpCrv_Inf.Model)
         Assert.Equal(30.0, ICStats(4).BrkPnt)
         Assert.InRange(ICStats(4).C, 0.0001, 30.0)
+    End Sub
+
+    <Fact>
+    Public Sub GraphTwiceInARow_BothShowThePicture()
+        Dim frm As ImpCrv_form = StartAnalysis(4)
+        EnterLots(frm, False, 0, 5, 5, 15, 15, 30, 30, 50)
+        frm.btnNext.PerformClick()
+        For i As Integer = 1 To 2
+            frm.btnShowGraph.PerformClick()
+            Assert.Equal(5, frm.TabControl.SelectedIndex)
+            Assert.True(bPictureOnScreen(frm.Image1), "graph " & i)
+            frm.btnBack.PerformClick()
+        Next
     End Sub
 
 End Class

@@ -32,6 +32,11 @@ Public Class ProjectionTests
             Assert.Equal(82.8103, CDbl(.Cells(iRow + 3, 1).Value), 3)
         End With
         Assert.True(bAllowSaveProj_Ref(frm.spdShow_Proj_Sheet1))
+        Assert.StartsWith("Unit Theory ", frm.lbl_spdShow_Proj.Text)
+
+        ' Switching theory names the shown theory in the heading.
+        frm.optCumAvgTheory.Checked = True
+        Assert.StartsWith("Cumulative Average ", frm.lbl_spdShow_Proj.Text)
     End Sub
 
     <Fact>
