@@ -48,6 +48,7 @@ Partial Public Class SampleEvaluator_Amounts_form
             Strata(NumSmpStrata + 1).NetRvAmt = 0
             Strata(NumSmpStrata + 1).QAmt = 0
             Strata(NumSmpStrata + 1).NonZQRatios = 0
+            Strata(NumSmpStrata + 1).TotAmount_Abs = 0
 
             'Populate strata columns in projection array with strata values
             Strata(0).TotAmount_Abs = 0
@@ -84,6 +85,7 @@ Partial Public Class SampleEvaluator_Amounts_form
                 Strata(NumSmpStrata + 1).NetRvAmt += Strata(i).NetRvAmt
                 Strata(NumSmpStrata + 1).QAmt += Strata(i).QAmt
                 Strata(NumSmpStrata + 1).NonZQRatios += Strata(i).NonZQRatios
+                Strata(NumSmpStrata + 1).TotAmount_Abs += Strata(i).TotAmount_Abs
 
             Next i
 

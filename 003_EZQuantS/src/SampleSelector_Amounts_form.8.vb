@@ -117,6 +117,7 @@ Partial Public Class SampleSelector_Amounts_form
         Catch
         Finally
             ProcFlags.NeedToSave = False
+            ProcFlags.NeedToSample = False
             EZQforms.Selection_Amounts = Nothing
         End Try
     End Sub

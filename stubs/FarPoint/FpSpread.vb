@@ -331,7 +331,7 @@ Namespace FarPoint.Win.Spread
             Dim frozen As Integer = If(rows, Math.Min(sv.FrozenRowCount, sv.RowCount), Math.Min(sv.FrozenColumnCount, sv.ColumnCount))
             Dim count As Integer = If(rows, sv.RowCount, sv.ColumnCount)
             For i As Integer = 0 To frozen - 1
-                space -= CInt(If(rows, sv.mRows.Item(i).Height, sv.mCols.Item(i).Width))
+                If If(rows, sv.mRows.Item(i).Visible, sv.mCols.Item(i).Visible) Then space -= CInt(If(rows, sv.mRows.Item(i).Height, sv.mCols.Item(i).Width))
             Next
             Dim start As Integer = count
             For i As Integer = count - 1 To frozen Step -1
@@ -348,7 +348,7 @@ Namespace FarPoint.Win.Spread
         Private Function PageCount(sv As SheetView, rows As Boolean, space As Integer) As Integer
             Dim frozen As Integer = If(rows, Math.Min(sv.FrozenRowCount, sv.RowCount), Math.Min(sv.FrozenColumnCount, sv.ColumnCount))
             For i As Integer = 0 To frozen - 1
-                space -= CInt(If(rows, sv.mRows.Item(i).Height, sv.mCols.Item(i).Width))
+                If If(rows, sv.mRows.Item(i).Visible, sv.mCols.Item(i).Visible) Then space -= CInt(If(rows, sv.mRows.Item(i).Height, sv.mCols.Item(i).Width))
             Next
             Dim n As Integer = 0
             Dim start As Integer = If(rows, Math.Max(mTopRow, frozen), Math.Max(mLeftCol, frozen))
@@ -386,7 +386,7 @@ Namespace FarPoint.Win.Spread
         Private Function FirstThatFits(sv As SheetView, rows As Boolean, last As Integer, space As Integer) As Integer
             Dim frozen As Integer = If(rows, sv.FrozenRowCount, sv.FrozenColumnCount)
             For i As Integer = 0 To Math.Min(frozen, If(rows, sv.RowCount, sv.ColumnCount)) - 1
-                space -= CInt(If(rows, sv.mRows.Item(i).Height, sv.mCols.Item(i).Width))
+                If If(rows, sv.mRows.Item(i).Visible, sv.mCols.Item(i).Visible) Then space -= CInt(If(rows, sv.mRows.Item(i).Height, sv.mCols.Item(i).Width))
             Next
             Dim first As Integer = last
             For i As Integer = last To frozen Step -1
@@ -403,7 +403,7 @@ Namespace FarPoint.Win.Spread
             Dim frozen As Integer = If(rows, sv.FrozenRowCount, sv.FrozenColumnCount)
             Dim used As Integer = 0
             For i As Integer = 0 To Math.Min(frozen, If(rows, sv.RowCount, sv.ColumnCount)) - 1
-                used += CInt(If(rows, sv.mRows.Item(i).Height, sv.mCols.Item(i).Width))
+                If If(rows, sv.mRows.Item(i).Visible, sv.mCols.Item(i).Visible) Then used += CInt(If(rows, sv.mRows.Item(i).Height, sv.mCols.Item(i).Width))
             Next
             For i As Integer = first To last
                 If rows Then

@@ -152,4 +152,50 @@ Public Class EvaluatorTests
         EZQforms.Evaluation_Amounts.Close()
     End Sub
 
+    <Fact>
+    Public Sub BackNextTwice_KeepsCombinedStratumAmount()
+        StartTests.StartMain()
+        StartTests.OpenFile(PusFile())
+        Dim frm = Evaluate()
+        For i As Integer = 0 To 2                                   ' first evaluation, then Back/Next twice
+            frm.btnShowSampleSummary.PerformClick()
+            Assert.Equal(10500.0, CDbl(frm.spdShow_Sheet1.Cells(0, 2).Value))   ' 10,000 + high dollar 500
+            frm.btnBack.PerformClick()
+            frm.btnBack.PerformClick()
+            frm.btnNext.PerformClick()
+        Next
+        frm.Close()
+    End Sub
+
+    ' Typed by hand: high dollar item {8000, 100}; one stratum of 20 items, 5,000, reviewed
+    ' {200, 20}, {300, 0}, {100, 10}. By hand: mean error 10, difference projection 200; ratio
+    ' 30/600 = 0.05 and projection 250; SE(diff) = 20 * Sqrt(100/3 * 0.85) = 106.458, residuals
+    ' 10, -15, 5 give SE(ratio) = 20 * Sqrt(175/3 * 0.85) = 140.831; t(2, 90%) = 2.920.
+    <Fact>
+    Public Sub TypedData_WithHighDollarItem_Projection()
+        StartTests.StartMain()
+        EZQforms.InitOpen.ListBox1.SelectedIndex = 7            ' physical unit sample evaluation
+        StartTests.Answer = DialogResult.No                      ' no existing file: new evaluation
+        EZQforms.Main.mnuFileNew_Click(Nothing, EventArgs.Empty)
+        Dim frm As SampleEvaluator_Amounts_form = EZQforms.Evaluation_Amounts
+        With frm.spdStrataDefinitions_Sheet1
+            .Cells(0, 2).Value = 1
+            .Cells(1, 2).Value = 3 : .Cells(1, 3).Value = 20 : .Cells(1, 4).Value = 5000
+        End With
+        frm.btnNext.PerformClick()
+        Dim Typed As Double(,) = {{8000, 100}, {200, 20}, {300, 0}, {100, 10}}
+        With frm.spdReviewItemsDetail_Sheet1
+            Assert.Equal(4, .RowCount)
+            For r As Integer = 0 To 3
+                .Cells(r, 5).Value = Typed(r, 0) : .Cells(r, 6).Value = Typed(r, 1)
+            Next
+        End With
+        frm.btnNext.PerformClick()
+        Dim sheet = Projection(frm, "90")
+        AssertRow(sheet, 0, 100, 100, 100, 100, 100, 100)
+        AssertRow(sheet, 1, 200, -110.86, 510.86, 250, -161.23, 661.23)
+        AssertRow(sheet, 2, 300, -10.86, 610.86, 350, -61.23, 761.23)
+        frm.Close()
+    End Sub
+
 End Class
