@@ -232,7 +232,7 @@ Partial Friend Class Main_form
                 mnuFileSaveAs.Enabled = ProcFlags.OKToSave And FormExists(EZQforms.ImpCrvForm)
                 mnuFileSave.Enabled = ProcFlags.NeedToSave And mnuFileSaveAs.Enabled
 
-                If IsNothing(ContextMenuDataSpread) Then
+                If IsNothing(ContextMenuDataSpread.Sheet) Then
                     mnuEditInsertRows.Enabled = False
                     mnuEditDeleteRows.Enabled = False
                     mnuEditUndo.Enabled = False

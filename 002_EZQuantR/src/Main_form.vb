@@ -489,7 +489,7 @@ Friend Class Main_form
 
                 mnuFileHistory(False)
 
-                If IsNothing(ContextMenuDataSpread) Then
+                If IsNothing(ContextMenuDataSpread.Sheet) Then
                     mnuEditInsertRows.Enabled = False
                     mnuEditDeleteRows.Enabled = False
 

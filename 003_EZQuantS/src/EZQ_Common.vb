@@ -2843,7 +2843,7 @@ Module EZQ_Common
         With ContextMenuDataSpread
             Select Case Action.ToLower
                 Case "delete"
-                    CType(.Sheet.Models.Data, FarPoint.Win.Spread.Model.IRangeSupport).Clear(.Sheet.GetSelection(0).Row, .Sheet.GetSelection(0).Column, .Sheet.GetSelection(0).RowCount, .Sheet.GetSelection(0).ColumnCount)
+                    .Sheet.ClearRange(.Sheet.GetSelection(0).Row, .Sheet.GetSelection(0).Column, .Sheet.GetSelection(0).RowCount, .Sheet.GetSelection(0).ColumnCount, True)
                 Case "cut"
                     .Sheet.ClipboardCut()
                 Case "copy"
@@ -2980,7 +2980,7 @@ Module EZQ_Common
     Friend Sub mnuEditCopy_Click_Handler(ByRef MDI_frm As Form)
 
         Try
-            If IsNothing(ContextMenuDataSpread) Then
+            If IsNothing(ContextMenuDataSpread.Sheet) Then
 
                 'This works for a form containing an fpSpread control with a sheet in position 1 of sheets property:
 
@@ -3014,7 +3014,7 @@ Module EZQ_Common
     Friend Sub mnuEditDelete_Click_Handler(ByRef MDI_frm As Form)
 
         Try
-            If IsNothing(ContextMenuDataSpread) Then
+            If IsNothing(ContextMenuDataSpread.Sheet) Then
 
                 Dim AF As System.Windows.Forms.Form
                 AF = MDI_frm.ActiveMdiChild
@@ -3044,7 +3044,7 @@ Module EZQ_Common
     Friend Sub mnuEditCut_Click_Handler(ByRef MDI_frm As Form)
 
         Try
-            If IsNothing(ContextMenuDataSpread) Then
+            If IsNothing(ContextMenuDataSpread.Sheet) Then
 
                 Dim AF As System.Windows.Forms.Form = MDI_frm.ActiveMdiChild
                 If Not IsNothing(AF) Then
@@ -3072,7 +3072,7 @@ Module EZQ_Common
 
         Try
 
-            If IsNothing(ContextMenuDataSpread) Then
+            If IsNothing(ContextMenuDataSpread.Sheet) Then
 
                 Dim AF As System.Windows.Forms.Form = MDI_frm.ActiveMdiChild
                 If TypeOf AF.ActiveControl Is TextBox Then
@@ -3099,7 +3099,7 @@ Module EZQ_Common
     Friend Sub mnuEditInsertRows_Click_Handler()
 
         Try
-            If IsNothing(ContextMenuDataSpread) Then
+            If IsNothing(ContextMenuDataSpread.Sheet) Then
             Else
                 ContextMenuActionHandler("insertrows")
             End If
@@ -3111,7 +3111,7 @@ Module EZQ_Common
     Friend Sub mnuEditDeleteRows_Click_Handler()
 
         Try
-            If IsNothing(ContextMenuDataSpread) Then
+            If IsNothing(ContextMenuDataSpread.Sheet) Then
             Else
                 ContextMenuActionHandler("deleterows")
             End If
@@ -3123,7 +3123,7 @@ Module EZQ_Common
     Friend Sub mnuEditRedo_Click_Handler()
 
         Try
-            If IsNothing(ContextMenuDataSpread) Then
+            If IsNothing(ContextMenuDataSpread.Sheet) Then
             Else
                 ContextMenuActionHandler("redo")
             End If
@@ -3135,7 +3135,7 @@ Module EZQ_Common
     Friend Sub mnuEditUndo_Click_Handler()
 
         Try
-            If IsNothing(ContextMenuDataSpread) Then
+            If IsNothing(ContextMenuDataSpread.Sheet) Then
             Else
                 ContextMenuActionHandler("undo")
             End If

@@ -499,7 +499,7 @@ Partial Friend Class Main_form
 
                 ' the context menu explicit edit commands are populated in ApplyContextMenuProperties which is
                 ' called when the data spreadsheet control is activated or a change to the underlying array is made
-                If IsNothing(ContextMenuDataSpread) Then
+                If IsNothing(ContextMenuDataSpread.Sheet) Then
                     mnuEditInsertRows.Enabled = False
                     mnuEditDeleteRows.Enabled = False
                     mnuEditUndo.Enabled = False

@@ -481,8 +481,8 @@ Namespace FarPoint.Win.Spread
                     Dim text As String = sv.mData.GetText(rb.Index, cb.Index)
                     If text.Length = 0 Then Continue For
                     Dim cell As New Rectangle(cb.Pos, rb.Pos, cb.Size, rb.Size)
-                    If AllowCellOverflow Then
-                        ' text runs on over the empty cells to its right
+                    If AllowCellOverflow AndAlso TextRenderer.MeasureText(g, text, sv.mData.GetFont(rb.Index, cb.Index), New Size(Math.Max(0, cell.Width - 5), Integer.MaxValue), TextFlags(sv.mData, rb.Index, cb.Index, text)).Width > cell.Width - 5 Then
+                        ' text wider than its cell runs on over the empty cells to its right
                         For k As Integer = ci + 1 To cols.Count - 1
                             If sv.mData.GetText(rb.Index, cols(k).Index).Length > 0 Then Exit For
                             cell.Width += cols(k).Size
@@ -818,6 +818,11 @@ Namespace FarPoint.Win.Spread
             Return MyBase.IsInputKey(keyData)
         End Function
 
+        ''' <summary>Every printable character goes to the cell, before the form's mnemonics and shortcuts can take it.</summary>
+        Protected Overrides Function IsInputChar(charCode As Char) As Boolean
+            Return Not Char.IsControl(charCode) OrElse MyBase.IsInputChar(charCode)
+        End Function
+
         ''' <summary>Ctrl/Alt, Delete, Insert and function keys the grid maps act in the grid before a menu shortcut of the form can take them.</summary>
         Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
             Dim code As Keys = keyData And Keys.KeyCode
@@ -1131,7 +1136,7 @@ Namespace FarPoint.Win.Spread
             Return True
         End Function
 
-        Private Sub UserEdit(sv As SheetView, r1 As Integer, c1 As Integer, r2 As Integer, c2 As Integer, text As String, clear As Boolean)
+        Friend Sub UserEdit(sv As SheetView, r1 As Integer, c1 As Integer, r2 As Integer, c2 As Integer, text As String, clear As Boolean)
             Dim edit As New CellEditAction(sv)
             For r As Integer = r1 To r2
                 For c As Integer = c1 To c2

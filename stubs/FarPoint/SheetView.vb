@@ -517,6 +517,11 @@ Namespace FarPoint.Win.Spread
             edit.Finish()
         End Sub
 
+        ''' <summary>Empties a block's values as the grid's Delete key does: its editable cells, as one edit the grid can undo.</summary>
+        Public Sub ClearRange(row As Integer, column As Integer, rowCount As Integer, columnCount As Integer, dataOnly As Boolean)
+            Owner.UserEdit(Me, Math.Max(0, row), Math.Max(0, column), If(row < 0, Me.RowCount, row + rowCount) - 1, If(column < 0, Me.ColumnCount, column + columnCount) - 1, Nothing, True)
+        End Sub
+
         ''' <summary>Writes the clipboard's tab-separated text into the cells from the active cell on.</summary>
         Public Sub ClipboardPaste(options As ClipboardPasteOptions)
             If Owner IsNot Nothing AndAlso Owner.ActiveSheet Is Me Then Owner.PerformAction(SpreadActions.ClipboardPasteValues) : Return

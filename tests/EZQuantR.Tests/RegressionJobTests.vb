@@ -205,6 +205,21 @@ Public Class RegressionJobTests
     End Sub
 
     <Fact>
+    Public Sub DataGrid_TypedTextArrivesWhole()
+        RunUI(Sub()
+                  Dim f As Regress_form = NewDataSet(Line4)
+                  f.spdData.Focus() : Pump(100)
+                  f.spdData_Sheet1.SetActiveCell(0, 0)
+                  ' Each key as the message loop passes it on: the form's mnemonics and shortcuts first, then the grid.
+                  For Each m As Message In "Invoice Cost".Select(Function(c) Message.Create(f.spdData.Handle, &H102, New IntPtr(AscW(c)), IntPtr.Zero)).
+                                           Append(Message.Create(f.spdData.Handle, &H100, New IntPtr(Keys.Enter), IntPtr.Zero))
+                      If f.spdData.PreProcessControlMessage(m) <> PreProcessControlState.MessageProcessed Then f.spdData.WindowTarget.OnMessage(m)
+                  Next
+                  Assert.Equal("Invoice Cost", f.spdData_Sheet1.Cells(0, 0).Text)
+              End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Residuals_ShownAndSortedByDoubleClickedColumn()
         RunUI(Sub()
                   Dim f As Regress_form = NewDataSet(Line4)

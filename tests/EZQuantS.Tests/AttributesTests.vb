@@ -35,6 +35,27 @@ Public Class AttributesTests
     End Sub
 
     ''' <summary>
+    ''' A cell selected in the sizer's report: the main form's timer enables Edit > Copy, which puts
+    ''' the cell's text on the clipboard.
+    ''' </summary>
+    <Fact>
+    Public Sub SizerReport_EditCopyEnabled_CopiesSelectedCell()
+        Dim frm As Sampling_Attributes_form = OpenApp(10)
+        frm.rbtSizerDisc.Checked = True
+        frm.txtSizerUnvItems.Text = "100" : frm.txtCER.Text = "5" : frm.txtGovRisk.Text = "10"
+        frm.btnNext.PerformClick()
+        frm.spdShow.Focus()
+        frm.spdShow_Sheet1.SetActiveCell(4, 0)
+        Dim t As Date = Date.Now.AddSeconds(1.2)
+        Do While Date.Now < t
+            Application.DoEvents()
+        Loop
+        Assert.True(EZQforms.Main.mnuEdit.Enabled And EZQforms.Main.mnuEditCopy.Enabled)
+        EZQforms.Main.mnuEditCopy.PerformClick()
+        Assert.Equal("37", Clipboard.GetText.Trim)
+    End Sub
+
+    ''' <summary>
     ''' N = 50, n = 10, 1 error. Upper-only at 90%: P(X &lt;= 1) is 0.121 with 15 errors and 0.094 with
     ''' 16, so the limit is 16/50 = 32%. For an upper limit of 20% (10 errors) the achieved confidence is
     ''' 1 - P(X &lt;= 1 | D = 10) = 65.13%.
