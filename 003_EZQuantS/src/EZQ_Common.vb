@@ -1077,8 +1077,8 @@ Module EZQ_Common
 
         'Returns True if Excel is running
         Try
-            ' Any process named Excel counts, whether or not it can be reached for automation.
-            bExcelRunning = System.Diagnostics.Process.GetProcessesByName("Excel").GetLength(0) > 0
+            ' Any process named Excel counts, whether or not it can be reached for automation, and so does the Excel this program holds.
+            bExcelRunning = System.Diagnostics.Process.GetProcessesByName("Excel").GetLength(0) > 0 Or Not IsNothing(MyExcel)
         Catch ex As Exception
             bExcelRunning = False
         End Try

@@ -494,6 +494,8 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
             Set(value As Boolean)
                 _wb.WindowVisible = value
+                ' Hiding the active workbook's window activates the last workbook whose window shows, as in Excel.
+                If Not value AndAlso XlState.ActiveBook Is _wb Then XlState.ActiveBook = XlState.Books.FindLast(Function(b) b.WindowVisible)
                 XlState.Touch()
             End Set
         End Property

@@ -42,6 +42,8 @@ Namespace Microsoft.Office.Interop.Excel
             _building = True
             Try
                 Dim selected As Worksheet = Nothing
+                ' Focus leaves the pages first: removing the page that holds it would select the tab control while it has no pages.
+                ActiveControl = _tabs
                 _tabs.TabPages.Clear()
                 _userGrids.Clear()
                 For Each wb As Workbook In XlState.Books
@@ -119,8 +121,13 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         Protected Overrides Sub OnFormClosing(e As FormClosingEventArgs)
-            ' Closing the window hides Excel, as the user closing Excel's window would end it.
+            ' The user closing the window ends Excel and its workbooks, as closing Excel's window does; ShowOrHide closing it only hides Excel.
             _timer.Stop()
+            If XlState.Viewer Is Me Then
+                For Each wb As Workbook In XlState.Books.ToArray()
+                    wb.Close(False)
+                Next
+            End If
             XlState.Visible = False
             XlState.Viewer = Nothing
             MyBase.OnFormClosing(e)

@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Reflection
 Imports EZQuantS
 Imports Xunit
 
@@ -229,6 +230,52 @@ Public Class SelectorTests
         End With
         EZQforms.Evaluation_Amounts.Close()
         Assert.Empty(StartTests.Messages)
+    End Sub
+
+    ''' <summary>
+    ''' Excel import of a workbook the test saves (title row; invoice, vendor, amount): each field's
+    ''' range marked in Excel from the field grid's Column cell and the range dialog, the Excel
+    ''' window shown again for each field; then the universe summary and profile.
+    ''' </summary>
+    <Fact>
+    Public Sub ExcelImport_RangesMarkedInExcel_UniverseProfile()
+        Dim sFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".xlsx")
+        Dim a() As Double = Amounts()
+        Dim wb = (New Microsoft.Office.Interop.Excel.Application).Workbooks.Add()
+        Dim ws = CType(wb.ActiveSheet, Microsoft.Office.Interop.Excel.Worksheet)
+        ws.Cells(1, 1).Value = "Invoice" : ws.Cells(1, 2).Value = "Vendor" : ws.Cells(1, 3).Value = "Amount"
+        For i As Integer = 1 To 40
+            ws.Cells(i + 1, 1).Value = "INV" & i : ws.Cells(i + 1, 2).Value = "Vendor " & i : ws.Cells(i + 1, 3).Value = a(i - 1)
+        Next
+        wb.SaveAs(sFile)
+        wb.Close()
+
+        Dim frm = OpenSelector(2, 1, sFile)
+        Dim nErrors As Integer = StartTests.WindowErrors.Count
+        frm.chkExcelFileHasFieldTitles.Checked = True
+        frm.UpDown_ExcelFields.Value = 3
+        frm.btnNumFldsExcelOK.PerformClick()
+        Dim Click = frm.GetType.GetMethod("spdExcelFileFields_CellClick", BindingFlags.NonPublic Or BindingFlags.Instance)
+        For Each f In {(0, "C"), (1, "A"), (2, "B")}
+            Click.Invoke(frm, {frm.spdExcelFileFields, Activator.CreateInstance(GetType(FarPoint.Win.Spread.CellClickEventArgs),
+                BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {f.Item1, 4, False, False}, Nothing)})
+            ' Excel shows again (its window rebuilt on its timer); the range is marked in its grid.
+            Dim Until As Date = Now.AddSeconds(0.6)
+            Do While Now < Until : Application.DoEvents() : Loop
+            Application.OpenForms.Cast(Of Form).Single(Function(x) x.Text.EndsWith(" - Excel")).Controls(0).Controls(0).Controls(0).Select()
+            MyExcel.Range(f.Item2 & "1:" & f.Item2 & "41").Select()
+            EZQforms.XL_RangeMsg.btnSelectionOK.PerformClick()
+        Next
+        Assert.Equal("Vendor", frm.spdExcelFileFields.Sheets(0).Cells(2, 3).Text)
+        frm.btnNext.PerformClick()
+        Assert.Equal(40, Universe.Items_Number)
+        Assert.Equal(a.Sum(Function(x) Math.Abs(x)), Universe.AbsoluteAmounts_Total, 6)
+
+        frm.btnUnivProfile.PerformClick()
+        Assert.Equal("var.sel.univ.profile", CurrentAction_ID())
+        Assert.Equal("40", frm.spdShow_Sheet1.Cells(3, 1).Text)
+        Assert.Equal(nErrors, StartTests.WindowErrors.Count)
+        frm.Close()
     End Sub
 
     ''' <summary>
