@@ -43,7 +43,7 @@ Namespace Microsoft.Office.Interop.Excel
             Try
                 Dim selected As Worksheet = Nothing
                 ' Focus leaves the pages first: removing the page that holds it would select the tab control while it has no pages.
-                ActiveControl = _tabs
+                _tabs.Focus()
                 _tabs.TabPages.Clear()
                 _userGrids.Clear()
                 For Each wb As Workbook In XlState.Books
