@@ -56,20 +56,23 @@ Friend Module ImpCrvTestKit
     ''' True when the screen shows a picture inside pic: the chart's white face and its dark axes.
     ''' </summary>
     Friend Function bPictureOnScreen(ByVal pic As PictureBox) As Boolean
-        For i As Integer = 1 To 10 : Application.DoEvents() : Threading.Thread.Sleep(20) : Next
         Dim r As Drawing.Rectangle = pic.RectangleToScreen(pic.ClientRectangle)
-        Using bmp As New Drawing.Bitmap(r.Width, r.Height), g As Drawing.Graphics = Drawing.Graphics.FromImage(bmp)
-            g.CopyFromScreen(r.Location, Drawing.Point.Empty, r.Size)
-            Dim bWhite As Boolean = False, bDark As Boolean = False
-            For x As Integer = 0 To r.Width - 1 Step 2
-                For y As Integer = 0 To r.Height - 1 Step 2
-                    Dim c As Drawing.Color = bmp.GetPixel(x, y)
-                    bWhite = bWhite OrElse c.GetBrightness > 0.99
-                    bDark = bDark OrElse c.GetBrightness < 0.2
+        For iTry As Integer = 1 To 40                                   ' up to about 2 s for the paint to land
+            Application.DoEvents() : Threading.Thread.Sleep(50)
+            Using bmp As New Drawing.Bitmap(r.Width, r.Height), g As Drawing.Graphics = Drawing.Graphics.FromImage(bmp)
+                g.CopyFromScreen(r.Location, Drawing.Point.Empty, r.Size)
+                Dim bWhite As Boolean = False, bDark As Boolean = False
+                For x As Integer = 0 To r.Width - 1 Step 2
+                    For y As Integer = 0 To r.Height - 1 Step 2
+                        Dim c As Drawing.Color = bmp.GetPixel(x, y)
+                        bWhite = bWhite OrElse c.GetBrightness > 0.99
+                        bDark = bDark OrElse c.GetBrightness < 0.2
+                    Next
                 Next
-            Next
-            Return bWhite AndAlso bDark
-        End Using
+                If bWhite AndAlso bDark Then Return True
+            End Using
+        Next
+        Return False
     End Function
 
 End Module
