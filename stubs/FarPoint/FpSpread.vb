@@ -326,17 +326,29 @@ Namespace FarPoint.Win.Spread
             If bar.Value <> value Then bar.Value = value
         End Sub
 
+        ''' <summary>A row's height (a column's width), 0 while it is hidden.</summary>
+        Private Shared Function BandSize(sv As SheetView, rows As Boolean, i As Integer) As Integer
+            If Not If(rows, sv.mRows.Item(i).Visible, sv.mCols.Item(i).Visible) Then Return 0
+            Return CInt(If(rows, sv.mRows.Item(i).Height, sv.mCols.Item(i).Width))
+        End Function
+
+        ''' <summary>The space the shown frozen rows (columns) take.</summary>
+        Private Shared Function FrozenSize(sv As SheetView, rows As Boolean) As Integer
+            Dim n As Integer = 0
+            For i As Integer = 0 To If(rows, Math.Min(sv.FrozenRowCount, sv.RowCount), Math.Min(sv.FrozenColumnCount, sv.ColumnCount)) - 1
+                n += BandSize(sv, rows, i)
+            Next
+            Return n
+        End Function
+
         ''' <summary>The first scroll row (or column) from which the last rows (columns) fill the space.</summary>
         Private Function LastPageStart(sv As SheetView, rows As Boolean, space As Integer) As Integer
             Dim frozen As Integer = If(rows, Math.Min(sv.FrozenRowCount, sv.RowCount), Math.Min(sv.FrozenColumnCount, sv.ColumnCount))
             Dim count As Integer = If(rows, sv.RowCount, sv.ColumnCount)
-            For i As Integer = 0 To frozen - 1
-                If If(rows, sv.mRows.Item(i).Visible, sv.mCols.Item(i).Visible) Then space -= CInt(If(rows, sv.mRows.Item(i).Height, sv.mCols.Item(i).Width))
-            Next
+            space -= FrozenSize(sv, rows)
             Dim start As Integer = count
             For i As Integer = count - 1 To frozen Step -1
-                Dim vis As Boolean = If(rows, sv.mRows.Item(i).Visible, sv.mCols.Item(i).Visible)
-                Dim sz As Integer = If(vis, CInt(If(rows, sv.mRows.Item(i).Height, sv.mCols.Item(i).Width)), 0)
+                Dim sz As Integer = BandSize(sv, rows, i)
                 If space - sz < 0 AndAlso start < count Then Exit For
                 space -= sz
                 start = i
@@ -347,9 +359,7 @@ Namespace FarPoint.Win.Spread
         ''' <summary>How many scroll rows (or columns) fit in the space left after the frozen ones.</summary>
         Private Function PageCount(sv As SheetView, rows As Boolean, space As Integer) As Integer
             Dim frozen As Integer = If(rows, Math.Min(sv.FrozenRowCount, sv.RowCount), Math.Min(sv.FrozenColumnCount, sv.ColumnCount))
-            For i As Integer = 0 To frozen - 1
-                If If(rows, sv.mRows.Item(i).Visible, sv.mCols.Item(i).Visible) Then space -= CInt(If(rows, sv.mRows.Item(i).Height, sv.mCols.Item(i).Width))
-            Next
+            space -= FrozenSize(sv, rows)
             Dim n As Integer = 0
             Dim start As Integer = If(rows, Math.Max(mTopRow, frozen), Math.Max(mLeftCol, frozen))
             Dim count As Integer = If(rows, sv.RowCount, sv.ColumnCount)
@@ -385,13 +395,10 @@ Namespace FarPoint.Win.Spread
         ''' <summary>The first scroll row (column) from which rows (columns) up to last fit in the space; last itself when nothing more fits.</summary>
         Private Function FirstThatFits(sv As SheetView, rows As Boolean, last As Integer, space As Integer) As Integer
             Dim frozen As Integer = If(rows, sv.FrozenRowCount, sv.FrozenColumnCount)
-            For i As Integer = 0 To Math.Min(frozen, If(rows, sv.RowCount, sv.ColumnCount)) - 1
-                If If(rows, sv.mRows.Item(i).Visible, sv.mCols.Item(i).Visible) Then space -= CInt(If(rows, sv.mRows.Item(i).Height, sv.mCols.Item(i).Width))
-            Next
+            space -= FrozenSize(sv, rows)
             Dim first As Integer = last
             For i As Integer = last To frozen Step -1
-                Dim vis As Boolean = If(rows, sv.mRows.Item(i).Visible, sv.mCols.Item(i).Visible)
-                Dim sz As Integer = If(vis, CInt(If(rows, sv.mRows.Item(i).Height, sv.mCols.Item(i).Width)), 0)
+                Dim sz As Integer = BandSize(sv, rows, i)
                 If space - sz < 0 AndAlso i < last Then Exit For
                 space -= sz
                 first = i
@@ -400,17 +407,9 @@ Namespace FarPoint.Win.Spread
         End Function
 
         Private Function bFits(sv As SheetView, rows As Boolean, first As Integer, last As Integer, space As Integer) As Boolean
-            Dim frozen As Integer = If(rows, sv.FrozenRowCount, sv.FrozenColumnCount)
-            Dim used As Integer = 0
-            For i As Integer = 0 To Math.Min(frozen, If(rows, sv.RowCount, sv.ColumnCount)) - 1
-                If If(rows, sv.mRows.Item(i).Visible, sv.mCols.Item(i).Visible) Then used += CInt(If(rows, sv.mRows.Item(i).Height, sv.mCols.Item(i).Width))
-            Next
+            Dim used As Integer = FrozenSize(sv, rows)
             For i As Integer = first To last
-                If rows Then
-                    If sv.mRows.Item(i).Visible Then used += CInt(sv.mRows.Item(i).Height)
-                Else
-                    If sv.mCols.Item(i).Visible Then used += CInt(sv.mCols.Item(i).Width)
-                End If
+                used += BandSize(sv, rows, i)
             Next
             Return used <= space
         End Function
