@@ -12,7 +12,7 @@ Module ImprovementCurve
     ''' <summary>
     ''' Text of each projection input, by PrjScrn index, kept while the sheet is rebuilt.
     ''' </summary>
-    Private sProjInput(9) As String
+    Friend sProjInput(9) As String
     ''' <summary>
     ''' Rows of the projected average and of the reference lot's first unit value on the projection
     ''' sheet last built.

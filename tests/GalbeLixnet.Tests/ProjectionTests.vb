@@ -72,4 +72,35 @@ Public Class ProjectionTests
         Assert.Equal(10.0, dGrafProjSav(3, 0))
     End Sub
 
+    ''' <summary>
+    ''' Two analyses in one session, the first left from its projection graph: the second walks its
+    ''' pages with Back/Next and its projection page starts empty.
+    ''' </summary>
+    <Fact>
+    Public Sub SecondAnalysis_WalksPages_AndProjectionStartsEmpty()
+        Dim frm As ImpCrv_form = StartAnalysis(4)
+        For iRun As Integer = 1 To 2
+            EnterLots(frm, False, 0, 5, 5, 15, 15, 30, 30, 50)
+            frm.btnNext.PerformClick()
+            Assert.Equal(1, frm.TabControl.SelectedIndex)
+            Assert.True(frm.btnBack.Enabled And Not frm.btnNext.Enabled, "run " & iRun)
+            frm.btnProj.PerformClick()
+            Assert.Equal(4, frm.TabControl.SelectedIndex)
+            Assert.Equal("", frm.spdShow_Proj_Sheet1.Cells(PrjScrn(0).Row, 1).Text)
+            Assert.Equal("", frm.spdShow_Proj_Sheet1.Cells(PrjScrn(1).Row, 1).Text)
+            frm.spdShow_Proj_Sheet1.Cells(PrjScrn(0).Row, 1).Value = 100
+            frm.spdShow_Proj_Sheet1.Cells(PrjScrn(1).Row, 1).Value = 160
+            frm.btnBack.PerformClick()
+            frm.btnProj.PerformClick()
+            frm.btnSaveForGraph.PerformClick()
+            frm.btnGraph_Proj.PerformClick()
+            Assert.Equal(5, frm.TabControl.SelectedIndex)
+            frm.Close()
+            Assert.True(StartTests.Messages.Count = 0, String.Join(vbLf, StartTests.Messages))
+            sEZQFile(0) = String.Empty
+            Assert.True(Initiate_App_Form())
+            frm = EZQforms.ImpCrvForm
+        Next
+    End Sub
+
 End Class
