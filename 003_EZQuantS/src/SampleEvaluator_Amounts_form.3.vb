@@ -318,7 +318,8 @@ Partial Public Class SampleEvaluator_Amounts_form
             SizeRowsAndCols(spdReviewItemsDetail_Sheet1, True, 1.1F, 1.1F)
 
             chkIncludeHiDlrStratum.Checked = (Strata(0).Items > 0)
-            ' Excludes the high-dollar row and the total row.
+            ' Excludes the high-dollar row and the total row; an all-high-dollar sample has none.
+            UpDown_NumberOfStrata.Minimum = 0
             UpDown_NumberOfStrata.Value = CInt(Strata.Length - 2)
 
             With spdStrataDefinitions_Sheet1

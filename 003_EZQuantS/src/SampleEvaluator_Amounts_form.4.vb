@@ -18,7 +18,7 @@ Partial Public Class SampleEvaluator_Amounts_form
                 ' count sets.
                 numStrata = CInt(UpDown_NumberOfStrata.Value)
                 If .Cells(0, .ColumnCount - 3).Text <> String.Empty Then Strata(0).ReviewItems = .Cells(0, .ColumnCount - 3).Value
-                If .Cells(0, .ColumnCount - 2).Text <> String.Empty Then Strata(0).Items = .Cells(0, .ColumnCount - 2).Value
+                Strata(0).Items = Strata(0).ReviewItems     ' every high dollar item is reviewed
                 ' The slot after the last stratum holds totals. It starts from the header row's
                 ' counts with zero amounts, and each stratum is added to it in the loop below.
                 ' Save_EZQ_Sampling_File reads this slot as the last array element.
@@ -347,9 +347,9 @@ Partial Public Class SampleEvaluator_Amounts_form
     Friend Sub Save_EZQ_Sampling_File(Optional ByVal bGetFileName As Boolean = False)
         Try
 
-            ' The last element is the totals slot. Zero review items there means no strata have
-            ' been read.
-            If Strata(Strata.Length - 1).ReviewItems = 0 Then
+            ' The last element is the totals slot. No strata, or zero review items there, means no
+            ' strata have been read.
+            If Strata Is Nothing OrElse Strata(Strata.Length - 1).ReviewItems = 0 Then
                 Display_Dialog("There is nothing to save yet", " ", "/O")
                 Exit Sub
             End If

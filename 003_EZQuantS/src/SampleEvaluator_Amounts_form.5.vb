@@ -386,8 +386,8 @@ Partial Public Class SampleEvaluator_Amounts_form
     ' 11-16-2012 - updated to reflect new behavior for DUS and different SU in projection binds
     Private Function SetSampleSummaryText(ByRef FPSpd As FarPoint.Win.Spread.FpSpread, ByRef FPsheet As FarPoint.Win.Spread.SheetView) As Boolean
         Try
-            'Populate text in sampling summary work sheet
-            If Samp_Inf.bDUSsngl Then
+            'Populate text in sampling summary work sheet; the dollar unit layout has one sampling stratum
+            If Samp_Inf.bDUSsngl AndAlso UBound(Strata) = 2 Then
                 Return SetSampleSummary_DollarUnit(FPSpd, FPsheet)
             Else
                 Return SetSampleSummary_PhysUnit_DlrUnit(FPSpd, FPsheet)

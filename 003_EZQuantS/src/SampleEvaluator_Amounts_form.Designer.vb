@@ -231,9 +231,9 @@ Partial Class SampleEvaluator_Amounts_form
         '
         'Panel_1_1
         '
+        Me.Panel_1_1.Controls.Add(Me.UpDown_NumberOfStrata)
         Me.Panel_1_1.Controls.Add(Me.chkIncludeHiDlrStratum)
         Me.Panel_1_1.Controls.Add(Me.lblNumOfStrata)
-        Me.Panel_1_1.Controls.Add(Me.UpDown_NumberOfStrata)
         Me.Panel_1_1.Location = New System.Drawing.Point(3, 115)
         Me.Panel_1_1.Name = "Panel_1_1"
         Me.Panel_1_1.Size = New System.Drawing.Size(578, 29)

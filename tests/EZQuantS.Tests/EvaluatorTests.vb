@@ -191,6 +191,9 @@ Public Class EvaluatorTests
             Next
         End With
         frm.btnNext.PerformClick()
+        frm.btnShowSampleSummary.PerformClick()                  ' the first summary counts the high dollar item
+        Assert.Equal({1.0, 20.0, 21.0}, Enumerable.Range(0, 3).Select(Function(c) CDbl(frm.spdShow_Sheet1.Cells(1, c).Value)))
+        frm.btnBack.PerformClick()
         Dim sheet = Projection(frm, "90")
         AssertRow(sheet, 0, 100, 100, 100, 100, 100, 100)
         AssertRow(sheet, 1, 200, -110.86, 510.86, 250, -161.23, 661.23)

@@ -282,7 +282,7 @@ Public Class SelectorTests
     ''' Access import of Debian's Monitor.mdb (mrtg-contrib): table, numeric amount field and a
     ''' description field chosen, the one record read through the DAO stand-in (.ci/run installs
     ''' mrtg-contrib and mdbtools); one review item puts that record in the high dollar stratum,
-    ''' and the selection lists it.
+    ''' the selection lists it, and the saved all-high-dollar sample evaluates.
     ''' </summary>
     <Fact>
     Public Sub AccessImport_MonitorMdb()
@@ -306,7 +306,25 @@ Public Class SelectorTests
             Assert.Equal("High $", .Cells(0, 0).Text)
             Assert.Equal("33,600.00", .Cells(0, 3).Text)
         End With
+
+        ' The all-high-dollar sample, saved, opens in the evaluator and evaluates on that stratum alone.
+        Dim sFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".ezq")
+        sEZQFile(0) = sFile
+        SampleFileSave(False)
         frm.Close()
+        StartTests.OpenFile(sFile)
+        Dim frmEval As SampleEvaluator_Amounts_form = EZQforms.Evaluation_Amounts
+        frmEval.btnNext.PerformClick()
+        frmEval.spdReviewItemsDetail_Sheet1.Cells(0, 5).Value = 33600
+        frmEval.spdReviewItemsDetail_Sheet1.Cells(0, 6).Value = 600
+        frmEval.btnNext.PerformClick()
+        frmEval.btnShowSampleSummary.PerformClick()
+        With frmEval.spdShow_Sheet1
+            Assert.Equal("Combined", .ColumnHeader.Cells(0, 1).Text)
+            Assert.Equal(600.0, CDbl(.Cells(4, 1).Value))                ' questioned amount
+        End With
+        Assert.True(StartTests.Messages.Count = 0, String.Join(" | ", StartTests.Messages))
+        frmEval.Close()
     End Sub
 
 End Class
