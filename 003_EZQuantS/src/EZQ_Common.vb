@@ -70,7 +70,7 @@ Module EZQ_Common
     ''' Workbooks this program opened or created. AddWorkBookToList fills the list, and ExcelCleanUp
     ''' closes the saved ones.
     ''' </summary>
-    Friend ExcelFilesAdded() As FLST
+    Friend ExcelFilesAdded(-1) As FLST
     Friend GrfHost As GrfNames
     Friend App_Gen_Inf As App_General_Information
     Friend ProcFlags As Flags
@@ -254,7 +254,7 @@ Module EZQ_Common
             ' 0) ends up at the end of "1,234".
             PositionFromEnd = TBox.Text.Length - (TBox.SelectionStart + TBox.SelectionLength)
             TBox.Text = FormatNumText(TBox.Text, DecPlaces)
-            TBox.SelectionStart = TBox.TextLength - PositionFromEnd
+            TBox.SelectionStart = Math.Max(0, TBox.TextLength - PositionFromEnd)
         Catch ex As Exception
             Dim msg As String = ex.Message
             With Err()

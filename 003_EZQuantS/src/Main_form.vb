@@ -555,16 +555,16 @@ Partial Friend Class Main_form
         Catch
         End Try
     End Sub
-    Friend Sub mnuEditCopy_Click(sender As Object, e As EventArgs) Handles mnuEditCopy.Click
+    Friend Sub mnuEditCopy_Click(sender As Object, e As EventArgs) Handles mnuEditCopy.Click, CopyToolStripButton.Click
         mnuEditCopy_Click_Handler(Me)
     End Sub
     Private Sub mnuEditDelete_Click(sender As Object, e As EventArgs) Handles mnuEditDelete.Click
         mnuEditDelete_Click_Handler(Me)
     End Sub
-    Friend Sub mnuEditCut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEditCut.Click
+    Friend Sub mnuEditCut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEditCut.Click, CutToolStripButton.Click
         mnuEditCut_Click_Handler(Me)
     End Sub
-    Friend Sub mnuEditPaste_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEditPaste.Click
+    Friend Sub mnuEditPaste_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEditPaste.Click, PasteToolStripButton.Click
         mnuEditPaste_Click_Handler(Me)
     End Sub
     Friend Sub mnuEditInsertRows_Click(sender As Object, e As EventArgs) Handles mnuEditInsertRows.Click

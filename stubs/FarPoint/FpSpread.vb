@@ -1388,13 +1388,28 @@ Namespace FarPoint.Win.Spread
                     If y > b.Top + TextBlockHeight(mInfo.Header) + If(ShowColHeader(), HeaderRowsHeight(), 0) + 1 Then Exit While
                 End If
                 Dim x As Single = x0
+                Dim texts As New List(Of String)
                 For Each col In xs
                     Dim text As String = col.Item1.GetText(mNextRow, col.Item2)
                     If col.Item1 Is mSheet.mRowHeader AndAlso text.Length = 0 AndAlso col.Item2 = mSheet.RowHeaderColumnCount - 1 AndAlso mSheet.RowHeaderAutoText = HeaderAutoText.Numbers Then
                         text = (mNextRow + mSheet.StartingRowNumber).ToString()
                     End If
-                    DrawPrintCell(g, col.Item1, mNextRow, col.Item2, text, New RectangleF(x, y, col.Item3, h), col.Item1 IsNot mSheet.mData)
+                    texts.Add(text)
+                    DrawPrintCell(g, col.Item1, mNextRow, col.Item2, "", New RectangleF(x, y, col.Item3, h), col.Item1 IsNot mSheet.mData)
                     x += col.Item3
+                Next
+                ' the text after the row's cells: text wider than its cell runs on over the empty cells to its right, as on screen
+                x = x0
+                For i As Integer = 0 To xs.Count - 1
+                    Dim room As Single = xs(i).Item3
+                    If xs(i).Item1 Is mSheet.mData AndAlso mSheet.Owner IsNot Nothing AndAlso mSheet.Owner.AllowCellOverflow Then
+                        For k As Integer = i + 1 To xs.Count - 1
+                            If texts(k).Length > 0 Then Exit For
+                            room += xs(k).Item3
+                        Next
+                    End If
+                    DrawPrintText(g, xs(i).Item1, mNextRow, xs(i).Item2, texts(i), New RectangleF(x, y, xs(i).Item3, h), room)
+                    x += xs(i).Item3
                 Next
                 y += h
                 mNextRow += 1
@@ -1414,12 +1429,18 @@ Namespace FarPoint.Win.Spread
                 End If
             End If
             g.DrawRectangle(Pens.Gray, rc.X, rc.Y, rc.Width, rc.Height)
+            DrawPrintText(g, a, r, c, text, rc, rc.Width)
+        End Sub
+
+        ''' <summary>Single-line text wider than its cell takes the room given (its cell and the empty cells after it).</summary>
+        Private Sub DrawPrintText(g As Graphics, a As Area, r As Integer, c As Integer, text As String, rc As RectangleF, room As Single)
             If text.Length = 0 Then Return
             Dim f As Font = a.GetFont(r, c)
             ' printing draws with Graphics.DrawString: it keeps the printer's page unit (TextRenderer does not under Mono)
             Using zf As New Font(f.FontFamily, Math.Max(1.0F, f.SizeInPoints * Zoom), f.Style, GraphicsUnit.Point),
                   sf As StringFormat = PrintFormat(FpSpread.TextFlags(a, r, c, text)),
                   br As New SolidBrush(If(mInfo.ShowColor, a.GetForeColor(r, c), Color.Black))
+                If room > rc.Width AndAlso (sf.FormatFlags And StringFormatFlags.NoWrap) <> 0 AndAlso g.MeasureString(text, zf).Width > rc.Width - 4 Then rc.Width = room
                 g.DrawString(text, zf, br, New RectangleF(rc.X + 2, rc.Y + 1, Math.Max(0, rc.Width - 4), Math.Max(0, rc.Height - 2)), sf)
             End Using
         End Sub

@@ -36,7 +36,7 @@ Public Class AttributesTests
 
     ''' <summary>
     ''' A cell selected in the sizer's report: the main form's timer enables Edit > Copy, which puts
-    ''' the cell's text on the clipboard.
+    ''' the cell's text on the clipboard, as the toolbar's Copy does.
     ''' </summary>
     <Fact>
     Public Sub SizerReport_EditCopyEnabled_CopiesSelectedCell()
@@ -52,6 +52,9 @@ Public Class AttributesTests
         Loop
         Assert.True(EZQforms.Main.mnuEdit.Enabled And EZQforms.Main.mnuEditCopy.Enabled)
         EZQforms.Main.mnuEditCopy.PerformClick()
+        Assert.Equal("37", Clipboard.GetText.Trim)
+        Clipboard.Clear()
+        EZQforms.Main.CopyToolStripButton.PerformClick()                ' the toolbar's Copy does the same
         Assert.Equal("37", Clipboard.GetText.Trim)
     End Sub
 

@@ -276,6 +276,9 @@ Public Class SelectorTests
         Assert.Equal("40", frm.spdShow_Sheet1.Cells(3, 1).Text)
         Assert.Equal(nErrors, StartTests.WindowErrors.Count)
         frm.Close()
+        ' Closing the selector closes the workbook it opened.
+        Dim Open = (New Microsoft.Office.Interop.Excel.Application).Workbooks.Cast(Of Microsoft.Office.Interop.Excel.Workbook)
+        Assert.DoesNotContain(Path.GetFileName(sFile), Open.Select(Function(w) w.Name))
     End Sub
 
     ''' <summary>

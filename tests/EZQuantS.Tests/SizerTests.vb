@@ -11,7 +11,7 @@ Public Class SizerTests
     ''' errors: 1 - 0.05^(1/n) &lt;= 0.05 first at n = 59 (ln 0.05 / ln 0.95 = 58.4). Physical unit with
     ''' p = 50%: n0 = (1.969 / 0.05)^2 * 0.25 = 387.7, n = 387.7 / 1.3877 = 279.4, so 280. A missing
     ''' universe amount first gives the message, and Previous shows only sizings made: none after
-    ''' it, the first one after a second missing amount.
+    ''' it, the first one after a second missing amount. A number box left with ",000" shows 0.
     ''' </summary>
     <Fact>
     Public Sub Sizer_GivesDusAndPusSizes_AndMissingAmountMessage()
@@ -19,6 +19,9 @@ Public Class SizerTests
         Samp_Inf.AppId = 0
         Assert.True(Initiate_App_Form())
         Dim frm As SampleSizer_Amounts_form = EZQforms.SampleSizer_Amounts
+        frm.txtUnvItems.Text = ",000"                                   ' "5,000" with its 5 deleted
+        FormatNumTextDuringInput(frm.txtUnvItems)                       ' as the box's KeyUp does
+        Assert.Equal("0", frm.txtUnvItems.Text)
         frm.txtUnvItems.Text = "1,000" : frm.txtPrec.Text = "50000" : frm.txtConf.Text = "95"
         frm.btnNext.PerformClick()
         Assert.Equal("The universe amount must be more than zero.", StartTests.Messages.Single)
