@@ -347,29 +347,36 @@ Namespace Microsoft.Office.Interop.Access.Dao
         End Property
     End Class
 
-    Public Class TableDefs
+    ''' <summary>A DAO collection: an item by its name (any case) or by its index.</summary>
+    Public MustInherit Class NamedItems(Of T)
         Implements IEnumerable
-        Private ReadOnly _l As List(Of TableDef)
+        Protected ReadOnly _l As List(Of T)
+        Private ReadOnly _name As Func(Of T, String)
 
-        Friend Sub New(l As List(Of TableDef))
+        Friend Sub New(l As List(Of T), name As Func(Of T, String))
             _l = l
+            _name = name
         End Sub
 
-        Default Public ReadOnly Property Item(Index As Object) As TableDef
+        Default Public ReadOnly Property Item(Index As Object) As T
             Get
-                If TypeOf Index Is String Then
-                    For Each t As TableDef In _l
-                        If String.Equals(t.Name, CStr(Index), StringComparison.OrdinalIgnoreCase) Then Return t
-                    Next
-                    Throw New COMException("Item not found in this collection.", -2146825023)
-                End If
-                Return _l(CInt(Index))
+                Dim i As Integer = If(TypeOf Index Is String, _l.FindIndex(Function(x) String.Equals(_name(x), CStr(Index), StringComparison.OrdinalIgnoreCase)), CInt(Index))
+                If i < 0 OrElse i >= _l.Count Then Throw New COMException("Item not found in this collection.", -2146825023)
+                Return _l(i)
             End Get
         End Property
 
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return _l.GetEnumerator()
         End Function
+    End Class
+
+    Public Class TableDefs
+        Inherits NamedItems(Of TableDef)
+
+        Friend Sub New(l As List(Of TableDef))
+            MyBase.New(l, Function(t) t.Name)
+        End Sub
     End Class
 
     Public Class QueryDef
@@ -402,28 +409,11 @@ Namespace Microsoft.Office.Interop.Access.Dao
     End Class
 
     Public Class QueryDefs
-        Implements IEnumerable
-        Private ReadOnly _l As List(Of QueryDef)
+        Inherits NamedItems(Of QueryDef)
 
         Friend Sub New(l As List(Of QueryDef))
-            _l = l
+            MyBase.New(l, Function(q) q.Name)
         End Sub
-
-        Default Public ReadOnly Property Item(Index As Object) As QueryDef
-            Get
-                If TypeOf Index Is String Then
-                    For Each q As QueryDef In _l
-                        If String.Equals(q.Name, CStr(Index), StringComparison.OrdinalIgnoreCase) Then Return q
-                    Next
-                    Throw New COMException("Item not found in this collection.", -2146825023)
-                End If
-                Return _l(CInt(Index))
-            End Get
-        End Property
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return _l.GetEnumerator()
-        End Function
     End Class
 
     Public Class Field
@@ -465,11 +455,10 @@ Namespace Microsoft.Office.Interop.Access.Dao
     End Class
 
     Public Class Fields
-        Implements IEnumerable
-        Private ReadOnly _l As List(Of Field)
+        Inherits NamedItems(Of Field)
 
         Friend Sub New(l As List(Of Field))
-            _l = l
+            MyBase.New(l, Function(f) f.Name)
         End Sub
 
         Public ReadOnly Property Count As Short
@@ -477,24 +466,6 @@ Namespace Microsoft.Office.Interop.Access.Dao
                 Return CShort(_l.Count)
             End Get
         End Property
-
-        Default Public ReadOnly Property Item(Index As Object) As Field
-            Get
-                If TypeOf Index Is String Then
-                    For Each f As Field In _l
-                        If String.Equals(f.Name, CStr(Index), StringComparison.OrdinalIgnoreCase) Then Return f
-                    Next
-                    Throw New COMException("Item not found in this collection.", -2146825023)
-                End If
-                Dim i As Integer = CInt(Index)
-                If i < 0 OrElse i >= _l.Count Then Throw New COMException("Item not found in this collection.", -2146825023)
-                Return _l(i)
-            End Get
-        End Property
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return _l.GetEnumerator()
-        End Function
     End Class
 
     ''' <summary>A read-only recordset over rows read at opening. RecordCount, as in a dynaset, counts the records

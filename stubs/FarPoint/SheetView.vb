@@ -393,51 +393,20 @@ Namespace FarPoint.Win.Spread
         Public Sub SortRange(row As Integer, column As Integer, rowCount As Integer, columnCount As Integer, byRows As Boolean, sortInfo As SortInfo())
             If sortInfo Is Nothing OrElse sortInfo.Length = 0 Then Return
             EnsureCalculated()
-            If byRows Then
-                Dim lines As New List(Of Integer)
-                For r As Integer = row To row + rowCount - 1
-                    lines.Add(r)
+            ' a line is a row (byRows) or a column; its cells run across the other direction
+            Dim first As Integer = If(byRows, row, column), across As Integer = If(byRows, column, row)
+            Dim acrossCount As Integer = If(byRows, columnCount, rowCount)
+            Dim lines As List(Of Integer) = Enumerable.Range(first, If(byRows, rowCount, columnCount)).ToList()
+            Dim order As List(Of Integer) = StableSort(lines, Function(a, b) CompareLines(a, b, sortInfo, byRows))
+            Dim saved As New List(Of CellData())
+            For Each l In order
+                saved.Add(Enumerable.Range(across, acrossCount).Select(Function(k) If(byRows, mData.Peek(l, k), mData.Peek(k, l))).ToArray())
+            Next
+            For i As Integer = 0 To saved.Count - 1
+                For k As Integer = 0 To acrossCount - 1
+                    If byRows Then mData.SetData(first + i, across + k, saved(i)(k)) Else mData.SetData(across + k, first + i, saved(i)(k))
                 Next
-                Dim order As List(Of Integer) = StableSort(lines, Function(a, b) CompareLines(a, b, sortInfo, True))
-                Dim saved As New List(Of Dictionary(Of Integer, CellData))
-                For Each r In order
-                    Dim d As New Dictionary(Of Integer, CellData)
-                    For c As Integer = column To column + columnCount - 1
-                        Dim x As CellData = mData.Peek(r, c)
-                        If x IsNot Nothing Then d(c) = x
-                    Next
-                    saved.Add(d)
-                Next
-                For i As Integer = 0 To saved.Count - 1
-                    For c As Integer = column To column + columnCount - 1
-                        Dim x As CellData = Nothing
-                        saved(i).TryGetValue(c, x)
-                        mData.SetData(row + i, c, x)
-                    Next
-                Next
-            Else
-                Dim lines As New List(Of Integer)
-                For c As Integer = column To column + columnCount - 1
-                    lines.Add(c)
-                Next
-                Dim order As List(Of Integer) = StableSort(lines, Function(a, b) CompareLines(a, b, sortInfo, False))
-                Dim saved As New List(Of Dictionary(Of Integer, CellData))
-                For Each c In order
-                    Dim d As New Dictionary(Of Integer, CellData)
-                    For r As Integer = row To row + rowCount - 1
-                        Dim x As CellData = mData.Peek(r, c)
-                        If x IsNot Nothing Then d(r) = x
-                    Next
-                    saved.Add(d)
-                Next
-                For i As Integer = 0 To saved.Count - 1
-                    For r As Integer = row To row + rowCount - 1
-                        Dim x As CellData = Nothing
-                        saved(i).TryGetValue(r, x)
-                        mData.SetData(r, column + i, x)
-                    Next
-                Next
-            End If
+            Next
             DataChanged()
         End Sub
 
