@@ -54,6 +54,8 @@ Partial Public Class SampleEvaluator_Amounts_form
 
       Call UpdateSamplePlan_SamplingType()
       If sEZQFile(0) Is String.Empty Then
+        ' A new evaluation has no strata until Next reads them; an earlier run's are dropped.
+        Strata = Nothing
         spdStrataDefinitions_Sheet1.Columns(0).Visible = False
         spdStrataDefinitions_Sheet1.Columns(1).Visible = False
         spdReviewItemsDetail_Sheet1.Columns(1).Visible = False

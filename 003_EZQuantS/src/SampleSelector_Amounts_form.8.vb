@@ -879,7 +879,7 @@ Partial Public Class SampleSelector_Amounts_form
             End If
 
             If bGetFileName Or String.IsNullOrEmpty(sEZQFile(0)) Then
-                If Not bGet_EZQFile("Save", "Smp") Or String.IsNullOrEmpty(sEZQFile(0).Trim) Then Exit Sub
+                If Not bGet_EZQFile("Save", "Smp") OrElse String.IsNullOrEmpty(sEZQFile(0).Trim) Then Exit Sub
             End If
 
             Dim QtC As Func(Of String, String) = Function(S As String) """" & S & ""","

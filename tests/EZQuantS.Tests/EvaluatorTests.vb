@@ -150,6 +150,19 @@ Public Class EvaluatorTests
         Assert.Equal(Typed, {Prj(1).QDiff, Prj(1).SE_QDiff, Prj(1).QRatio, Prj(1).SE_QRatio})
         Assert.Single(StartTests.Messages)                        ' only the new-file question
         EZQforms.Evaluation_Amounts.Close()
+
+        ' A later new evaluation saved before Next has nothing to save; the chosen file is untouched.
+        Dim sText As String = File.ReadAllText(sFile)
+        sEZQFile(0) = String.Empty
+        EZQforms.Main.mnuFileNew_Click(Nothing, EventArgs.Empty)  ' File > New shows the start screen
+        EZQforms.InitOpen.ListBox1.SelectedIndex = 7
+        EZQforms.Main.mnuFileNew_Click(Nothing, EventArgs.Empty)  ' its OK
+        EZQforms.Evaluation_Amounts.spdStrataDefinitions_Sheet1.Cells(1, 2).Value = 4
+        sEZQFile(0) = sFile
+        EZQforms.Evaluation_Amounts.Save_EZQ_Sampling_File(False)
+        Assert.Equal("There is nothing to save yet", StartTests.Messages.Last.Trim)
+        Assert.Equal(sText, File.ReadAllText(sFile))
+        EZQforms.Evaluation_Amounts.Close()
     End Sub
 
     <Fact>
