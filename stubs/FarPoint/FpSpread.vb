@@ -1466,7 +1466,8 @@ Namespace FarPoint.Win.Spread
             Dim line As New List(Of Segment)
             Dim cur As New Segment()
             Dim i As Integer = 0
-            Dim s As String = If(codes, "")
+            ' A line break in the text starts a new line, as /n does.
+            Dim s As String = If(codes, "").Replace(vbCrLf, "/n").Replace(vbCr, "/n").Replace(vbLf, "/n")
             Dim startNew = Sub(align As Integer)
                                If cur.Text.Length > 0 Then line.Add(cur)
                                cur = New Segment() With {.Align = align, .Bold = cur.Bold, .Size = cur.Size}
