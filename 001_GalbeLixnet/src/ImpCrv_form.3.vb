@@ -27,10 +27,11 @@ Partial Public Class ImpCrv_form
             ' This is set first, and then cleared if the file read fails or any exception is
             ' caught.
             EZQforms.FormLoadedOK = True
-            ' The tab return stack and the projection inputs are shared; an analysis left away from its
-            ' first tab, or from its projection page, leaves entries.
+            ' The tab return stack, the projection inputs and the proposal choice are shared; an analysis
+            ' left away from its first tab, or from its projection page, leaves entries.
             ReturnTab(0).Indx = 0
             ReDim sProjInput(9)
+            bKtrProj = False
 
             ' ReadAgain is True so the first Next from the data tab always checks and reads the
             ' grid.

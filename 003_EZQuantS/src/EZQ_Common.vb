@@ -3053,6 +3053,7 @@ Module EZQ_Common
                             Dim TB As TextBox
                             TB = CType(AF.ActiveControl, TextBox)
                             System.Windows.Forms.Clipboard.SetText(TB.SelectedText)
+                            TB.SelectedText = ""
                         ElseIf TypeOf AF.ActiveControl Is FarPoint.Win.Spread.FpSpread Then
                             Dim AS2 As FarPoint.Win.Spread.FpSpread
                             AS2 = CType(AF.ActiveControl, FarPoint.Win.Spread.FpSpread)

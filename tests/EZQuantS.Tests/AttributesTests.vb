@@ -36,7 +36,7 @@ Public Class AttributesTests
 
     ''' <summary>
     ''' A cell selected in the sizer's report: the main form's timer enables Edit > Copy, which puts
-    ''' the cell's text on the clipboard, as the toolbar's Copy does.
+    ''' the cell's text on the clipboard, as the toolbar's Copy does; Cut in a text box takes the text.
     ''' </summary>
     <Fact>
     Public Sub SizerReport_EditCopyEnabled_CopiesSelectedCell()
@@ -56,6 +56,11 @@ Public Class AttributesTests
         Clipboard.Clear()
         EZQforms.Main.CopyToolStripButton.PerformClick()                ' the toolbar's Copy does the same
         Assert.Equal("37", Clipboard.GetText.Trim)
+        frm.btnBack.PerformClick()                                      ' Edit > Cut in a text box moves the selection
+        frm.txtCER.Focus() : frm.txtCER.SelectAll()
+        EZQforms.Main.mnuEditCut_Click(Nothing, EventArgs.Empty)
+        Assert.Equal("5", Clipboard.GetText.Trim)
+        Assert.Equal("", frm.txtCER.Text)
     End Sub
 
     ''' <summary>

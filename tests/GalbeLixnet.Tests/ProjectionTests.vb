@@ -74,7 +74,7 @@ Public Class ProjectionTests
 
     ''' <summary>
     ''' Two analyses in one session, the first left from its projection graph: the second walks its
-    ''' pages with Back/Next and its projection page starts empty.
+    ''' pages with Back/Next and its projection page starts empty and unticked.
     ''' </summary>
     <Fact>
     Public Sub SecondAnalysis_WalksPages_AndProjectionStartsEmpty()
@@ -88,6 +88,9 @@ Public Class ProjectionTests
             Assert.Equal(4, frm.TabControl.SelectedIndex)
             Assert.Equal("", frm.spdShow_Proj_Sheet1.Cells(PrjScrn(0).Row, 1).Text)
             Assert.Equal("", frm.spdShow_Proj_Sheet1.Cells(PrjScrn(1).Row, 1).Text)
+            Assert.False(frm.chkKtrProj.Checked, "run " & iRun)
+            frm.chkKtrProj.Checked = True                          ' a proposal value, kept to this analysis
+            frm.spdShow_Proj_Sheet1.Cells(PrjScrn(3).Row, 1).Value = 120
             frm.spdShow_Proj_Sheet1.Cells(PrjScrn(0).Row, 1).Value = 100
             frm.spdShow_Proj_Sheet1.Cells(PrjScrn(1).Row, 1).Value = 160
             frm.btnBack.PerformClick()
