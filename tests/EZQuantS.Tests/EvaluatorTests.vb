@@ -36,6 +36,18 @@ Public Class EvaluatorTests
         Return frm
     End Function
 
+    ''' <summary>
+    ''' Physical unit sample evaluation chosen on the start screen (File > New shows it when it is gone),
+    ''' OK, and "No" to the file question: a new evaluation.
+    ''' </summary>
+    Private Shared Function NewEvaluation() As SampleEvaluator_Amounts_form
+        If Not FormExists(EZQforms.InitOpen) Then EZQforms.Main.mnuFileNew_Click(Nothing, EventArgs.Empty)
+        EZQforms.InitOpen.ListBox1.SelectedIndex = 7
+        StartTests.Answer = DialogResult.No
+        EZQforms.Main.mnuFileNew_Click(Nothing, EventArgs.Empty)
+        Return EZQforms.Evaluation_Amounts
+    End Function
+
     Private Shared Function Projection(frm As SampleEvaluator_Amounts_form, sConf As String) As FarPoint.Win.Spread.SheetView
         frm.txt_Conf.Text = sConf
         frm.btnShowProjection.PerformClick()
@@ -122,10 +134,7 @@ Public Class EvaluatorTests
     <Fact>
     Public Sub TypedData_SavedAndReopened_GivesSameResults()
         StartTests.StartMain()
-        EZQforms.InitOpen.ListBox1.SelectedIndex = 7            ' physical unit sample evaluation
-        StartTests.Answer = DialogResult.No                      ' no existing file: new evaluation
-        EZQforms.Main.mnuFileNew_Click(Nothing, EventArgs.Empty)
-        Dim frm As SampleEvaluator_Amounts_form = EZQforms.Evaluation_Amounts
+        Dim frm As SampleEvaluator_Amounts_form = NewEvaluation()
         frm.chkIncludeHiDlrStratum.Checked = False
         With frm.spdStrataDefinitions_Sheet1
             .Cells(1, 2).Value = 4 : .Cells(1, 3).Value = 100 : .Cells(1, 4).Value = 10000
@@ -154,10 +163,7 @@ Public Class EvaluatorTests
         ' A later new evaluation saved before Next has nothing to save; the chosen file is untouched.
         Dim sText As String = File.ReadAllText(sFile)
         sEZQFile(0) = String.Empty
-        EZQforms.Main.mnuFileNew_Click(Nothing, EventArgs.Empty)  ' File > New shows the start screen
-        EZQforms.InitOpen.ListBox1.SelectedIndex = 7
-        EZQforms.Main.mnuFileNew_Click(Nothing, EventArgs.Empty)  ' its OK
-        EZQforms.Evaluation_Amounts.spdStrataDefinitions_Sheet1.Cells(1, 2).Value = 4
+        NewEvaluation().spdStrataDefinitions_Sheet1.Cells(1, 2).Value = 4
         sEZQFile(0) = sFile
         EZQforms.Evaluation_Amounts.Save_EZQ_Sampling_File(False)
         Assert.Equal("There is nothing to save yet", StartTests.Messages.Last.Trim)
@@ -187,10 +193,7 @@ Public Class EvaluatorTests
     <Fact>
     Public Sub TypedData_WithHighDollarItem_Projection()
         StartTests.StartMain()
-        EZQforms.InitOpen.ListBox1.SelectedIndex = 7            ' physical unit sample evaluation
-        StartTests.Answer = DialogResult.No                      ' no existing file: new evaluation
-        EZQforms.Main.mnuFileNew_Click(Nothing, EventArgs.Empty)
-        Dim frm As SampleEvaluator_Amounts_form = EZQforms.Evaluation_Amounts
+        Dim frm As SampleEvaluator_Amounts_form = NewEvaluation()
         With frm.spdStrataDefinitions_Sheet1
             .Cells(0, 2).Value = 1
             .Cells(1, 2).Value = 3 : .Cells(1, 3).Value = 20 : .Cells(1, 4).Value = 5000
