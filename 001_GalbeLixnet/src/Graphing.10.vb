@@ -229,7 +229,7 @@ Partial Module Graphing
          If IsNothing(oCht) Then Return False
          Dim xNum As Double
          If IsNumeric(TxtBox.Text) Then
-            xNum = Val(TxtBox.Text)
+            xNum = CDbl(TxtBox.Text)
          Else
             Return False
          End If
