@@ -264,7 +264,7 @@ Partial Friend Module Graphing
 
     Private Function bGetSeries_Prop(ByRef Xmin As Double, ByRef Xmax As Double, ByRef Ymin As Double, ByRef Ymax As Double) As Boolean
 
-        If PrjGrf.Length = 0 Then Return False
+        If PrpGrf.Length = 0 Then Return False
 
         Try
 
