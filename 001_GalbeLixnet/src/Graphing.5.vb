@@ -196,10 +196,10 @@ Partial Module Graphing
                     iPass += 1
                     iThisPass = ComputeIncrement(iPass, dkHi, dkLO, Increment, BestRangeHi, BestRangeLo, _
                                                      bHardMin, bytHardMin, False)
-                    ' A pass replaces the best only when its gridline count is at least as close
-                    ' to nIncPref and also smaller than the best count so far, so ties go to fewer
-                    ' gridlines and a closer count with more lines is rejected.
-                    If Abs(iThisPass - nIncPref) <= Abs(iBestPass - nIncPref) AndAlso iThisPass < iBestPass Then
+                    ' A pass replaces the best when its gridline count is closer to nIncPref, or
+                    ' equally close and smaller than the best count so far, so ties go to fewer
+                    ' gridlines.
+                    If Abs(iThisPass - nIncPref) < Abs(iBestPass - nIncPref) OrElse (Abs(iThisPass - nIncPref) = Abs(iBestPass - nIncPref) AndAlso iThisPass < iBestPass) Then
                         iBestPass = iThisPass
                         BestTop = BestRangeLo
                         BestBottom = BestRangeHi
@@ -217,7 +217,7 @@ Partial Module Graphing
                     iThisPass = ComputeIncrement(J, dkHi, dkLO, Increment, BestRangeHi, BestRangeLo, _
                                                      bHardMin, bytHardMin, bIntegerIncrement)
 
-                    If Abs(iThisPass - nIncPref) <= Abs(iBestPass - nIncPref) AndAlso iThisPass < iBestPass Then
+                    If Abs(iThisPass - nIncPref) < Abs(iBestPass - nIncPref) OrElse (Abs(iThisPass - nIncPref) = Abs(iBestPass - nIncPref) AndAlso iThisPass < iBestPass) Then
                         iBestPass = iThisPass
                         BestTop = BestRangeLo
                         BestBottom = BestRangeHi
