@@ -102,7 +102,7 @@ Partial Module Graphing
                         Else
                             sString = "Y' = Y + "
                         End If
-                        sString += sOutput(Str(C)) & "Z  = " & sA & "X"
+                        sString += sOutput(Str(Math.Abs(C))) & "Z  = " & sA & "X"
                         iCount = sString.Length + 1
                         sString = sString & sOutput(Str(B))
                         iStart = sString.Length
@@ -215,9 +215,8 @@ Partial Module Graphing
             'Locat or Create EqnRsq Busy textbox (To be used with limit label)
             If Not blnEqnExists Then
                 oCht.Shapes.AddTextbox _
-                        (Office.MsoTextOrientation.msoTextOrientationHorizontal, 1, 1, 40, 20)
+                        (Office.MsoTextOrientation.msoTextOrientationHorizontal, 1, 1, 40, 20).Name = sLabelEqnRsq
             End If
-            oCht.Shapes(oCht.Shapes.Count - 1).Name = sLabelEqnRsq
             With oCht.Shapes.Item(sLabelEqnRsq)
                 ' AutoSize is set before Left is computed, so .Width is the fitted width and the
                 ' box sits against the right edge of the plot area.
@@ -292,7 +291,7 @@ Partial Module Graphing
 
     Private Sub SetSuperScriptF(ByRef F() As Integer, ByVal i As Int32, ByVal j As Int32)
         For k As Int32 = i To j
-            F(k) = 1
+            F(k - 1) = 1
         Next
     End Sub
 
