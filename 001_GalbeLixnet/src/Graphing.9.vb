@@ -271,6 +271,7 @@ Partial Module Graphing
                     bXLogLin = True
                 Else
                     XAxisToStd()
+                    If bDRng Then GenerateDataRangeSeries()
                     Return (False)
                 End If
 
@@ -291,6 +292,7 @@ Partial Module Graphing
                     ' two axes then end as they were before.
                     If bXLogLin Then XAxisToStd()
                     YAxisToStd()
+                    If bDRng Then GenerateDataRangeSeries()
                     Return (False)
                 End If
 
