@@ -190,8 +190,6 @@ Partial Module Graphing
             End If
             bShowProp = bShowProp And bCanShowProp
 
-            If Not SetInitialValues() Then Return False
-
             ' Set up worksheet.
             If Not IsNothing(MyExcel.Selection) Then
                 Dim obj
@@ -227,6 +225,8 @@ Partial Module Graphing
             sChtShtNam = CType(oBk.Worksheets(GrfHost.sWkSht), Microsoft.Office.Interop.Excel._Worksheet).Name
 
             Osht = oBk.Worksheets(sChtShtNam)
+
+            If Not SetInitialValues() Then Return False
 
             ' Add the chart and retrieve a reference to it.
             oCht = CType(CType(CType(Osht, _
