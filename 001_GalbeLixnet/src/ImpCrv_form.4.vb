@@ -386,7 +386,7 @@ Partial Public Class ImpCrv_form
         ' Sorting on double-click applies only while the caption contains "best fit", in any
         ' letter case; the whole sheet is sorted ascending on the clicked column.
         If Me.Text.ToLower.IndexOf("best fit") >= 0 Then
-            Dim SortInf(1) As SortInfo
+            Dim SortInf(0) As SortInfo
             SortInf(0) = New SortInfo(e.Column, True)
 
             With spdShow_Sheet1
