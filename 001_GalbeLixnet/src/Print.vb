@@ -145,9 +145,9 @@ Module Print
       Case "imp.data", "imp.residuals"
         lastRow = 7
       Case "imp.projection"
-        lastRow = 5
+        lastRow = If(sEZQFile(0) <> "", 7, 5)
       Case "imp.projection_only"
-        lastRow = 4
+        lastRow = If(sEZQFile(0) <> "", 7, 4)
       Case Else
         'no adjustment needed
     End Select
@@ -300,6 +300,7 @@ Module Print
       Call AddWorkBookToList(MyExcel.ActiveWorkbook, ExcelFilesAdded)  'v3.6.1 add to collection
 
     Catch ex As Exception
+      If MyExcel IsNot Nothing Then MyExcel.ScreenUpdating = True
       Display_Error(Err.Description, Err.Number, "Prt_SpreadToXL")
     Finally
       EZQforms.ImpCrvForm.pnlProgressbar.Visible = False
