@@ -21,14 +21,15 @@ Public Class ProjSaves_form
                     step_num = CInt(.Value)
                     InvertCellColors(spdProjSaves, Row)
                 End With
-                ' This stops at the first marked row. If none is marked, Row ends at RowCount and
+                ' This stops at the first marked row. If none is marked, markRow ends at RowCount and
                 ' Delete is disabled.
-                For Row = 1 To .RowCount - 1
-                    If Val(Convert.ToString(.Cells(Row, .ColumnCount - 1).Value)) <= 0 Then
+                Dim markRow As Integer
+                For markRow = 1 To .RowCount - 1
+                    If Val(Convert.ToString(.Cells(markRow, .ColumnCount - 1).Value)) <= 0 Then
                         Exit For
                     End If
                 Next
-                btn_Delete.Enabled = (Row <= .RowCount - 1)
+                btn_Delete.Enabled = (markRow <= .RowCount - 1)
             End With
         Catch ex As Exception
             Display_Error(ex.Message, Err.Number, "spdProjSaves_CellClick_Action")
