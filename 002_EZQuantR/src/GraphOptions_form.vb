@@ -136,6 +136,7 @@ Public Class GraphOptions_form
     End Sub
 
     Private Sub chkGridMinor_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkGridMinor.CheckedChanged
+        If bGraphCtrlsOn Then SetButtonsOnChange()
         Try
             GridlineHandler(2)
         Catch
@@ -556,6 +557,7 @@ Public Class GraphOptions_form
     End Sub
 
     Friend Sub txtSeries_Dat_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSeries_Dat.LostFocus
+        lblOpt_Series.Visible = False
         Try
             If sOldVal <> txtSeries_Dat.Text Then
                 txtSeries_LostFocus_Handler(DatHst)
@@ -565,6 +567,7 @@ Public Class GraphOptions_form
     End Sub
 
     Friend Sub txtSeries_Crv_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSeries_Crv.LostFocus
+        lblOpt_Series.Visible = False
         Try
             If sOldVal <> txtSeries_Crv.Text Then
                 txtSeries_LostFocus_Handler(CrvSrs)
@@ -574,6 +577,7 @@ Public Class GraphOptions_form
         End Try
     End Sub
     Friend Sub txtSeries_Prj_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSeries_Prj.LostFocus
+        lblOpt_Series.Visible = False
         Try
             If sOldVal <> txtSeries_Prj.Text Then
                 txtSeries_LostFocus_Handler(CrvPrj)
@@ -584,6 +588,7 @@ Public Class GraphOptions_form
     End Sub
 
     Friend Sub txtSeries_Ktr_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSeries_Ktr.LostFocus
+        lblOpt_Series.Visible = False
         Try
             If sOldVal <> txtSeries_Ktr.Text Then
                 txtSeries_LostFocus_Handler(KtrPrj)
