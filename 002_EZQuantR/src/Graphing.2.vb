@@ -181,7 +181,7 @@ Partial Module Graphing
                     ' Line breaks are stored as Chr(182) and turned back into carriage returns for
                     ' the chart.
                     .ChartTitle.Text = Replace(GraphOptions.sTitle, Chr(182), vbCr)
-                    .ChartTitle.Font.FontStyle = "Arial"
+                    .ChartTitle.Font.Name = "Arial"
                     .ChartTitle.Font.Size = 15
                     .ChartTitle.Font.Bold = True
                 End If

@@ -738,12 +738,12 @@ Namespace Microsoft.Office.Interop.Excel
             _t.SetFmt(_p & n, v)
         End Sub
 
-        Public Property FontStyle As Object
+        Public Property Name As Object
             Get
-                Return G("FontStyle", "Regular")
+                Return G("Name", "Calibri")
             End Get
             Set(value As Object)
-                S("FontStyle", value)
+                S("Name", value)
             End Set
         End Property
 
