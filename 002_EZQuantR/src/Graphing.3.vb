@@ -501,7 +501,10 @@ Partial Module Graphing
                         ReDim Preserve vCrvX(dimcur - 1)
                         'Note - former programmer did not extend vCrv array (in prev sbrt)
                     End If
-                    If Not bXDelta(dX, MinY, MaxY, sgm) Then Return False
+                    If Not bXDelta(dX, MinY, MaxY, sgm) Then
+                        If bWasOne Then Eqn.Bb = b
+                        Return False
+                    End If
                     MinY = MinY + dX
                     ' A step landing within dy of MaxY is snapped onto it and ends the loop, so
                     ' the last point sits on the limit.
@@ -517,7 +520,7 @@ Partial Module Graphing
             ' Value2 write fills the block.
             ReDim vCrv(i, 1)
             For iCol = 0 To i
-                If (Eqn.iType = 3) AndAlso (vCrvX(iCol) < 0.001) Then vCrvX(0) = 0.001
+                If (Eqn.iType = 3) AndAlso (vCrvX(iCol) < 0.001) Then vCrvX(iCol) = 0.001
                 ' A point whose Y cannot be computed keeps the zeros that ReDim gave it.
                 If bComputeY(Y, vCrvX(iCol)) Then vCrv(iCol, 0) = CSng(Y) : vCrv(iCol, 1) = vCrvX(iCol)
             Next
