@@ -340,8 +340,12 @@ CleanUp:
                     If xdelta_hi >= CrvSeg.XInc Then
                         'increment lies between max and min
                         CrvSeg.XInc = (xdelta_hi + xdelta_low) / 2 'get average between max and min
+                    ElseIf CrvSeg.XInc >= Xlim - X_Anchor Then
+                        'step already reaches the X limit, so stop there
+                        xdelta_low = Xlim - X_Anchor
+                        beyond_tol = False
                     Else
-                        CrvSeg.XInc = CrvSeg.XInc * 2
+                        CrvSeg.XInc = Math.Min(CrvSeg.XInc * 2, Xlim - X_Anchor)
                     End If
                 Else
                     ' A distance exactly on the gap ends the search with this step as the result.
