@@ -145,7 +145,7 @@ Partial Module Graphing
                     ' resized width to right-align the label at the top of the plot area.
                     .TextFrame.AutoSize = True
                     .Top = CSng(GrfHost.Chart.PlotArea.Top)
-                    .Left = CSng(GrfHost.Chart.PlotArea.Width - (.Width))
+                    .Left = CSng(GrfHost.Chart.PlotArea.Left + GrfHost.Chart.PlotArea.Width - (.Width))
                     .Placement = Excel.XlPlacement.xlFreeFloating
                     If bShowEq Then
                         .TextFrame.Characters(1, sEqn.Length).Font.Size = 13

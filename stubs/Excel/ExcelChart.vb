@@ -823,7 +823,7 @@ Namespace Microsoft.Office.Interop.Excel
             p._left = _left : p._top = _top : p._width = _width : p._height = _height
         End Sub
 
-        Friend Property Left As Double
+        Public Property Left As Double
             Get
                 Return If(_left, 50.0)
             End Get
