@@ -274,6 +274,7 @@ Partial Module Graphing
                         bXLinear = True
                     Else
                         XAxisToStd()
+                        If bW Then GenerateDataRangeSeries()
                         bLogLinearHandler = False
                         Exit Function
                     End If
@@ -291,6 +292,7 @@ Partial Module Graphing
                         ' back too, leaving both axes linear.
                         If bXLinear Then XAxisToStd()
                         YAxisToStd()
+                        If bW Then GenerateDataRangeSeries()
                         bLogLinearHandler = False
                         Exit Function
                     End If
@@ -532,9 +534,9 @@ Partial Module Graphing
                         bScaleLogAxis = False
                         Exit Function
                     End If
-                    ' A linear minimum of 0 has no logarithm, so the smallest data value takes its
-                    ' place.
-                    If MinScale = 0 Then MinScale = CDbl(DataMin)
+                    ' A linear minimum of 0 or below has no logarithm, so the smallest data value
+                    ' takes its place.
+                    If MinScale <= 0 Then MinScale = CDbl(DataMin)
                 End If
 
                 ' A negative minimum with no DataMin is clamped to 0, which leaves iExp at 0 and
