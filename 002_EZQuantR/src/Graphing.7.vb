@@ -150,7 +150,7 @@ Partial Module Graphing
                         Loop
                     Else
                         If Range > Apex Then
-                            Do While Range < Apex
+                            Do While Range > Apex
                                 Range /= 10
                                 NDecs -= 1
                             Loop
@@ -181,7 +181,7 @@ Partial Module Graphing
                         Loop
                     Else
                         If Range > Apex Then
-                            Do While Range < Apex
+                            Do While Range > Apex
                                 Range /= 10
                                 NDecs -= 1
                             Loop
@@ -223,7 +223,7 @@ Partial Module Graphing
                 Return False
             End If
             If IsNumeric(TxtBox.Text) Then
-                dVal = Val(TxtBox.Text)
+                dVal = CDbl(TxtBox.Text)
             Else
                 Return False
             End If
@@ -544,14 +544,17 @@ CkInputErr:
         If Right(sDestPath, 1) <> "\" Then sDestPath &= "\"
         sDestPath &= sW
         XlApp.DisplayAlerts = False
-        Wkb.SaveAs(sDestPath)
-        XlApp.DisplayAlerts = Tmp
+        Try
+            Wkb.SaveAs(sDestPath)
+        Finally
+            XlApp.DisplayAlerts = Tmp
+        End Try
 
     End Sub
 
     ''' <summary>
     ''' With FromWB omitted, breaks every Excel link in InWB; otherwise only links whose source
-    ''' equals FromWB.Name.
+    ''' equals FromWB.FullName.
     ''' </summary>
     Friend Sub ClearWBLinks(ByVal InWB As Workbook, Optional ByVal FromWB As Workbook = Nothing)
 
@@ -565,7 +568,7 @@ CkInputErr:
                 For Each BookName As String In RWB
                     If bClearAll Then
                         InWB.BreakLink(BookName, XlLinkType.xlLinkTypeExcelLinks)
-                    ElseIf BookName = FromWB.Name Then
+                    ElseIf BookName = FromWB.FullName Then
                         InWB.BreakLink(BookName, XlLinkType.xlLinkTypeExcelLinks)
                     End If
                 Next

@@ -356,7 +356,7 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Friend ReadOnly Property FullName As String
+        Public ReadOnly Property FullName As String
             Get
                 If _full Is Nothing Then Return _name
                 Return _full
