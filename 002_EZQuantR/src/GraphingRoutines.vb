@@ -17,6 +17,7 @@ Partial Module Graphing
         Dim sColData As String
         Dim iColData As Integer
         Dim sDcellsRng As String
+        Dim bLimitsRead As Boolean = False
         Try
             Dim exXAxis As Excel.Axis = DirectCast(GrfHost.Chart.Axes(Excel.XlAxisType.xlCategory, Excel.XlAxisGroup.xlPrimary), Excel.Axis)
             Dim exYAxis As Excel.Axis = DirectCast(GrfHost.Chart.Axes(Excel.XlAxisType.xlValue, Excel.XlAxisGroup.xlPrimary), Excel.Axis)
@@ -50,6 +51,7 @@ Partial Module Graphing
                 If dYminHidden <= 0 Then dYminHidden = xlMinY Else dYminHidden = Log((dYminHidden))
             End If
 
+            bLimitsRead = True
             Dim fRangeIncrease As Double = 0.025
 
             'get a ratio for this chart
@@ -75,13 +77,15 @@ Partial Module Graphing
             If ((dYminHidden - dYDatRng) < xlMinY) Then dYDatRng = (dYminHidden - xlMinY)      'bounding points are hidden in the legend entry (unless needed)
             If (dYmaxHidden + dRngWidthAdd) > xlMaxY Then dRngWidthAdd = (xlMaxY - dYmaxHidden)
 
-        Catch
+        Catch ex As Exception
+            Display_Error(ex.Message, Err.Number, "GenerateDataRangeSeries")
             dXDatRng = 0
             dYDatRng = 0
             dRngHeightAdd = 0
             dRngWidthAdd = 0
         Finally
             Try
+                If Not bLimitsRead Then Exit Try
                 ' All bounds are in log units when the axis is logarithmic. Exp turns them back
                 ' into data values before they are written to the sheet.
                 xlMaxX = dXmaxHidden + dRngHeightAdd
