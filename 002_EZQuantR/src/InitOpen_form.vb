@@ -114,7 +114,11 @@ Partial Public Class InitOpen_form
 
                         ' The tooltip is set only when the trimmed name is measured wider than the
                         ' list, so names that fit show none.
-                        If CreateGraphics.MeasureString(.GetItemText(.Items(Index).ToString.Trim), lstFiles.Font).Width > lstFiles.Width Then  'If tooltip text should be displayed
+                        Dim textWidth As Single
+                        Using g As System.Drawing.Graphics = CreateGraphics()
+                            textWidth = g.MeasureString(.GetItemText(.Items(Index).ToString.Trim), lstFiles.Font).Width
+                        End Using
+                        If textWidth > lstFiles.Width Then  'If tooltip text should be displayed
                             ToolTip1.SetToolTip(lstFiles, .GetItemText(.Items(Index)))  'show tooltip
                         Else                                            'If text should not be displayed
                             ToolTip1.Hide(lstFiles)                     'Hide any visible tooltip
