@@ -335,9 +335,9 @@ Friend Class Main_form
 
                 End If
             Catch ex As Exception
+                Display_Error(ex.Message, Err.Number, "mnuFilePrintXL_Click")
             Finally
-                ' Runs on success and failure alike, because errors in this handler are otherwise
-                ' swallowed without a message.
+                ' Runs on success and failure alike.
                 EZQforms.Main.Cursor = Cursors.Default
             End Try
 
@@ -536,8 +536,8 @@ Friend Class Main_form
             PrintToolStripButton.Enabled = mnuFilePrint.Enabled
             ExcelToolStripButton.Enabled = mnuFilePrintXL.Enabled
 
-            ' Delete alone does not keep the Edit menu enabled.
-            mnuEdit.Enabled = mnuEditCopy.Enabled Or mnuEditCut.Enabled Or mnuEditCut.Enabled Or mnuEditPaste.Enabled Or mnuEditInsertRows.Enabled Or mnuEditDeleteRows.Enabled Or mnuEditRedo.Enabled Or mnuEditUndo.Enabled
+            ' Any enabled Edit item keeps the Edit menu enabled.
+            mnuEdit.Enabled = mnuEditCopy.Enabled Or mnuEditCut.Enabled Or mnuEditDelete.Enabled Or mnuEditPaste.Enabled Or mnuEditInsertRows.Enabled Or mnuEditDeleteRows.Enabled Or mnuEditRedo.Enabled Or mnuEditUndo.Enabled
 
             CutToolStripButton.Enabled = mnuEditCut.Enabled
             CopyToolStripButton.Enabled = mnuEditCopy.Enabled
