@@ -336,9 +336,9 @@ Module Print
                 ' ***
                 'adjust columns and column widths in Excel
 
-                Dim xlColRange As String = "A:" & Chr(FPsheet.ColumnCount + 64).ToString
-                ' The column letter comes from the count, so 3 columns gives Chr(67) = "C". A
-                ' single letter covers at most 26 columns.
+                Dim xlColRange As String = "A:" & XLColHead_NumberToAlpha(FPsheet.ColumnCount + FPsheet.RowHeaderColumnCount)
+                ' The last column letter comes from the column count plus the row header columns,
+                ' so 3 columns and one row header column give "D"; 27 columns give "AA".
                 .Columns(xlColRange).EntireColumn.AutoFit()
                 'adjust column widths for all of the ColHeaders
                 For ColCnt = iStartXLCol + iColOffset To FPsheet.ColumnCount   'start at spread col 1
@@ -387,13 +387,13 @@ Module Print
                 ' The data sheet keeps rows 1 and 2 unmerged. Other outputs center the title and
                 ' version across the table width.
                 If ID <> "reg.data" Then
-                    .Range("A1:" & Chr(FPsheet.ColumnCount + 64).ToString & "1").Select()
+                    .Range("A1:" & XLColHead_NumberToAlpha(FPsheet.ColumnCount) & "1").Select()
                     With .Selection
                         .HorizontalAlignment = Excel.Constants.xlCenter
                         .MergeCells = True
                     End With
 
-                    .Range("A2:" & Chr(FPsheet.ColumnCount + 64).ToString & "2").Select()
+                    .Range("A2:" & XLColHead_NumberToAlpha(FPsheet.ColumnCount) & "2").Select()
                     With .Selection
                         .HorizontalAlignment = Excel.Constants.xlCenter
                         .MergeCells = True
@@ -428,10 +428,9 @@ Module Print
                     If iNewline <> 0 Then
                         'delete trailing blanks in excel cell
                         Dim s0 As String = .Cells(1, 1).text
-                        ' Mid as a statement replaces no more characters than the replacement
-                        ' holds, so only the character at iNewline becomes a space; Int32.MaxValue
-                        ' only lifts the length limit.
-                        Mid(s0, iNewline, Int32.MaxValue) = " "
+                        ' Only the trailing line breaks are removed; the line breaks between
+                        ' title lines are kept.
+                        s0 = s0.TrimEnd(ControlChars.Cr, ControlChars.Lf)
                         .Cells(1, 1).Value = s0
                     End If 'vbnewline
                 End If
@@ -443,6 +442,7 @@ Module Print
             AddWorkBookToList(MyExcel.ActiveWorkbook, ExcelFilesAdded)
 
         Catch ex As Exception
+            If MyExcel IsNot Nothing Then MyExcel.ScreenUpdating = True
             Display_Error(Err.Description, Err.Number, "Prt_SpreadToXL")
         Finally
             ' This runs on every exit, including the early Exit Sub after GetTargetWorksheet.
@@ -480,11 +480,11 @@ Module Print
             If Decimal.TryParse(s, Nothing) Then
                 'determine if the cell has a decimal
                 If s.IndexOf(",") >= 0 Then
-                    sFormat = New System.Text.StringBuilder("#,###")
+                    sFormat = New System.Text.StringBuilder("#,##0")
                 Else
-                    sFormat = New System.Text.StringBuilder("####")
+                    sFormat = New System.Text.StringBuilder("###0")
                 End If
-                ' For example, "1,234.50" with idec of 2 gives the format "#,###.00".
+                ' For example, "1,234.50" with idec of 2 gives the format "#,##0.00".
                 If s.IndexOf(".") >= 0 Then
                     'get decimal places
                     Dim idec As Integer = iDigits_RightOfDec(s)
