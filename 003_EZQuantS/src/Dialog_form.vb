@@ -74,8 +74,9 @@ Public Class Dialog_form
         '
         ' First, need to get the width of form based on lengths of message and caption
         '
-        TextW = CreateGraphics.MeasureString(RichTextBox1.Text, RichTextBox1.Font).Width
-        Dim CapW As Long = CreateGraphics.MeasureString(Me.Text, Me.Font).Width
+        Dim G As System.Drawing.Graphics = CreateGraphics()
+        TextW = G.MeasureString(RichTextBox1.Text, RichTextBox1.Font).Width
+        Dim CapW As Long = G.MeasureString(Me.Text, Me.Font).Width
         If CapW > TextW Then TextW = CapW
         'Now add space needed for buttons
         CapW = 0
@@ -90,12 +91,13 @@ Public Class Dialog_form
         Width = TextW + WBorder 'Set form width to text and border width
         ' Measured without a width limit, so this height covers only explicit line breaks. Lines
         ' wrapped by a width cut are added by the loop below.
-        Height = HBorder + CreateGraphics.MeasureString(RichTextBox1.Text, RichTextBox1.Font).Height 'Set height accordingly
+        Height = HBorder + G.MeasureString(RichTextBox1.Text, RichTextBox1.Font).Height 'Set height accordingly
+        G.Dispose()
         '
         ' Now, resize the form if necessary and also the text
         '
         If TextW + WBorder > EZQforms.Main.Width * MRatio Then
-            TextW = (EZQforms.Main.Width - WBorder) * MRatio
+            TextW = EZQforms.Main.Width * MRatio - WBorder
             Width = TextW + WBorder 'Need to increase width of text
         End If
         ' Grow 14 pixels per pass while the box is wider than its client area by more than VBorder
