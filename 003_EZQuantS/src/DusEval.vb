@@ -182,6 +182,9 @@ Module DusEval
         CrCond(2) = SumR
         CrCond(3) = SumRSq
         If Not SmpSame Then
+            ' The tables below are rebuilt in MakeB's layout, so the SampResults key is cleared
+            ' and GetConfidenceLimits_DUS rebuilds its own layout on its next call.
+            SampResults.SmpItems = -1
             iQT = 0
             TCnst = 0
             SumBetaDist_Lower = 0
@@ -875,7 +878,7 @@ EndOfDist:
 
     ''' <summary>
     ''' Same search as CalcLim, driven by CumProbability_MixedDist. IsLowerLimit sets the direction,
-    ''' and a zero-width bracket returns False.
+    ''' and a zero-width bracket returns the bound itself.
     ''' </summary>
     Private Function CalcLimit(LoBnd As Single, UpBnd As Single, IsLowerLimit As Boolean, DsrdRiskPct As Single, ByRef BetaDist() As Single, ByRef Limit As Single) As Boolean
         Dim CumProb As Single
@@ -886,7 +889,10 @@ EndOfDist:
             Dim UpRisk As Single
             Dim RiskDiff As Single
             Dim Width As Single = Math.Abs(LoBnd - UpBnd)
-            If Width = 0 Then Return False
+            If Width = 0 Then
+                Limit = LoBnd
+                Return True
+            End If
             Dim Tmp As Single = Math.Log(Width) / Math.Log(10) - 3
             Dim StepSize As Single = 10 ^ Int(Tmp)
             Dim Sgn As Single = 1
