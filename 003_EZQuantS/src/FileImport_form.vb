@@ -121,7 +121,7 @@ Public Class FileImport_form
                         .Type = ImportType.Excel
                     Case 2 'Fixed Record Length Text
                         .Type = ImportType.Text_Fixed
-                    Case 3 'Delimited Field Text
+                    Case Else 'Delimited Field Text
                         .Type = ImportType.Text_Delimited
                         Select Case cmbDelimiter.SelectedIndex
                             Case 0 'comma
@@ -141,7 +141,7 @@ Public Class FileImport_form
             ' For text files the dialog closes only if bTextRecordLengthsOK returns True.
             ' Otherwise it stays open.
             If ImportFile.Type = ImportType.Text_Fixed Or ImportFile.Type = ImportType.Text_Delimited Then
-                If bTextRecordLengthsOK() Then Me.Close() 'Need to check the max record length against the  Form_SampleSelector spWidths property
+                If bTextRecordLengthsOK() Then Me.Close() Else Me.Cursor = Cursors.Default 'Need to check the max record length against the  Form_SampleSelector spWidths property
             Else
                 Me.Close()
             End If
