@@ -538,7 +538,7 @@ Partial Friend Class Main_form
 
                 mnuEdit.Enabled = mnuEditCopy.Enabled Or
                                   mnuEditCut.Enabled Or
-                                  mnuEditCut.Enabled Or
+                                  mnuEditDelete.Enabled Or
                                   mnuEditPaste.Enabled Or
                                   mnuEditInsertRows.Enabled Or
                                   mnuEditDeleteRows.Enabled Or
