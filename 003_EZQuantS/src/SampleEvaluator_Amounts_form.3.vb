@@ -270,12 +270,13 @@ Partial Public Class SampleEvaluator_Amounts_form
                                 ' fields, which are written to AmtCol and the next column rather
                                 ' than as descriptions.
                                 WriteDetailRow(spdReviewItemsDetail_Sheet1, AllFields, RowsWrittenSoFar, StrataInFile, StrataInFile, ProcessingFile, iItem, RowsWrittenSoFar, ItemsWrittenSoFar, FileStrat(ProcessingFile).DescCnt - 2, AmtCol, iDpAmt, ReviewAmt)
+                                Dim HiDlrAmt As Double = CDbl(spdReviewItemsDetail_Sheet1.Cells(RowsWrittenSoFar, AmtCol).Value)
                                 RowsWrittenSoFar += 1
                                 ' The header gives only a count for high-dollar items, so their
                                 ' absolute and net totals are built from each item's review
                                 ' amount.
-                                Strata(0).TotAmount_Abs += Math.Abs(ReviewAmt)
-                                Strata(0).TotAmount_Net += ReviewAmt
+                                Strata(0).TotAmount_Abs += Math.Abs(HiDlrAmt)
+                                Strata(0).TotAmount_Net += HiDlrAmt
                                 EZQforms.ProcessMsg.prgMsg.Value += 1
                             Next iItem
                         Else
@@ -469,15 +470,16 @@ Partial Public Class SampleEvaluator_Amounts_form
                 Next iField
                 ColNum = AmtCol
                 FieldStart += 1
-                ' ReviewAmt is returned to the caller, which uses it for the high-dollar totals.
+                ' ReviewAmt is returned to the caller. The grid cell keeps the full amount, which
+                ' the caller uses for the high-dollar totals.
                 ReviewAmt = StringToSingle(Field_In(FieldStart))
-                .Cells(SheetRow, ColNum).Value = ReviewAmt
+                .Cells(SheetRow, ColNum).Value = StringToDouble(Field_In(FieldStart))
                 ' Takes the widest decimals seen so far. An amount of 1234.567 raises iDpAmt from
                 ' 2 to 3.
                 iDpAmt = Math.Max(iDpAmt, iDigits_RightOfDec(.Cells(SheetRow, ColNum).Value.ToString))
 
                 ColNum += 1 : FieldStart += 1
-                .Cells(SheetRow, ColNum).Value = StringToSingle(Field_In(FieldStart))
+                .Cells(SheetRow, ColNum).Value = StringToDouble(Field_In(FieldStart))
                 iDpAmt = Math.Max(iDpAmt, iDigits_RightOfDec(.Cells(SheetRow, ColNum).Value.ToString))
 
                 ColNum += 1 'If there is an econd dollar field, display it here. Imported dlr/physical standardizes to a dlr/u so no second $ field is imported.
