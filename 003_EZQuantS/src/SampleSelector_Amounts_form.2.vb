@@ -42,7 +42,7 @@ Partial Public Class SampleSelector_Amounts_form
             With Frm.DataGridView_TextFile
 
                 ' set the output progress bar to the number of columns
-                EZQforms.ProcessMsg.prgMsg.Maximum = CInt(.ColumnCount * 1.25)
+                EZQforms.ProcessMsg.prgMsg.Maximum = CInt(ImportFile.RecordLength * 1.25)
 
                 .ReadOnly = True
                 .BackgroundColor = EZQ_Color.GrayAreaBack_Spread
@@ -658,7 +658,8 @@ Partial Public Class SampleSelector_Amounts_form
     ''' </summary>
     Private Sub DataGridView_Access_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView_Access.Resize
 
-        If DataGridView_Access.IsHandleCreated Then
+        If DataGridView_Access.IsHandleCreated AndAlso DataGridView_Access.Visible _
+           AndAlso DataGridView_Access.ColumnCount > 0 Then
 
             Try
 
