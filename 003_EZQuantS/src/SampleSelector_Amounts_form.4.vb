@@ -150,7 +150,7 @@ Partial Public Class SampleSelector_Amounts_form
                             If IsNumeric(.Cells(rec, 1).Value2) Then
                                 NumRecs = .Cells(rec, 1).Value2
                                 Universe.Excluded_HiddenRecords_NetAmounts_Total += NumRecs
-                                Universe.Excluded_HiddenRecords_AbsoluteAmounts_Total += NumRecs
+                                Universe.Excluded_HiddenRecords_AbsoluteAmounts_Total += Math.Abs(NumRecs)
                             End If
 #Region " UNHIDDEN RECORDS "
                         Else
