@@ -19,7 +19,7 @@ Partial Public Class SampleSelector_Amounts_form
 
             If rbtn_Auto_ReviewItems.Checked Then
                 If Integer.TryParse(txtSmpParms_Hi_ReviewItems.Text, ReviewItems) Then
-                    If ReviewItems = 0 Then
+                    If ReviewItems <= 0 Then
                         sTmp = sTmp1 & "the number of review items must exceed zero."
                     ElseIf ReviewItems > Universe.Items_Number Then
                         sTmp = sTmp1 & "the number of review items cannot exceed the number of universe items (" & Universe.Items_Number.ToString & ")."
@@ -31,7 +31,7 @@ Partial Public Class SampleSelector_Amounts_form
                 End If
             ElseIf rbtn_Auto_SampleItems.Checked Then
                 If Integer.TryParse(txtSmpParms_Hi_SampleSize.Text.Replace(",", ""), ReviewItems) Then
-                    If ReviewItems = 0 Then
+                    If ReviewItems <= 0 Then
                         sTmp = sTmp1 & "the number of sample items must exceed zero."
                     ElseIf ReviewItems >= Universe.Items_Number Then
                         sTmp = sTmp1 & "the number of sample items must be less than the number of universe items (" & Universe.Items_Number.ToString & ")."
@@ -203,13 +203,6 @@ Private Sub AutoHi(ReviewItems As Integer)
             ' Ends the walk at InRecord's last index so Sort_Index(Jndx) is not read past it.
             If Jndx > (InRecord.Length - 1) Then Exit Do
             If sampSize = ReviewItems Then
-                Jndx += 1
-                If Jndx > (InRecord.Length - 1) Then Exit Do
-                sampAmount -= Math.Abs(InRecord(Sort_Index(Jndx)).Amt)
-                sampCount -= 1
-                hi_amount += Math.Abs(InRecord(Sort_Index(Jndx)).Amt)
-                hi_net += InRecord(Sort_Index(Jndx)).Amt
-                sampSize += 1
                 Exit Do
             End If
         Loop
@@ -416,7 +409,7 @@ Private Sub ThreshAmtHi(Threshhold_Desired As Double, ByRef sTmp As String, ByRe
         If sampSize = 0 Then
             '   We "snuck the first one in" and that's it.
             txtSmpParms_Hi_ThreshPct.Text = "0.00"
-            Samp_Inf.SampleSize_Recommended = CInt(Math.Floor(CDbl(sampAmount) / Math.Abs(InRecord(Sort_Index(0)).Amt + 0.01)))
+            Samp_Inf.SampleSize_Recommended = CInt(Math.Floor(CDbl(sampAmount) / (Math.Abs(InRecord(Sort_Index(0)).Amt) + 0.01)))
         Else
             If sampAmount <= 0.01 Then
                 txtSmpParms_Hi_ThreshPct.Text = "100.00"
@@ -495,7 +488,7 @@ Private Sub ThreshPctHi(ThreshhPct_Desired As Single, ByRef sTmp As String, ByRe
 
         If sampSize = 0 Then
             '   We "snuck the first one in" and that's it.
-            threshold = Math.Abs(InRecord(Sort_Index(0)).Amt + 0.01)
+            threshold = Math.Abs(InRecord(Sort_Index(0)).Amt) + 0.01
             txtSmpParms_Hi_ThreshAmt.Text = FormatNumText(threshold.ToString, Universe.DP_Amt, True)
             Samp_Inf.SampleSize_Recommended = CInt(Math.Floor(sampAmount / threshold))
         Else
