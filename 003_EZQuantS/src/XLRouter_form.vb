@@ -155,6 +155,7 @@ Public Class XLRouter_form
             End If
 
             Dim sWrkShtName As String = txtWrkSht.Text
+            Dim iCaret As Integer = Me.txtWrkSht.SelectionStart
 
             sWrkShtName = Replace(sWrkShtName, ":", "")
             sWrkShtName = Replace(sWrkShtName, "/", "")
@@ -164,7 +165,11 @@ Public Class XLRouter_form
             sWrkShtName = Replace(sWrkShtName, "[", "")
             sWrkShtName = Replace(sWrkShtName, "]", "")
 
+            Dim iRemoved As Integer = txtWrkSht.Text.Length - sWrkShtName.Length
             Me.txtWrkSht.Text = sWrkShtName
+            If iRemoved > 0 Then
+                Me.txtWrkSht.SelectionStart = Math.Max(0, iCaret - iRemoved)
+            End If
 
         Catch
         End Try
