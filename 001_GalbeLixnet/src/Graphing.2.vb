@@ -199,7 +199,7 @@ Partial Module Graphing
                     ' Chr(182) marks line breaks in the stored title and becomes a carriage return
                     ' on the chart.
                     .ChartTitle.Text = Replace(GraphOptions.sTitle, (Chr(182).ToString), (Chr(13)).ToString)
-                    .ChartTitle().Font.FontStyle = "Arial"
+                    .ChartTitle().Font.Name = "Arial"
                     .ChartTitle().Font.Size() = 10
                     .ChartTitle().Font.Bold() = True
                 End If

@@ -69,7 +69,7 @@ Partial Friend Module Graphing
                     ' Each Chr(182) in the stored title becomes a line break in the caption.
                     .AxisTitle.Caption = Replace(GraphOptions.sXAxisTitle, Chr(182), Chr(13))  'replace alt-vbcr
 
-                    .AxisTitle.Font.FontStyle = "Arial"
+                    .AxisTitle.Font.Name = "Arial"
                     .AxisTitle.Font.Size = 10
                     .AxisTitle.Font.Bold = True
                 End If
@@ -102,7 +102,7 @@ Partial Friend Module Graphing
                 If .HasTitle Then
                     .AxisTitle.Caption = Replace(GraphOptions.sYAxisTitle, Chr(182), Chr(13))  'replace alt-vbcr
 
-                    .AxisTitle.Font.FontStyle = "Arial"
+                    .AxisTitle.Font.Name = "Arial"
                     .AxisTitle.Font.Size = 10
                     .AxisTitle.Font.Bold = True
                 End If

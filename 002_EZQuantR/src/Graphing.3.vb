@@ -33,7 +33,7 @@ Partial Module Graphing
             If oAxis.HasTitle Then
                 ' Stored titles use Chr(182) where the caption needs a Chr(13) line break.
                 oAxis.AxisTitle.Caption = Replace(GraphOptions.sXAxisTitle, Chr(182).ToString, Chr(13).ToString)
-                oAxis.AxisTitle.Font.FontStyle = "Arial"
+                oAxis.AxisTitle.Font.Name = "Arial"
                 oAxis.AxisTitle.Font.Size = 15
                 oAxis.AxisTitle.Font.Bold = True
             End If
@@ -58,7 +58,7 @@ Partial Module Graphing
             oAxis.HasTitle = GraphOptions.bYAxisTitle
             If oAxis.HasTitle Then
                 oAxis.AxisTitle.Caption = Replace(GraphOptions.sYAxisTitle, Chr(182).ToString, Chr(13).ToString)
-                oAxis.AxisTitle.Font.FontStyle = "Arial"
+                oAxis.AxisTitle.Font.Name = "Arial"
                 oAxis.AxisTitle.Font.Size = 15
                 oAxis.AxisTitle.Font.Bold = True
             End If

@@ -241,7 +241,7 @@ Partial Module Graphing
                     .HasMinorGridlines = GraphOptions.bShowGridMinor
                     .MajorTickMark = Excel.XlTickMark.xlTickMarkCross
                     .MinorTickMark = Excel.XlTickMark.xlTickMarkOutside
-                    .TickLabels.Font.FontStyle = "Arial"
+                    .TickLabels.Font.Name = "Arial"
                     .TickLabels.Font.Size = 14
                 End With
                 With xAXScat
@@ -250,7 +250,7 @@ Partial Module Graphing
                     .HasMinorGridlines = GraphOptions.bShowGridMinor
                     .MajorTickMark = Excel.XlTickMark.xlTickMarkCross
                     .MinorTickMark = Excel.XlTickMark.xlTickMarkOutside
-                    .TickLabels.Font.FontStyle = "Arial"
+                    .TickLabels.Font.Name = "Arial"
                     .TickLabels.Font.Size = 14
                 End With
                 '
