@@ -329,10 +329,10 @@ Partial Module Graphing
                 Do While i <= nIncPref + 1
                     i = i + 1
                     MinOpt = ComputeIncrement(i, RangeHi, RangeLo, Increment, MaxOptHi, MaxOptLo, bHardMin, HardMin)
-                    ' A divisor replaces the best so far only if its count is no farther from
-                    ' nIncPref and strictly smaller, so ties go to fewer increments.
+                    ' A divisor replaces the best so far if its count is closer to nIncPref, or
+                    ' as close and smaller, so ties go to fewer increments.
                     If Math.Abs(MinOpt - nIncPref) <= Math.Abs(MinOptMajor - nIncPref) Then
-                        If MinOpt < MinOptMajor Then
+                        If Math.Abs(MinOpt - nIncPref) < Math.Abs(MinOptMajor - nIncPref) Or MinOpt < MinOptMajor Then
                             MinOptMajor = MinOpt
                             ScaleLo = MaxOptLo
                             ScaleHi = MaxOptHi
@@ -349,7 +349,7 @@ Partial Module Graphing
                     If i = nIncPref - 1 Then i = i + 3
                     MinOpt = ComputeIncrement(i, RangeHi, RangeLo, Increment, MaxOptHi, MaxOptLo, bHardMin, HardMin)
                     If Math.Abs(MinOpt - nIncPref) <= Math.Abs(MinOptMajor - nIncPref) Then
-                        If MinOpt < MinOptMajor Then
+                        If Math.Abs(MinOpt - nIncPref) < Math.Abs(MinOptMajor - nIncPref) Or MinOpt < MinOptMajor Then
                             MinOptMajor = MinOpt
                             ScaleLo = MaxOptLo
                             ScaleHi = MaxOptHi
