@@ -158,7 +158,7 @@ Partial Module Graphing
                           Multiplier += 1
                       Loop
                   ElseIf CurWidth > Apex Then
-                      Do While CurWidth < Apex
+                      Do While CurWidth > Apex
                           CurWidth /= 10
                           Multiplier -= 1
                       Loop
@@ -187,7 +187,7 @@ Partial Module Graphing
                           Multiplier += 1
                       Loop
                   ElseIf CurWidth > Apex Then
-                      Do While CurWidth < Apex
+                      Do While CurWidth > Apex
                           CurWidth /= 10
                           Multiplier -= 1
                       Loop
