@@ -223,7 +223,7 @@ Partial Module Graphing
                 .TextFrame.Characters.Text = sString
                 .TextFrame.AutoSize = True
                 .Top = CType(oCht.PlotArea.Top, Single)
-                .Left = CType(oCht.PlotArea.Width - .Width, Single)
+                .Left = CType(oCht.PlotArea.Left + oCht.PlotArea.Width - .Width, Single)
                 ' Free floating keeps the box from being moved or resized with the chart cells.
                 .Placement = XlPlacement.xlFreeFloating
             End With
