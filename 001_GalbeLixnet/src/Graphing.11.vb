@@ -108,8 +108,8 @@ Partial Module Graphing
     Friend Sub ClearWBLinks(ByVal InWB As Workbook, Optional ByVal FromWB As Workbook = Nothing)
         Try
             Dim X As Object, Link As String
-            ' Without FromWB every Excel link is broken; otherwise only links whose name equals
-            ' FromWB.Name.
+            ' Without FromWB every Excel link is broken; otherwise only links whose source equals
+            ' FromWB.FullName.
             Dim ClearAllExcel As Boolean = IsNothing(FromWB)
             X = InWB.LinkSources(XlLinkType.xlLinkTypeExcelLinks)
             ' LinkSources returns an array only when the workbook has links.
@@ -119,7 +119,7 @@ Partial Module Graphing
                 For Each Link In X
                     If ClearAllExcel Then
                         InWB.BreakLink(Link, XlLinkType.xlLinkTypeExcelLinks)
-                    ElseIf Link = FromWB.Name Then
+                    ElseIf Link = FromWB.FullName Then
                         InWB.BreakLink(Link, XlLinkType.xlLinkTypeExcelLinks)
                     End If
                 Next
