@@ -17,6 +17,7 @@ Partial Module Graphing
 
         Dim xAxis As Excel.Axis
         Dim yAxis As Excel.Axis
+        Dim bLimitsRead As Boolean = False
 
         Try
 
@@ -63,6 +64,7 @@ Partial Module Graphing
                 End If
             End If
 
+            bLimitsRead = True
             Dim mGain As Double = 0.025 'increase axes by this amount
             Dim RatX As Double
 
@@ -82,17 +84,20 @@ Partial Module Graphing
             If yMin - dYlo < YDatMin Then dYlo = yMin - YDatMin
             If yMax + dYhi > YDatMax Then dYhi = YDatMax - yMax
 
-            ' Exit Sub still runs the Finally block, so the range series is written whether or not
-            ' the padding was computed; after an error the pads are zero.
+            ' Exit Sub still runs the Finally block, so the range series is written once the data
+            ' limits are read, whether or not the padding was computed; after an error the pads
+            ' are zero.
             Exit Sub
 
         Catch ex As Exception
+            Display_Error(ex.Message, Err.Number, "GenerateDataRangeSeries")
             dXlo = 0
             dYlo = 0
             dXhi = 0
             dYhi = 0
         Finally
             Try
+                If Not bLimitsRead Then Exit Try
 
                 ' On log axes the padding was added in natural-log units, so Math.Exp maps the
                 ' edges back to data values.
