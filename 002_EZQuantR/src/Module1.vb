@@ -2826,7 +2826,7 @@ Module Module1
     ''' double-click inside the correlation triangle plots the two variables of that cell.
     ''' </summary>
     Friend Sub Handle_spdShow_DblClick(ByRef FPSheet As SheetView, Row As Integer, Col As Integer, Optional bSort As Boolean = False)
-        Dim Sort(0 To 1) As SortInfo
+        Dim Sort(0) As SortInfo
         Dim Sheetx, Sheety As Integer
 
         Try
