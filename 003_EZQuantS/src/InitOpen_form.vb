@@ -121,7 +121,11 @@ Public Class InitOpen_form
                     If iCount >= 0 And iCount <= .Items.Count - 1 Then
                         ' The tip shows only when the trimmed text is wider than the list, meaning
                         ' the path is cut off.
-                        If CreateGraphics.MeasureString(.GetItemText(CStr(.Items.Item(iCount).ToString).Trim), lstFiles.Font).Width > lstFiles.Width Then
+                        Dim textWidth As Single
+                        Using g As Graphics = CreateGraphics()
+                            textWidth = g.MeasureString(.GetItemText(CStr(.Items.Item(iCount).ToString).Trim), lstFiles.Font).Width
+                        End Using
+                        If textWidth > lstFiles.Width Then
                             ' Over a selected assembly or the blank line
                             ToolTip1.SetToolTip(lstFiles, .GetItemText(.Items.Item(iCount)))
                         Else
