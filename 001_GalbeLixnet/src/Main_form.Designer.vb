@@ -159,7 +159,7 @@ Partial Class Main_form
         'mnuFilePrintPreview
         '
         Me.mnuFilePrintPreview.Name = "mnuFilePrintPreview"
-        Me.mnuFilePrintPreview.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.V), System.Windows.Forms.Keys)
+        Me.mnuFilePrintPreview.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Shift Or System.Windows.Forms.Keys.P), System.Windows.Forms.Keys)
         Me.mnuFilePrintPreview.Size = New System.Drawing.Size(210, 26)
         Me.mnuFilePrintPreview.Text = "Print Pre&view"
         '
@@ -240,7 +240,7 @@ Partial Class Main_form
         'mnuFileExit
         '
         Me.mnuFileExit.Name = "mnuFileExit"
-        Me.mnuFileExit.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.X), System.Windows.Forms.Keys)
+        Me.mnuFileExit.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.F4), System.Windows.Forms.Keys)
         Me.mnuFileExit.Size = New System.Drawing.Size(210, 26)
         Me.mnuFileExit.Text = "E&xit"
         '
