@@ -354,7 +354,8 @@ Partial Friend Class Main_form
             Else
                 EZQforms.XLRouter.Close()
             End If
-        Catch
+        Catch ex As Exception
+            Display_Error(ex.Message, Err.Number, "mnuFilePrintXL_Click")
         Finally
             EZQforms.Main.Cursor = System.Windows.Forms.Cursors.Default
         End Try
