@@ -289,10 +289,8 @@ Module Print
                         Bar_Progress.Value = XLrow
                     End If : Next XLrow
 
-                ' Chr(n + 64) maps 1 to 26 onto the letters A to Z. Example: 5 columns gives
-                ' Chr(69) = "E", so A:E is autofitted. The letter arithmetic only covers counts of
-                ' 1 to 26.
-                .Columns("A:" & Chr(FPsheet.ColumnCount + 64).ToString).EntireColumn.AutoFit() '64 because chr 65 = A
+                ' Example: 5 columns gives "E", so A:E is autofitted; 27 columns give "AA".
+                .Columns("A:" & XLColHead_NumberToAlpha(FPsheet.ColumnCount)).EntireColumn.AutoFit()
 
                 ' XLcol now holds the last column written. Each column is widened by 4 after
                 ' autofit, and XLptsPerCol sums the widened widths for use as the title width.
@@ -305,7 +303,7 @@ Module Print
                 ' merging, and the column is deleted afterwards. Example: XLcol = 6 gives sXLCol =
                 ' "G".
                 .Cells(iRowHeading, XLcol + 1).Select
-                sXLCol = Chr(XLcol + 1 + 64)
+                sXLCol = XLColHead_NumberToAlpha(XLcol + 1)
 
 
                 '######Print Headings and column widths after setting column widths.#######
@@ -411,12 +409,12 @@ Module Print
                 .Rows(1).AutoFit() : .Rows(1).RowHeight = .Rows(1).Height
                 ' A1 across to the last data column is merged and centered, and the title is
                 ' written again as 12 pt bold.
-                .Range("A1:" & Chr(XLcol + 64) & "1").Select()
+                .Range("A1:" & XLColHead_NumberToAlpha(XLcol) & "1").Select()
                 With MyExcel.Selection
                     .MergeCells = True : .WrapText = True : .HorizontalAlignment = Microsoft.Office.Interop.Excel.Constants.xlCenter
                     .Cells(1, 1).Font.Size = 12 : .Cells(1, 1).Font.Bold = True : .Cells(1, 1).Value = sHeading
                 End With
-                MyExcel.Range("A2:" & Chr(XLcol + 64) & "2").Select()
+                MyExcel.Range("A2:" & XLColHead_NumberToAlpha(XLcol) & "2").Select()
                 With MyExcel.Selection : .MergeCells = True : .HorizontalAlignment = Microsoft.Office.Interop.Excel.Constants.xlCenter : End With
 
                 ' Row 3 goes through the same measure-and-merge steps. The text written above in
@@ -426,7 +424,7 @@ Module Print
                 .Range(sXLCol & "3").Select()
                 With MyExcel.Selection : .ColumnWidth = XLptsPerCol : .WrapText = True : .Value = sHeading : End With
                 .Rows(3).AutoFit() : .Rows(3).RowHeight = .Rows(3).Height
-                .Range("A3:" & Chr(XLcol + 64) & "3").Select()
+                .Range("A3:" & XLColHead_NumberToAlpha(XLcol) & "3").Select()
                 With MyExcel.Selection
                     .MergeCells = True : .WrapText = True : .HorizontalAlignment = Microsoft.Office.Interop.Excel.Constants.xlCenter
                     .Cells(1, 1).Font.Size = 10 : .Cells(1, 1).Font.Bold = True : .Cells(1, 1).Value = sHeading
