@@ -104,6 +104,7 @@ Public Class XLRouter_form
             If Not Me.txtWrkSht.IsHandleCreated OrElse String.IsNullOrEmpty(txtWrkSht.Text) Then Return
 
             Dim s As String = txtWrkSht.Text
+            Dim iCaret As Integer = txtWrkSht.SelectionStart
             ' Removes the characters Excel forbids in sheet names, for example "Q1/Q2 [draft]"
             ' becomes "Q1Q2 draft".
             s = Replace(s, ":", "")
@@ -115,7 +116,9 @@ Public Class XLRouter_form
             s = Replace(s, "]", "")
             ' Assigning the text raises TextChanged again, but the second pass removes nothing and
             ' assigns the same string, so it stops.
+            Dim iRemoved As Integer = txtWrkSht.Text.Length - s.Length
             txtWrkSht.Text = s
+            If iRemoved > 0 Then txtWrkSht.SelectionStart = Math.Max(0, iCaret - iRemoved)
         Catch
         End Try
     End Sub
