@@ -51,8 +51,9 @@ Public Class Dialog_form
         AutoSize = False
         formMargins = Me.Width - RichTextBox1.Width + 5
         ctlHeight = Me.ClientSize.Height - RichTextBox1.Height + 5
-        msgWidth = Me.CreateGraphics.MeasureString(RichTextBox1.Text, RichTextBox1.Font).Width()
-        ctrlWidth = Me.CreateGraphics.MeasureString(Me.Text, Me.Font).Width()
+        Dim G As Graphics = Me.CreateGraphics()
+        msgWidth = G.MeasureString(RichTextBox1.Text, RichTextBox1.Font).Width()
+        ctrlWidth = G.MeasureString(Me.Text, Me.Font).Width()
         If ctrlWidth > msgWidth Then msgWidth = ctrlWidth
         btnGroupWidth = 0
         ' Each visible button counts as 110% of its width; three 73-pixel buttons give 240.
@@ -63,9 +64,10 @@ Public Class Dialog_form
         If btnGroupWidth > msgWidth Then msgWidth = btnGroupWidth
 
         Me.Width = msgWidth + formMargins
-        Me.ClientSize = New Size(Me.ClientSize.Width, ctlHeight + Me.CreateGraphics.MeasureString(RichTextBox1.Text, RichTextBox1.Font).Height())
+        Me.ClientSize = New Size(Me.ClientSize.Width, ctlHeight + G.MeasureString(RichTextBox1.Text, RichTextBox1.Font).Height())
+        G.Dispose()
         If msgWidth + formMargins > EZQforms.Main.Width * maxAllowed Then
-            msgWidth = (EZQforms.Main.Width - formMargins) * maxAllowed
+            msgWidth = EZQforms.Main.Width * maxAllowed - formMargins
             Me.Width = msgWidth + formMargins
         End If
         With RichTextBox1
