@@ -103,6 +103,21 @@ Public Class EvaluatorTests
         AssertRow(sheet, 1, 25000, 4460.3, 45539.7)
         EZQforms.Evaluation_Amounts.Close()
 
+        ' 500 items of 100 in a universe of 1,000,000, three in error (ratios 0.2, 0.3, 0.4):
+        ' projection 0.9 / 500 * 1,000,000 = 1,800, and the beta bound is 0 at the lowest bin, so the
+        ' lower limit is 0. The high dollar item of 12,345,678.91 keeps its cents.
+        Dim Few(499, 1) As Double
+        For i As Integer = 0 To 499
+            Few(i, 0) = 100
+        Next
+        Few(0, 1) = 20 : Few(1, 1) = 30 : Few(2, 1) = 40
+        StartTests.OpenFile(StartTests.WriteEzq("Dollar Unit Sampling", New Double(,) {{12345678.91, 0}}, {New Object() {"D/U", 500, 50000, 1000000}}, Few))
+        Assert.Equal(12345678.91, Strata(0).TotAmount_Abs, 6)
+        sheet = Projection(Evaluate(), "95")
+        AssertRow(sheet, 1, 1800, 0)
+        Assert.True(CDbl(sheet.Cells(1, 2).Value) > 1800)
+        EZQforms.Evaluation_Amounts.Close()
+
         ' File > Combine (mnuFileCombine_Click's calls): both files and the plan taken from the second,
         ' chosen in the dialog.
         Dim Driver As New Timer With {.Interval = 100, .Enabled = True}
