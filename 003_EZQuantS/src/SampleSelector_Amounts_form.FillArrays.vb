@@ -282,7 +282,7 @@ Partial Public Class SampleSelector_Amounts_form
                 If IsNumeric(Amt) Then
                     Rec_Count = Rec_Count + 1
                     'Amount Associated with RecID 
-                    InRecord(Rec_Count - 1).Amt = Val(Amt)
+                    InRecord(Rec_Count - 1).Amt = CDbl(Amt)
                     InRecord(Rec_Count - 1).RecID = RecID
                     'Test for sorted status 
                     If Universe.SortedAsRead Then 'Remains true if sorted
