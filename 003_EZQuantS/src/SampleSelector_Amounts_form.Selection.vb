@@ -95,7 +95,7 @@ Partial Public Class SampleSelector_Amounts_form
             SchedIndex -= 1
 
             'While still an item stratum to form
-            Do While SchedIndex < InRecord.Length And StratNumber < Samp_Inf.NumberOfStrata - 1 And _
+            Do While SchedIndex < InRecord.Length - 1 And StratNumber < Samp_Inf.NumberOfStrata - 1 And _
                 Sampsize_Remainder > 0
 
                 SchedIndex += 1
