@@ -46,10 +46,12 @@ Public Class SelectorTests
 
     ''' <summary>
     ''' Starts the program, takes AppId from the start screen's list and fills the import dialog
-    ''' as the user does; returns the selector that opens.
+    ''' as the user does, giving Answer to messages; returns the selector that opens.
     ''' </summary>
-    Private Shared Function OpenSelector(AppId As Integer, iFileType As Integer, sPath As String) As SampleSelector_Amounts_form
+    Private Shared Function OpenSelector(AppId As Integer, iFileType As Integer, sPath As String,
+                                         Optional Answer As DialogResult = DialogResult.Cancel) As SampleSelector_Amounts_form
         StartTests.StartMain()
+        StartTests.Answer = Answer
         Samp_Inf.AppId = AppId
         Dim Filler As New Timer With {.Interval = 50, .Enabled = True}
         AddHandler Filler.Tick,
@@ -69,11 +71,11 @@ Public Class SelectorTests
     End Function
 
     ''' <summary>
-    ''' Fixed length import: the amount (columns 20 to 29) and the ID and name as descriptions,
-    ''' then Next to the universe summary.
+    ''' Fixed length import (of sFile, or of WriteTextFile's records): the amount (columns 20 to 29)
+    ''' and the ID and name as descriptions, then Next to the universe summary.
     ''' </summary>
-    Private Shared Function ImportFixed(AppId As Integer) As SampleSelector_Amounts_form
-        Dim frm = OpenSelector(AppId, 2, WriteTextFile(False))
+    Private Shared Function ImportFixed(AppId As Integer, Optional sFile As String = Nothing) As SampleSelector_Amounts_form
+        Dim frm = OpenSelector(AppId, 2, If(sFile, WriteTextFile(False)))
         With frm.spdTextfileFields.Sheets(0)
             Assert.Equal(3, .RowCount)
             .Cells(0, 4).Value = 20 : .Cells(0, 5).Value = 29
@@ -123,6 +125,42 @@ Public Class SelectorTests
         Assert.Equal("var.sel.univ.list", CurrentAction_ID())
         Assert.Equal(1L, CLng(frm.DataGridView_Univ.Rows(0).Cells(0).Value))
         Assert.Equal(a(0), CDbl(frm.DataGridView_Univ.Rows(0).Cells(2).Value))
+        frm.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Fixed length amounts with thousands separators, all 1,000.00: each read whole; two strata
+    ''' asked of equal amounts leave every item in the one stratum formed.
+    ''' </summary>
+    <Fact>
+    Public Sub FixedLengthText_ThousandsSeparators_EqualAmountsStratify()
+        Dim sFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".txt")
+        File.WriteAllLines(sFile, Enumerable.Range(1, 40).Select(Function(i) String.Format("{0:00000} {1,-12} {2,10}", i, "Part" & i, "1,000.00")))
+        Dim frm = ImportFixed(2, sFile)
+        Assert.Equal(40000.0, Universe.AbsoluteAmounts_Total)
+        frm.btnNext.PerformClick()
+        SelectSample(frm, frm.rbtn_ThresholdAmt, frm.txtSmpParms_Hi_ThreshAmt, "10000", "12", "2", "4711")
+        Assert.Empty(StartTests.Messages)
+        Assert.Equal(1, Samp_Inf.NumberOfStrata)
+        Assert.Equal(40, CInt(Strata(1).Items))
+        frm.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Delimited text whose amount, second, follows a quoted name with two commas and is itself
+    ''' quoted with a thousands separator: each amount is read whole.
+    ''' </summary>
+    <Fact>
+    Public Sub DelimitedText_QuotedValuesWithCommas_AmountReadWhole()
+        Dim sFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".csv")
+        File.WriteAllLines(sFile, {"Customer,Amount"}.Concat(Enumerable.Range(1, 5).Select(Function(i) """Doe, Jane, " & i & """,""1,00" & i & ".00""")))
+        Dim frm = OpenSelector(2, 3, sFile, DialogResult.OK)
+        frm.chkTextFileHasFieldTitles.Checked = True
+        frm.spdTextfileFields.Sheets(0).Cells(0, 9).Value = 1
+        frm.btnNext.PerformClick()
+        Assert.Empty(StartTests.Messages)
+        Assert.Equal(5, Universe.Items_Number)
+        Assert.Equal(5015.0, Universe.AbsoluteAmounts_Total)
         frm.Close()
     End Sub
 
