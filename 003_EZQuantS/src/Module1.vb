@@ -756,6 +756,7 @@ Module Module1
                         tnic = inValue.IndexOf(",", tnic, tnc2 - (tnic + i))
                         i += 1
                     End While
+                    tnc2 -= i
                 End If
                 If tnc2 < 0 OrElse tnc2 >= inValue.Length Then Exit While
                 tnc = inValue.IndexOf(""""c, tnc2 + 1)
