@@ -868,7 +868,7 @@ Module Module1
             ' With two variables there is one independent, so the curve options are set here as
             ' well as from chkIndVar_Click.
             If iVarNum = 2 Then
-                EnableTransform(1)
+                EnableTransform(2)
             End If
             Return True
 

@@ -170,6 +170,8 @@ Public Class RegressionJobTests
         RunUI(Sub()
                   Dim f As Regress_form = NewDataSet({2.0, 0}, {6.0, 1}, {18.0, 2}, {54.0, 3})
                   f.btnNext.PerformClick()
+                  ' X holds 0, so the X^b form, which takes the log of X, is not offered.
+                  Assert.False(f.optCrvType_2.Enabled)
                   f.optCrvType_1.Checked = True
                   f.btnShowRegrResults.PerformClick()
                   Assert.Equal(2.0, Vbl(0).dCoeff, 9)
