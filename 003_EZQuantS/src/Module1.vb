@@ -1291,7 +1291,7 @@ Module Module1
     ''' Fills the first empty slot with the document's name and saved state. A name already listed,
     ''' compared without case, leaves the list unchanged.
     ''' </summary>
-    Friend Sub AddWordDocsToList(ByVal Doc As Word.Document, ByVal DList() As FLST)
+    Friend Sub AddWordDocsToList(ByVal Doc As Word.Document, ByRef DList() As FLST)
         Try
             Dim iArr As Integer = 0
             If DList.Length > 0 Then
