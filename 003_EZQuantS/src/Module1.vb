@@ -849,7 +849,7 @@ Module Module1
         ReDim StartByte(CInt(Count))
         StartByte(0) = 0
 
-        Using bf As New FileStream(ImportFile.Path, FileMode.Open)
+        Using bf As New FileStream(ImportFile.Path, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
             ' Line feeds are counted, which ends both CR LF and LF lines.
             Dim b As Byte = 10
             Dim ByteCount As Long = 0
