@@ -179,7 +179,7 @@ Partial Public Class SampleSelector_Amounts_form
             PRGWait.Close()
             Me.Enabled = True
             EZQforms.Main.Cursor = Cursors.Default
-            Access.RecordSet.Close()
+            If Access.RecordSet IsNot Nothing Then Access.RecordSet.Close()
         End Try
 
     End Function
