@@ -1339,7 +1339,10 @@ Module Module1
                 'Word is running.
                 If IsNothing(MyWord) Then
                     'Word is running and MyWord is nothing.
-                    MyWord = CType(Marshal.GetActiveObject("Word.Application"), Word.Application)
+                    Try
+                        MyWord = CType(Marshal.GetActiveObject("Word.Application"), Word.Application)
+                    Catch ex As COMException
+                    End Try
                     If IsNothing(MyWord) Then
                         'Word is running, but MyWord was not obtained. Create MyWord.
                         MyWord = New Word.Application
