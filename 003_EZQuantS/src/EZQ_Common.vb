@@ -1037,7 +1037,10 @@ Module EZQ_Common
             NewInstance = False
             If bExcelRunning() Then
                 If IsNothing(MyExcel) Then
-                    MyExcel = CType(Marshal.GetActiveObject("Excel.Application"), Microsoft.Office.Interop.Excel.Application)
+                    Try
+                        MyExcel = CType(Marshal.GetActiveObject("Excel.Application"), Microsoft.Office.Interop.Excel.Application)
+                    Catch ex As COMException
+                    End Try
                     If IsNothing(MyExcel) Then
                         MyExcel = CType(CreateObject("Excel.Application"), Microsoft.Office.Interop.Excel.Application)
                         NewInstance = True
