@@ -2266,7 +2266,7 @@ Module EZQ_Common
             If sTxt <> String.Empty Then
                 sTxt = Replace(sTxt, ",", "")
                 iPosMinus = sTxt.IndexOf("-"c)
-                If iPosMinus >= 0 Then sTxt = Replace(TBox.Text, "-", "")
+                If iPosMinus >= 0 Then sTxt = Replace(sTxt, "-", "")
                 iPosPeriod = sTxt.IndexOf("."c)
             End If
 
@@ -2305,8 +2305,9 @@ Module EZQ_Common
                 If iDigitCount >= MaxDigits Then
                     e.Handled = True
                 Else
-                    Dim iPos As Integer = TBox.SelectionStart
-                    Dim iLgth As Integer = TBox.SelectionLength
+                    ' The selection is counted in the text without its commas and minus sign.
+                    Dim iPos As Integer = TBox.Text.Substring(0, TBox.SelectionStart).Replace(",", "").Replace("-", "").Length
+                    Dim iLgth As Integer = TBox.SelectedText.Replace(",", "").Replace("-", "").Length
 
                     'put the new character into a rendition the "Up_Dated"  Textbox
                     sTxt = sTxt.Substring(0, iPos) & CStr(KeyPressedChar) & sTxt.Substring(iPos + iLgth)
