@@ -1,6 +1,6 @@
 Public Class UniverseListing_form
 
-    Private Sub New()
+    Public Sub New()
 
         ' This call is required by the designer.
         ' Add any initialization after the InitializeComponent() call.
