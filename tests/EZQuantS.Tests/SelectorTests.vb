@@ -25,15 +25,16 @@ Public Class SelectorTests
 
     ''' <summary>
     ''' Fixed length records "ID NAME AMOUNT", or delimited "AMOUNT,ID,NAME" under a title line;
-    ''' BadRecord (1-based, 0 for none) gets "n/a" for its amount.
+    ''' BadRecord (1-based, 0 for none) gets "n/a" for its amount; Amount, if given, is the amount
+    ''' text of all the other records.
     ''' </summary>
-    Private Shared Function WriteTextFile(bDelimited As Boolean, Optional BadRecord As Integer = 0) As String
+    Private Shared Function WriteTextFile(bDelimited As Boolean, Optional BadRecord As Integer = 0, Optional Amount As String = Nothing) As String
         Dim sFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N") & If(bDelimited, ".csv", ".txt"))
         Dim a() As Double = Amounts()
         Dim sb As New Text.StringBuilder
         If bDelimited Then sb.Append("Amount,Invoice,Customer" & vbCrLf)
         For i As Integer = 1 To a.Length
-            Dim sAmt As String = If(i = BadRecord, "n/a", a(i - 1).ToString("0.00"))
+            Dim sAmt As String = If(i = BadRecord, "n/a", If(Amount, a(i - 1).ToString("0.00")))
             If bDelimited Then
                 sb.Append(sAmt & "," & i.ToString & ",Customer " & i.ToString & vbCrLf)
             Else
@@ -71,11 +72,11 @@ Public Class SelectorTests
     End Function
 
     ''' <summary>
-    ''' Fixed length import (of sFile, or of WriteTextFile's records): the amount (columns 20 to 29)
-    ''' and the ID and name as descriptions, then Next to the universe summary.
+    ''' Fixed length import of WriteTextFile's records (Amount as there): the amount (columns 20 to
+    ''' 29) and the ID and name as descriptions, then Next to the universe summary.
     ''' </summary>
-    Private Shared Function ImportFixed(AppId As Integer, Optional sFile As String = Nothing) As SampleSelector_Amounts_form
-        Dim frm = OpenSelector(AppId, 2, If(sFile, WriteTextFile(False)))
+    Private Shared Function ImportFixed(AppId As Integer, Optional Amount As String = Nothing) As SampleSelector_Amounts_form
+        Dim frm = OpenSelector(AppId, 2, WriteTextFile(False, 0, Amount))
         With frm.spdTextfileFields.Sheets(0)
             Assert.Equal(3, .RowCount)
             .Cells(0, 4).Value = 20 : .Cells(0, 5).Value = 29
@@ -134,9 +135,7 @@ Public Class SelectorTests
     ''' </summary>
     <Fact>
     Public Sub FixedLengthText_ThousandsSeparators_EqualAmountsStratify()
-        Dim sFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".txt")
-        File.WriteAllLines(sFile, Enumerable.Range(1, 40).Select(Function(i) String.Format("{0:00000} {1,-12} {2,10}", i, "Part" & i, "1,000.00")))
-        Dim frm = ImportFixed(2, sFile)
+        Dim frm = ImportFixed(2, "1,000.00")
         Assert.Equal(40000.0, Universe.AbsoluteAmounts_Total)
         frm.btnNext.PerformClick()
         SelectSample(frm, frm.rbtn_ThresholdAmt, frm.txtSmpParms_Hi_ThreshAmt, "10000", "12", "2", "4711")
